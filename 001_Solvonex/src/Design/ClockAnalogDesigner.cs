@@ -15,7 +15,7 @@ namespace Solvonex.Design
 	{
 		protected override void PostFilterProperties(IDictionary properties)
 		{
-			base.PreFilterProperties(properties);
+			base.PostFilterProperties(properties);
 			properties.Remove("BackgroundImage");
 			properties.Remove("ImeMode");
 			properties.Remove("RightToLeft");

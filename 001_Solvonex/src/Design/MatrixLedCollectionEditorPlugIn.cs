@@ -50,7 +50,7 @@ namespace Solvonex.Design
 			{
 				return new Type[]
 				{
-					typeof(ColorSection),
+					typeof(MatrixLed),
 				};
 			}
 		}

@@ -1,5 +1,6 @@
 using System.Collections;
 using System.ComponentModel.Design;
+using System.Windows.Forms.Design;
 
 namespace Solvonex.Design
 {

@@ -1,4 +1,5 @@
 using System.ComponentModel.Design;
+using System.Windows.Forms.Design;
 using System.Collections;
 
 namespace Solvonex.Design

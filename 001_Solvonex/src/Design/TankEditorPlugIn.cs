@@ -145,7 +145,7 @@ namespace Solvonex.Design
 			// 
 			this.focusLabel3.LoadingBegin();
 			this.focusLabel3.FocusControl = this.UpdateFrameRateTextBox;
-			this.focusLabel3.FocusControlAlignment = Solvonex.Types.AlignmentQuadSide.RIGHT;
+			this.focusLabel3.FocusControlAlignment = Solvonex.Types.AlignmentQuadSide.Right;
 			this.focusLabel3.Location = new System.Drawing.Point(184, 138);
 			this.focusLabel3.Name = "focusLabel3";
 			this.focusLabel3.Size = new System.Drawing.Size(60, 15);

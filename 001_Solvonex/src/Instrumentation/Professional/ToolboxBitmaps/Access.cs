@@ -1,0 +1,10 @@
+namespace Solvonex.Instrumentation.Professional.ToolboxBitmaps
+{
+	/// <summary>
+	/// Marks where the toolbox bitmaps of the controls are embedded: each bitmap is a resource
+	/// named after this namespace and the control.
+	/// </summary>
+	public class Access
+	{
+	}
+}

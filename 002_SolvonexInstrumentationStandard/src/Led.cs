@@ -1,0 +1,153 @@
+#region namespace Solvonex.Instrumentation.Standard
+
+namespace Solvonex.Instrumentation.Standard
+{
+	#region Imports
+
+	using System;
+	using System.ComponentModel;
+	using System.Drawing;
+	using System.Drawing.Drawing2D;
+	using System.Windows.Forms;
+
+	using Solvonex.Classes;
+	using Solvonex.Delegates;
+
+	#endregion
+
+	#region public class Led
+
+	/// <summary>
+	/// A round LED: lime while Value is true, a dim shade of lime while it is false.
+	/// </summary>
+	[DesignerCategoryAttribute("code"),
+	DescriptionAttribute("Led"),
+	DefaultEvent("ValueChanged"),
+	DefaultProperty("Name")]
+	public class Led : ControlBase
+	{
+		#region private variables...
+
+		private static readonly Color	ColorActive = Color.Lime;
+		private ValueBoolean			m_Value;
+
+		#endregion
+
+		protected override string GetPlugInTitle()
+		{
+			return "Led";
+		}
+
+		#region public events
+
+		/// <summary>
+		/// An event that occurs when the Value has changed.
+		/// </summary>
+		[Category("Solvonex")]
+		public event ValueBooleanEventHandler ValueChanged;
+
+		#endregion
+
+		#region public constructor and destructor
+
+		/// <summary>
+		/// Default constructor
+		/// </summary>
+		public Led() : base()
+		{
+			DoCreate();
+		}
+
+		~Led()
+		{
+			this.Dispose();
+		}
+		#endregion
+
+		#region public methods
+
+		protected override void CreateObjects()
+		{
+			m_Value = new ValueBoolean();
+			AddSubClass(Value);
+
+			Value.Changed += new ValueBooleanEventHandler(OnValueChanged);
+		}
+		#endregion
+
+		#region protected methods
+		protected override Size GetDefaultSize()
+		{
+			return new Size(32, 32);
+		}
+		#endregion
+
+		#region public properties
+
+		#region Value
+
+		/// <summary>
+		/// The state of the LED; true lights it.
+		/// </summary>
+		[Category("Solvonex"),
+		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
+		Description("")]
+		[Bindable(true)]
+		public ValueBoolean Value
+		{
+			get
+			{
+				return m_Value;
+			}
+			set
+			{
+				// Only the state is copied, so handlers attached to m_Value stay connected.
+				m_Value.AsBoolean = value.AsBoolean;
+			}
+		}
+
+		private bool ShouldSerializeValue()
+		{
+			return Value.ShouldSerialize();
+		}
+
+		private void ResetValue()
+		{
+			Value.ResetToDefault();
+		}
+		#endregion
+
+		#endregion
+
+		#region private methods
+
+		private void OnValueChanged(object sender, ValueBooleanEventArgs e)
+		{
+			if(ValueChanged != null)
+				ValueChanged(this, e);
+		}
+
+		#region DoPaint
+		/// <summary>
+		/// Draws the LED as the largest circle that fits, centred, with a darker rim.
+		/// </summary>
+		protected override void DoPaint(PaintArgs p)
+		{
+			int size = Math.Min(p.Width, p.Height) - 1;
+			if(size <= 0)
+				return;
+
+			Rectangle r = new Rectangle(p.Left + (p.Width - size) / 2, p.Top + (p.Height - size) / 2, size, size);
+			Color color = Value.AsBoolean ? ColorActive : iColors.ToOffColor(ColorActive);
+
+			p.Graphics.SmoothingMode = SmoothingMode.AntiAlias;
+			p.Graphics.FillEllipse(p.Graphics.Brush(color), r);
+			p.Graphics.DrawEllipse(p.Graphics.Pen(iColors.Darken2(color)), r);
+		}
+		#endregion
+
+		#endregion
+	}
+	#endregion
+}
+#endregion
