@@ -7,3 +7,47 @@ namespace Solvonex.Themes
 namespace Solvonex.Configuration
 {
 }
+
+namespace Solvonex.Events
+{
+}
+
+namespace Solvonex.Classes.Themes
+{
+}
+
+namespace Solvonex.Converters
+{
+}
+
+namespace Solvonex.Collections
+{
+}
+
+namespace Solvonex.Misc
+{
+}
+
+namespace Solvonex.Drawing
+{
+}
+
+namespace Solvonex.Components.Design
+{
+}
+
+namespace Solvonex.Connection
+{
+}
+
+namespace Solvonex.Messaging
+{
+}
+
+namespace Solvonex.Methods
+{
+}
+
+namespace Solvonex.Controls
+{
+}

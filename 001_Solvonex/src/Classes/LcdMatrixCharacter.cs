@@ -29,7 +29,7 @@ namespace Solvonex.Classes
 		}
 	}
 
-	[System.Serializable, System.ComponentModel.DefaultProperty("Text"), System.ComponentModel.TypeConverter(typeof(Solvonex.Design.MatrixLedTypeConverter))]
+	[System.Serializable, System.ComponentModel.DefaultProperty("Text"), System.ComponentModel.TypeConverter(typeof(Solvonex.Design.CollectionItemConverter))]
 	public sealed class LcdMatrixCharacter : SubClassBase
 	{
 		char m_Char;

@@ -309,14 +309,14 @@ namespace Solvonex.Classes {
 			}else{
 				if (Pushed) isDraw3D = true;
 			}
-			// Active or pushed buttons use a raised border with content shifted by 1,1 to look
-			// pressed; otherwise the border is recessed. Both cases inset by the 2-pixel border.
+			// Active or pushed buttons use a recessed border with content shifted by 1,1 to look
+			// pressed; otherwise the border is raised. Both cases inset by the 2-pixel border.
 			if (isDraw3D) {
-				border.Draw(p, r, BorderStyleControl.RaisedThin, 2, BackColor);
+				border.Draw(p, r, BorderStyleControl.RecessedThin, 2, BackColor);
 				r.Inflate(-2, -2);
 				r.Offset(1, 1);
 			}else{
-				border.Draw(p, r, BorderStyleControl.RecessedThin, 2, BackColor);
+				border.Draw(p, r, BorderStyleControl.RaisedThin, 2, BackColor);
 				r.Inflate(-2, -2);
 			}
 

@@ -48,7 +48,7 @@ namespace Solvonex.Classes
         {
             base.PropertyReset("Color");
         }
-        [Description("Specifies the body's active color.")]
+        [Description("Specifies the body's color.")]
         public new Color Color
         {
             get
@@ -69,7 +69,7 @@ namespace Solvonex.Classes
         {
             base.PropertyReset("ColorFollowHead");
         }
-        [Description("Specifies the body's inactive color.")]
+        [Description("Specifies whether the body takes the head's current color.")]
         public bool ColorFollowHead
         {
             get

@@ -1,5 +1,6 @@
 using System.Collections.Generic;
 using System.ComponentModel.Design;
+using System.Windows.Forms.Design;
 using Solvonex.Instrumentation.Professional;
 
 namespace Solvonex.Design{

@@ -5,6 +5,7 @@ using System.ComponentModel;
 using System.Drawing.Design;
 using System.Drawing.Drawing2D;
 using System.Windows.Forms;
+using System.Windows.Forms.Design;
 using Solvonex;
 using Solvonex.Design.Plugin.EditorControls;
 using Solvonex.Classes;
@@ -257,7 +258,7 @@ namespace Solvonex.Design
 		protected override void PostFilterProperties(System.Collections.IDictionary properties)
         {
             // filter out what you don't want
-			base.PreFilterProperties(properties);
+			base.PostFilterProperties(properties);
 			properties.Remove("BackgroundImage");
 			properties.Remove("ImeMode");
 			properties.Remove("RightToLeft");

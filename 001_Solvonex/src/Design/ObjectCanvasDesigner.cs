@@ -1,4 +1,5 @@
 using System.Windows.Forms;
+using System.Windows.Forms.Design;
 using System.Collections;
 using System.ComponentModel;
 using System.Drawing.Design;

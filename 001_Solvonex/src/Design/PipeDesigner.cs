@@ -1,5 +1,6 @@
 using System.Collections.Generic;
 using System.ComponentModel.Design;
+using System.Windows.Forms.Design;
 using System.Collections;
 using System.Windows.Forms;
 using System.ComponentModel;

@@ -5,6 +5,8 @@ using Solvonex.Design.Plugin.EditorControls;
 using System.Windows.Forms;
 using Solvonex.Types;
 using Solvonex.Instrumentation.Professional;
+using CheckBox = Solvonex.Design.Plugin.EditorControls.CheckBox;
+using ComboBox = Solvonex.Design.Plugin.EditorControls.ComboBox;
 
 namespace Solvonex.Design
 {

@@ -1,5 +1,6 @@
 using System.Collections;
 using System.Windows.Forms;
+using System.Windows.Forms.Design;
 using Solvonex.Instrumentation.Professional;
 
 namespace Solvonex.Design

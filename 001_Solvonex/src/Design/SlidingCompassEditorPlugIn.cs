@@ -181,7 +181,7 @@ namespace Solvonex.Design
 			// 
 			this.focusLabel3.LoadingBegin();
 			this.focusLabel3.FocusControl = this.UpdateFrameRateTextBox;
-			this.focusLabel3.FocusControlAlignment = AlignmentQuadSide.East;
+			this.focusLabel3.FocusControlAlignment = AlignmentQuadSide.Right;
 			this.focusLabel3.Location = new System.Drawing.Point(176, 162);
 			this.focusLabel3.Name = "focusLabel3";
 			this.focusLabel3.Size = new System.Drawing.Size(60, 15);

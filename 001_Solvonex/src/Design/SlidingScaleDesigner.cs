@@ -1,6 +1,7 @@
 using System.Collections;
 using System.ComponentModel.Design;
 using System.Windows.Forms;
+using System.Windows.Forms.Design;
 using Solvonex.Instrumentation.Professional;
 
 namespace Solvonex.Design

@@ -1,6 +1,7 @@
 using System.Collections;
 using System.Drawing;
 using System.ComponentModel.Design;
+using System.Windows.Forms.Design;
 
 using Solvonex.Classes;
 using Solvonex.Instrumentation.Professional;

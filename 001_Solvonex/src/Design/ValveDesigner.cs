@@ -28,6 +28,7 @@ namespace Solvonex.Design
             events.Remove("ImeModeChanged");
             events.Remove("RightToLeftChanged");
             events.Remove("TextChanged");
+            events.Remove("FontChanged");
             events.Remove("ForeColorChanged");
         }
 

@@ -15,7 +15,7 @@ namespace Solvonex.Instrumentation.Professional
 
 	[Designer(typeof(Solvonex.Design.ImageDisplayDesigner))]
 	[ToolboxBitmap(typeof(ToolboxBitmaps.Access), "ImageDisplay.bmp")]
-	[DefaultEvent("ImageIndexChanged"), DefaultProperty("Name"), Description("ImageDisplay"), LicenseProvider(typeof(Solvonex.SolvonexLicenseProviderPro))]
+	[DefaultEvent("ImageIndexChanged"), DefaultProperty("Name"), Description("ImageDisplay"), LicenseProvider(typeof(SolvonexLicenseProviderPro))]
 	[DesignerCategory("code")]
 	public class ImageDisplay : ControlBase
 	{

@@ -77,7 +77,7 @@ namespace Solvonex.Instrumentation.Professional
 			MatrixSettings.RowHeight = 25;
 			MatrixSettings.ColSpacing= 3;
 			MatrixSettings.RowSpacing= 3;
-			RegenerateArray();
+			RegenerateArray(MatrixSettings.ColCount);
 		}
 		public override void LoadingBegin()
 		{
@@ -115,8 +115,8 @@ namespace Solvonex.Instrumentation.Professional
 		{
 			// The array is regenerated before the auto size runs, so the buttons already match the
 			// new counts.
-			if(sender == MatrixSettings && propertyName == "RowCount") RegenerateArray();
-			if(sender == MatrixSettings && propertyName == "ColCount") RegenerateArray();
+			if(sender == MatrixSettings && propertyName == "RowCount") RegenerateArray(MatrixSettings.ColCount);
+			if(sender == MatrixSettings && propertyName == "ColCount") RegenerateArray(MatrixSettings.PreviousColCount);
 
 			if(sender == MatrixSettings && propertyName == "RowCount")     DoAutoSize();
 			if(sender == MatrixSettings && propertyName == "RowSpacing")   DoAutoSize();
@@ -191,7 +191,8 @@ namespace Solvonex.Instrumentation.Professional
 		#endregion
 
         /// Method to resize and repopulate the button matrix. Existing buttons that still fit keep their row and column.
-		protected void RegenerateArray()
+        /// previousCol is the column count the existing buttons are laid out with.
+		protected void RegenerateArray(int previousCol)
 		{
 			// Old buttons are copied before clearing, because Clear raises the remove handler for
 			// each one and detaches its events.
@@ -203,7 +204,6 @@ namespace Solvonex.Instrumentation.Professional
 			}
 			MatrixButton tempButton;
 			int tRow, tCol;
-			int previousCol = MatrixSettings.PreviousColCount;
 			// A previous count of zero means there has been no earlier layout, so old indices are
 			// read with the current column count.
 			if(previousCol == 0) previousCol = MatrixSettings.ColCount;

@@ -12,7 +12,7 @@ namespace Solvonex.Instrumentation.Professional
 	/// <summary>
 	///   The Solvonex Instrumentation Suite control to display a motor.
 	/// </summary>
-	[LicenseProvider(typeof(Solvonex.Classes.SolvonexLicenseProviderPro))]
+	[LicenseProvider(typeof(SolvonexLicenseProviderPro))]
 	// CLASS - ATTRIBUTES
 	[
 	DefaultEvent("Click"),

@@ -229,8 +229,7 @@ namespace Solvonex.Instrumentation.Professional
                 {
                     m_GrabHandleDisabledColor = value;
 
-                    // The notice name here carries a trailing "v", unlike the property name.
-                    DoPropertyChange(this, "GrabHandleDisabledColorv");
+                    DoPropertyChange(this, "GrabHandleDisabledColor");
                 }
             }
         }

@@ -7,7 +7,7 @@ using Solvonex.Classes;
 using Solvonex.Interfaces;
 using Solvonex.Types;
 using Solvonex.Design;
-using ToolboxBitmaps;
+using Solvonex.Instrumentation.Professional.ToolboxBitmaps;
 namespace Solvonex.Instrumentation.Professional
 {
 	[DefaultEvent("Click")]
@@ -159,13 +159,14 @@ namespace Solvonex.Instrumentation.Professional
 
 		protected override void DoPaint(PaintArgs p)
 		{
-			// The title is drawn first, then the bevel fills the area below it: moving Top to the
-			// title height keeps the bevel from covering the title.
+			// The title is drawn first, then the bevel fills the area below it: moving Top below the
+			// title keeps the bevel from covering the title.
 			iRectangle r = new iRectangle(p.DrawRectangle);
 
 			((IPanelTitle)Title).Draw(p, Bevel.MarginEdge);
 
-			r.Top = ((IPanelTitle)Title).GetHeight(p);
+			r.Top = p.Top + ((IPanelTitle)Title).GetHeight(p);
+			r.Height = p.Bottom - r.Top;
 
 			((IBevel)Bevel).Draw (p, r.Rectangle, BackColor, System.Windows.Forms.Orientation.Horizontal);
 		}

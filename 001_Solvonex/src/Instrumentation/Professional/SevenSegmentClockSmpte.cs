@@ -6,7 +6,7 @@ using System.ComponentModel;
 using System.Drawing;
 using Solvonex.Delegates;
 using Solvonex.Design;
-using Solvonex.Config;
+using Solvonex.Configuration;
 
 namespace Solvonex.Instrumentation.Professional
 {

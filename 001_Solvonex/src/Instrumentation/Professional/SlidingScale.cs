@@ -404,9 +404,9 @@ namespace Solvonex.Instrumentation.Professional {
             I_Display.SetBoundsEnds(p.Top, p.Bottom);
 
             //set direction
-            if (ScaleDisplay.Direction == SideDirection.Left) {
-                // The scale hangs from the inner rectangle's edge on its own side, leaving the
-                // reserved pointer space outside it.
+            if (ScaleDisplay.Direction == SideDirection.Right) {
+                // The scale grows from the inner rectangle's edge opposite its direction, so it
+                // stays inside the strip and the reserved pointer space stays outside it.
                 I_Display.EdgeRef = rr.Left;
             } else {
                 I_Display.EdgeRef = rr.Right;

@@ -17,14 +17,14 @@ using System.ComponentModel.Design.Serialization;
 
 namespace Solvonex.Instrumentation.Professional
 {
-    [ToolboxBitmap(typeof(Solvonex.ToolboxBitmaps.Access), "SwitchLever.bmp")]
+    [ToolboxBitmap(typeof(Solvonex.Instrumentation.Professional.ToolboxBitmaps.Access), "SwitchLever.bmp")]
     [Description("Solvonex Switch Toggle")]
-    [LicenseProvider(typeof(Solvonex.SolvonexLicenseProviderPro))]
+    [LicenseProvider(typeof(SolvonexLicenseProviderPro))]
     [DefaultEvent("ValueChanged")]
     [DefaultProperty("Name")]
     [DesignerCategory("code")]
     [Designer(typeof(Solvonex.Design.SwitchLeverDesigner))]
-    public class SwitchLever : Solvonex.Classes.ControlBase
+    public partial class SwitchLever : Solvonex.Classes.ControlBase
     {
         #region Plugin
 

@@ -25,7 +25,7 @@ namespace Solvonex.Instrumentation.Professional
 	[DefaultEvent("ValueChanged")]
 	[ToolboxBitmap(typeof(ToolboxBitmaps.Access), "SwitchRocker.bmp")]
 	[DefaultProperty("Name")]
-	public class SwitchRocker : ControlBase
+	public partial class SwitchRocker : ControlBase
 	{
 		#region Variables
 		private IndicatorSwitchRocker m_Indicator;

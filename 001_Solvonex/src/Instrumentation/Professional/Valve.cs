@@ -183,7 +183,7 @@ namespace Solvonex.Instrumentation.Professional
         [
         DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
         Category("Solvonex"),
-        Description("Contains the properties for the valve's head.")
+        Description("Indicates whether the valve is open.")
         ]
         public ValueBoolean Value
         {

@@ -1,0 +1,422 @@
+using System;
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.Drawing;
+using System.Linq;
+using System.Reflection;
+using System.Threading;
+using System.Windows.Forms;
+using Solvonex.Classes;
+using Solvonex.Design;
+using Solvonex.Example;
+using Solvonex.Instrumentation.Professional;
+using Solvonex.Interfaces;
+using Solvonex.Types;
+using Xunit;
+
+namespace Solvonex.Tests
+{
+	/// <summary>
+	/// The switch family and the valve: drawing in their states, mouse, keys and wheel changing
+	/// Value with ValueChanged, stepping while held, and their editor windows.
+	/// </summary>
+	public class SwitchTests
+	{
+		#region Helpers
+		/// <summary>Paints the control once, which lays out the hit areas its mouse code tests.</summary>
+		private static Bitmap Paint(Control control)
+		{
+			Bitmap bitmap = new Bitmap(control.Width, control.Height);
+			control.DrawToBitmap(bitmap, new Rectangle(0, 0, control.Width, control.Height));
+			return bitmap;
+		}
+
+		private static void Raise(Control control, string name, EventArgs e)
+		{
+			typeof(Control).GetMethod(name, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(control, new object[] { e });
+		}
+
+		private static void Press(Control control, int x, int y)
+		{
+			Raise(control, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, x, y, 0));
+		}
+
+		private static void Release(Control control, int x, int y)
+		{
+			Raise(control, "OnMouseUp", new MouseEventArgs(MouseButtons.Left, 1, x, y, 0));
+		}
+
+		private static void Click(Control control, int x, int y)
+		{
+			Paint(control);
+			Press(control, x, y);
+			Release(control, x, y);
+		}
+
+		private static void Wheel(Control control, int delta)
+		{
+			Raise(control, "OnMouseWheel", new MouseEventArgs(MouseButtons.None, 0, control.Width / 2, control.Height / 2, delta));
+		}
+
+		private static void Key(Control control, Keys key)
+		{
+			Raise(control, "OnKeyDown", new KeyEventArgs(key));
+			Raise(control, "OnKeyUp", new KeyEventArgs(key));
+		}
+
+		/// <summary>Runs the message loop (and so the timers) until done or the time is up.</summary>
+		private static void Pump(int milliseconds, Func<bool> done)
+		{
+			Stopwatch watch = Stopwatch.StartNew();
+			while (watch.ElapsedMilliseconds < milliseconds && !done())
+			{
+				Application.DoEvents();
+				Thread.Sleep(5);
+			}
+		}
+
+		/// <summary>The number of different colours in part of the bitmap.</summary>
+		private static int ColorCount(Bitmap bitmap, Rectangle part)
+		{
+			HashSet<int> colors = new HashSet<int>();
+			for (int y = part.Top; y < part.Bottom; y++)
+				for (int x = part.Left; x < part.Right; x++)
+					colors.Add(bitmap.GetPixel(x, y).ToArgb());
+			return colors.Count;
+		}
+
+		private static bool HasColor(Bitmap bitmap, Color color)
+		{
+			for (int y = 0; y < bitmap.Height; y++)
+				for (int x = 0; x < bitmap.Width; x++)
+					if (bitmap.GetPixel(x, y).ToArgb() == color.ToArgb()) return true;
+			return false;
+		}
+		#endregion
+
+		#region SwitchLever
+		[Fact]
+		public void SwitchLever_ClickTogglesAndRaisesValueChanged()
+		{
+			SwitchLever lever = BehindCheck.Create<SwitchLever>();
+			List<object> senders = new List<object>();
+			List<bool> values = new List<bool>();
+			lever.ValueChanged += delegate(object sender, ValueBooleanEventArgs e) { senders.Add(sender); values.Add(e.Value); };
+
+			Click(lever, 14, 42);
+			Assert.True(lever.Value.AsBoolean);
+			Click(lever, 14, 10);
+			Assert.False(lever.Value.AsBoolean);
+			Assert.Equal(new object[] { lever, lever }, senders);
+			Assert.Equal(new[] { true, false }, values);
+		}
+
+		[Fact]
+		public void SwitchLever_SpaceTogglesAndWheelSets()
+		{
+			SwitchLever lever = BehindCheck.Create<SwitchLever>();
+			Key(lever, Keys.Space);
+			Assert.True(lever.Value.AsBoolean);
+			Key(lever, Keys.Space);
+			Assert.False(lever.Value.AsBoolean);
+			Wheel(lever, 120);
+			Assert.True(lever.Value.AsBoolean);
+			Wheel(lever, -120);
+			Assert.False(lever.Value.AsBoolean);
+		}
+
+		[Fact]
+		public void SwitchLever_LeverPointsUpWhenOnAndDestinationIsTheOtherHalf()
+		{
+			SwitchLever lever = BehindCheck.Create<SwitchLever>();
+			lever.UIControl.MouseControlStyle = MouseControlStyleSwitchLever.ClickDestination;
+			Bitmap off = Paint(lever);
+
+			// Off, the lever points down: a click on it does nothing, one on the upper half turns on.
+			Click(lever, 14, 42);
+			Assert.False(lever.Value.AsBoolean);
+			Click(lever, 14, 10);
+			Assert.True(lever.Value.AsBoolean);
+			Bitmap on = Paint(lever);
+			Rectangle top = new Rectangle(0, 0, lever.Width, 10);
+			Assert.Equal(1, ColorCount(off, top));
+			Assert.True(ColorCount(on, top) > 1);
+
+			// Dragging takes the lever from its own half into the other one.
+			lever.UIControl.MouseControlStyle = MouseControlStyleSwitchLever.DragToDestination;
+			Paint(lever);
+			Press(lever, 14, 10);
+			Raise(lever, "OnMouseMove", new MouseEventArgs(MouseButtons.Left, 0, 14, 42, 0));
+			Release(lever, 14, 42);
+			Assert.False(lever.Value.AsBoolean);
+		}
+		#endregion
+
+		#region SwitchRocker
+		[Fact]
+		public void SwitchRocker_ClickWheelAndSpaceChangeValue()
+		{
+			SwitchRocker rocker = BehindCheck.Create<SwitchRocker>();
+			int changes = 0;
+			rocker.ValueChanged += delegate(object sender, ValueBooleanEventArgs e) { Assert.Same(rocker, sender); changes++; };
+
+			Click(rocker, 14, 40);
+			Assert.True(rocker.Value.AsBoolean);
+			Key(rocker, Keys.Space);
+			Assert.False(rocker.Value.AsBoolean);
+			Wheel(rocker, 120);
+			Assert.True(rocker.Value.AsBoolean);
+			Assert.Equal(3, changes);
+		}
+
+		[Fact]
+		public void SwitchRocker_IndicatorShowsTheStateColour()
+		{
+			SwitchRocker rocker = BehindCheck.Create<SwitchRocker>();
+			rocker.Indicator.ColorInactiveAuto = false;
+			rocker.Indicator.ColorInactive = Color.Red;
+			Bitmap off = Paint(rocker);
+			Assert.True(HasColor(off, Color.Red));
+			Assert.False(HasColor(off, Color.Lime));
+
+			rocker.Value.AsBoolean = true;
+			Bitmap on = Paint(rocker);
+			Assert.True(HasColor(on, Color.Lime));
+			Assert.False(HasColor(on, Color.Red));
+		}
+
+		[Fact]
+		public void SwitchRocker_ClickDestinationTakesOnlyTheRaisedHalf()
+		{
+			SwitchRocker rocker = BehindCheck.Create<SwitchRocker>();
+			rocker.UIControl.MouseControlStyle = MouseControlStyleSwitchRocker.ClickDestination;
+			rocker.Value.AsBoolean = true;
+
+			Click(rocker, 14, 12);
+			Assert.True(rocker.Value.AsBoolean);
+			Click(rocker, 14, 40);
+			Assert.False(rocker.Value.AsBoolean);
+			Click(rocker, 14, 40);
+			Assert.False(rocker.Value.AsBoolean);
+		}
+		#endregion
+
+		#region SwitchQuad
+		[Fact]
+		public void SwitchQuad_HeldArrowStepsItsValueUntilReleased()
+		{
+			SwitchQuad quad = BehindCheck.Create<SwitchQuad>();
+			quad.StepperY.RepeaterInitialDelay = 100;
+			quad.StepperY.RepeaterInterval = 20;
+			List<double> values = new List<double>();
+			quad.ValueYChanged += delegate(object sender, ValueDoubleEventArgs e) { Assert.Same(quad, sender); values.Add(e.Value); };
+
+			Paint(quad);
+			Press(quad, quad.Width / 2, quad.Height / 6);
+			Assert.Equal(1, quad.ValueY.AsDouble);
+			Pump(3000, () => quad.ValueY.AsDouble >= 4);
+			Release(quad, quad.Width / 2, quad.Height / 6);
+			double held = quad.ValueY.AsDouble;
+			Assert.True(held >= 4);
+			Pump(200, () => false);
+			Assert.Equal(held, quad.ValueY.AsDouble);
+			Assert.Equal(0, quad.ValueX.AsDouble);
+			Assert.Equal(Enumerable.Range(1, (int)held).Select(i => (double)i), values);
+		}
+
+		[Fact]
+		public void SwitchQuad_EachArrowKeyAndWheelStepsItsAxis()
+		{
+			SwitchQuad quad = BehindCheck.Create<SwitchQuad>();
+			int w = quad.Width;
+			Click(quad, w * 5 / 6, w / 2);
+			Click(quad, w * 5 / 6, w / 2);
+			Click(quad, w / 6, w / 2);
+			Assert.Equal(1, quad.ValueX.AsDouble);
+			Click(quad, w / 2, w * 5 / 6);
+			Assert.Equal(-1, quad.ValueY.AsDouble);
+			Click(quad, w / 2, w / 2);
+			Click(quad, 4, 4);
+			Assert.Equal(1, quad.ValueX.AsDouble);
+			Assert.Equal(-1, quad.ValueY.AsDouble);
+
+			Key(quad, Keys.Up);
+			Key(quad, Keys.Up);
+			Key(quad, Keys.Left);
+			Assert.Equal(1, quad.ValueY.AsDouble);
+			Assert.Equal(0, quad.ValueX.AsDouble);
+
+			quad.UIControl.MouseWheelEnabled = true;
+			Wheel(quad, -120);
+			Assert.Equal(0, quad.ValueY.AsDouble);
+		}
+		#endregion
+
+		#region SwitchRocker3Way
+		[Fact]
+		public void SwitchRocker3Way_HeldHalfStepsValueUntilReleasedAnywhere()
+		{
+			SwitchRocker3Way rocker = BehindCheck.Create<SwitchRocker3Way>();
+			rocker.Stepper.RepeaterInitialDelay = 100;
+			rocker.Stepper.RepeaterInterval = 20;
+			int changes = 0;
+			rocker.ValueChanged += delegate(object sender, ValueDoubleEventArgs e) { Assert.Same(rocker, sender); changes++; };
+
+			Paint(rocker);
+			Press(rocker, 14, 12);
+			Assert.Equal(DirectionState.Increasing, rocker.State);
+			Pump(3000, () => rocker.Value.AsDouble >= 4);
+			// Released over the other half: the stepping still ends.
+			Release(rocker, 14, 40);
+			double held = rocker.Value.AsDouble;
+			Assert.True(held >= 4);
+			Pump(200, () => false);
+			Assert.Equal(held, rocker.Value.AsDouble);
+			Assert.Equal((int)held, changes);
+			Assert.Equal(DirectionState.None, rocker.State);
+
+			Paint(rocker);
+			Press(rocker, 14, 40);
+			Release(rocker, 14, 40);
+			Assert.Equal(held - 1, rocker.Value.AsDouble);
+		}
+
+		[Fact]
+		public void SwitchRocker3Way_WheelNotchAndArrowKeyStepOnce()
+		{
+			SwitchRocker3Way rocker = BehindCheck.Create<SwitchRocker3Way>();
+			Wheel(rocker, 120);
+			Wheel(rocker, 120);
+			Assert.Equal(2, rocker.Value.AsDouble);
+			Wheel(rocker, -120);
+			Assert.Equal(1, rocker.Value.AsDouble);
+			Key(rocker, Keys.Down);
+			Key(rocker, Keys.Down);
+			Assert.Equal(-1, rocker.Value.AsDouble);
+			Key(rocker, Keys.Right);
+			Assert.Equal(0, rocker.Value.AsDouble);
+		}
+		#endregion
+
+		#region Valve
+		[Fact]
+		public void Valve_ClickOpensAndClosesAndHeadShowsIt()
+		{
+			Valve valve = BehindCheck.Create<Valve>();
+			List<bool> values = new List<bool>();
+			valve.ValueChanged += delegate(object sender, ValueBooleanEventArgs e) { Assert.Same(valve, sender); values.Add(e.Value); };
+			Assert.True(HasColor(Paint(valve), Color.Red));
+
+			Click(valve, 28, 40);
+			Assert.True(valve.Value.AsBoolean);
+			Bitmap open = Paint(valve);
+			Assert.True(HasColor(open, Color.Lime));
+			Assert.False(HasColor(open, Color.Red));
+			Click(valve, 28, 40);
+			Assert.False(valve.Value.AsBoolean);
+			Key(valve, Keys.Space);
+			Wheel(valve, -120);
+			Assert.Equal(new[] { true, false, true, false }, values);
+		}
+
+		[Fact]
+		public void Valve_ClickHeadTakesNoClickOnTheBody()
+		{
+			Valve valve = BehindCheck.Create<Valve>();
+			valve.UIControl.MouseControlStyle = MouseControlStyleValve.ClickHead;
+			Click(valve, 28, 40);
+			Assert.False(valve.Value.AsBoolean);
+			Click(valve, 28, 6);
+			Assert.True(valve.Value.AsBoolean);
+		}
+
+		[Fact]
+		public void ValveBody_FollowsTheHeadColour()
+		{
+			Valve valve = BehindCheck.Create<Valve>();
+			valve.Body.ColorFollowHead = true;
+			valve.Value.AsBoolean = true;
+			Bitmap bitmap = Paint(valve);
+			Assert.Equal(Color.Lime.ToArgb(), bitmap.GetPixel(8, 38).ToArgb());
+		}
+		#endregion
+
+		#region Stepper
+		[Fact]
+		public void Stepper_StepsOnceByStepSizeEitherSpellingAndReversed()
+		{
+			Stepper stepper = new Stepper();
+			IStepper steps = stepper;
+			stepper.RepeaterEnabled = false;
+			stepper.StepSize = 2.5;
+
+			steps.StartStep(DirectionState.Increment);
+			steps.StopStep(DirectionState.Increment);
+			steps.StartStep(DirectionState.Increasing);
+			steps.StopStep(DirectionState.Increasing);
+			Assert.Equal(5, stepper.Value.AsDouble);
+			steps.StartStep(DirectionState.Null);
+			Assert.Equal(5, stepper.Value.AsDouble);
+
+			stepper.Reversed = true;
+			steps.StartStep(DirectionState.Increasing);
+			steps.StopStep(DirectionState.None);
+			Assert.Equal(2.5, stepper.Value.AsDouble);
+			steps.StartStep(DirectionState.Decrement);
+			Assert.Equal(5, stepper.Value.AsDouble);
+			stepper.Dispose();
+		}
+		#endregion
+
+		#region Editors
+		public static IEnumerable<object[]> EditorPages()
+		{
+			yield return new object[] { typeof(SwitchLever), "Switch Lever", new[] { "Value", "Switch", "UI Control", "Border" } };
+			yield return new object[] { typeof(SwitchRocker), "Switch Rocker", new[] { "Value", "Switch", "Bevel", "Indicator", "UI Control", "Outline", "Border" } };
+			yield return new object[] { typeof(SwitchRocker3Way), "Switch Rocker 3-Way", new[] { "Value", "Switch", "Stepper", "UI Control", "Outline", "Border" } };
+			yield return new object[] { typeof(SwitchQuad), "Switch Quad", new[] { "Switch", "Value X", "Value Y", "Stepper X", "Stepper Y", "UI Control", "Border" } };
+			yield return new object[] { typeof(Valve), "Valve", new[] { "Value", "Body", "Head", "UI Control", "Border" } };
+		}
+
+		private static IEnumerable<TreeNode> Below(TreeNode node)
+		{
+			foreach (TreeNode child in node.Nodes)
+			{
+				yield return child;
+				foreach (TreeNode grandChild in Below(child)) yield return grandChild;
+			}
+		}
+
+		private static IEnumerable<Control> Bound(Control parent)
+		{
+			foreach (Control child in parent.Controls)
+			{
+				PropertyInfo name = child.GetType().GetProperty("PropertyName");
+				if (name != null && !string.IsNullOrEmpty((string)name.GetValue(child, null))) yield return child;
+				foreach (Control grandChild in Bound(child)) yield return grandChild;
+			}
+		}
+
+		[Theory]
+		[MemberData(nameof(EditorPages))]
+		public void EditorWindow_OpensWithAllPagesBound(Type type, string title, string[] pages)
+		{
+			ControlBase control = (ControlBase)typeof(BehindCheck).GetMethod("Create").MakeGenericMethod(type).Invoke(null, null);
+			using (EditorWindow window = new EditorWindow(control))
+			{
+				window.Show();
+				TreeNode root = window.Controls.OfType<TreeView>().Single().Nodes.Cast<TreeNode>().Single();
+				Assert.Equal(title, root.Text);
+				Assert.Equal(pages, Below(root).Select(n => n.Text).ToArray());
+				foreach (TreeNode node in new[] { root }.Concat(Below(root)))
+				{
+					PlugInStandard page = (PlugInStandard)node.Tag;
+					Assert.NotNull(page.Value);
+					foreach (Control editor in Bound(page))
+						Assert.True(editor.Enabled, node.Text + ": " + editor.Name);
+				}
+			}
+		}
+		#endregion
+	}
+}
