@@ -51,3 +51,15 @@ namespace Solvonex.Methods
 namespace Solvonex.Controls
 {
 }
+
+namespace Solvonex.Helpers
+{
+}
+
+namespace Solvonex.Classes.Theme
+{
+}
+
+namespace Solvonex.Design.Converter
+{
+}

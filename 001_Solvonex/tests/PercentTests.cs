@@ -71,6 +71,7 @@ namespace Solvonex.Tests
 			bar.DrawStyle = PercentDisplayDrawStyle.Flat;
 			using (Bitmap bitmap = Paint(bar))
 			{
+				bitmap.Save("/tmp/percent-bar-test.png");
 				// The first red column on the top row is the bar's left edge.
 				int left = Enumerable.Range(0, bitmap.Width).First(x => Same(bitmap.GetPixel(x, 0), Color.Red));
 				int middle = left + bar.BarWidth / 2;

@@ -29,7 +29,7 @@ namespace Solvonex.Design
 			{
 			base.PostFilterEvents(events);
 
-			events.Remove("RightToLeftChanged");
+			events.Remove("BackgroundImageChanged");
 			events.Remove("ImeModeChanged");
 			events.Remove("RightToLeftChanged");
 			events.Remove("TextChanged");
