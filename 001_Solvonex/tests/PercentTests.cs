@@ -68,10 +68,10 @@ namespace Solvonex.Tests
 		{
 			PercentBar bar = BehindCheck.Create<PercentBar>();
 			bar.Border.Style = BorderStyleControl.None;
+			bar.Border.Margin = 0;
 			bar.DrawStyle = PercentDisplayDrawStyle.Flat;
 			using (Bitmap bitmap = Paint(bar))
 			{
-				bitmap.Save("/tmp/percent-bar-test.png");
 				// The first red column on the top row is the bar's left edge.
 				int left = Enumerable.Range(0, bitmap.Width).First(x => Same(bitmap.GetPixel(x, 0), Color.Red));
 				int middle = left + bar.BarWidth / 2;
@@ -106,6 +106,7 @@ namespace Solvonex.Tests
 		{
 			PercentPie pie = BehindCheck.Create<PercentPie>();
 			pie.Border.Style = BorderStyleControl.None;
+			pie.Border.Margin = 0;
 			pie.DrawStyle = PercentDisplayDrawStyle.Flat;
 			pie.Items[0].Value = 20;
 			pie.Items[1].Value = 60;

@@ -255,7 +255,7 @@ namespace Solvonex.Instrumentation.Standard
                 // The center is set on each pass because Generate works from the current center
                 // and radius.
                 this.I_Display.CenterPoint = new Point(innerWidth / 2, innerHeight / 2);
-                this.I_Display.Radius = max;
+                this.I_Display.Radius = x;
 
                 this.I_Display.Generate(p);
 

@@ -68,9 +68,9 @@ namespace Solvonex.Design
 			// 
 			this.label1.LoadingBegin();
 			this.label1.FocusControl = this.XTextBox;
-			this.label1.Location = new System.Drawing.Point(118, 18);
+			this.label1.Location = new System.Drawing.Point(117, 18);
 			this.label1.Name = "label1";
-			this.label1.Size = new System.Drawing.Size(10, 15);
+			this.label1.Size = new System.Drawing.Size(11, 15);
 			this.label1.Text = "X";
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
@@ -89,9 +89,9 @@ namespace Solvonex.Design
 			// 
 			this.label2.LoadingBegin();
 			this.label2.FocusControl = this.YTextBox;
-			this.label2.Location = new System.Drawing.Point(118, 50);
+			this.label2.Location = new System.Drawing.Point(117, 50);
 			this.label2.Name = "label2";
-			this.label2.Size = new System.Drawing.Size(10, 15);
+			this.label2.Size = new System.Drawing.Size(11, 15);
 			this.label2.Text = "Y";
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();
@@ -110,9 +110,9 @@ namespace Solvonex.Design
 			// 
 			this.label3.LoadingBegin();
 			this.label3.FocusControl = this.ImageIndexNumericUpDown;
-			this.label3.Location = new System.Drawing.Point(58, 82);
+			this.label3.Location = new System.Drawing.Point(47, 82);
 			this.label3.Name = "label3";
-			this.label3.Size = new System.Drawing.Size(70, 15);
+			this.label3.Size = new System.Drawing.Size(81, 15);
 			this.label3.Text = "Image Index";
 			this.label3.UpdateFrameRate = 50;
 			this.label3.LoadingEnd();
@@ -136,7 +136,7 @@ namespace Solvonex.Design
 			this.LargeImageCheckBox.Location = new System.Drawing.Point(128, 112);
 			this.LargeImageCheckBox.Name = "LargeImageCheckBox";
 			this.LargeImageCheckBox.PropertyName = "LargeImage";
-			this.LargeImageCheckBox.Size = new System.Drawing.Size(90, 24);
+			this.LargeImageCheckBox.Size = new System.Drawing.Size(105, 24);
 			this.LargeImageCheckBox.TabIndex = 3;
 			this.LargeImageCheckBox.Text = "Large Image";
 			// 
@@ -145,7 +145,7 @@ namespace Solvonex.Design
 			this.MovableCheckBox.Location = new System.Drawing.Point(128, 144);
 			this.MovableCheckBox.Name = "MovableCheckBox";
 			this.MovableCheckBox.PropertyName = "Movable";
-			this.MovableCheckBox.Size = new System.Drawing.Size(66, 24);
+			this.MovableCheckBox.Size = new System.Drawing.Size(77, 24);
 			this.MovableCheckBox.TabIndex = 4;
 			this.MovableCheckBox.Text = "Movable";
 			// 
@@ -154,7 +154,7 @@ namespace Solvonex.Design
 			this.VisibleCheckBox.Location = new System.Drawing.Point(128, 176);
 			this.VisibleCheckBox.Name = "VisibleCheckBox";
 			this.VisibleCheckBox.PropertyName = "Visible";
-			this.VisibleCheckBox.Size = new System.Drawing.Size(66, 24);
+			this.VisibleCheckBox.Size = new System.Drawing.Size(77, 24);
 			this.VisibleCheckBox.TabIndex = 5;
 			this.VisibleCheckBox.Text = "Visible";
 			// 
@@ -163,7 +163,7 @@ namespace Solvonex.Design
 			this.EnabledCheckBox.Location = new System.Drawing.Point(128, 208);
 			this.EnabledCheckBox.Name = "EnabledCheckBox";
 			this.EnabledCheckBox.PropertyName = "Enabled";
-			this.EnabledCheckBox.Size = new System.Drawing.Size(66, 24);
+			this.EnabledCheckBox.Size = new System.Drawing.Size(77, 24);
 			this.EnabledCheckBox.TabIndex = 6;
 			this.EnabledCheckBox.Text = "Enabled";
 			// 

@@ -59,9 +59,9 @@ namespace Solvonex.Design
 			// 
 			this.label1.LoadingBegin();
 			this.label1.FocusControl = this.TitleTextBox;
-			this.label1.Location = new System.Drawing.Point(94, 18);
+			this.label1.Location = new System.Drawing.Point(89, 18);
 			this.label1.Name = "label1";
-			this.label1.Size = new System.Drawing.Size(34, 15);
+			this.label1.Size = new System.Drawing.Size(39, 15);
 			this.label1.Text = "Title";
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
@@ -80,9 +80,9 @@ namespace Solvonex.Design
 			// 
 			this.label2.LoadingBegin();
 			this.label2.FocusControl = this.ValueTextBox;
-			this.label2.Location = new System.Drawing.Point(94, 50);
+			this.label2.Location = new System.Drawing.Point(89, 50);
 			this.label2.Name = "label2";
-			this.label2.Size = new System.Drawing.Size(34, 15);
+			this.label2.Size = new System.Drawing.Size(39, 15);
 			this.label2.Text = "Value";
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();
@@ -101,9 +101,9 @@ namespace Solvonex.Design
 			// 
 			this.label3.LoadingBegin();
 			this.label3.FocusControl = this.ColorPicker;
-			this.label3.Location = new System.Drawing.Point(94, 82);
+			this.label3.Location = new System.Drawing.Point(89, 82);
 			this.label3.Name = "label3";
-			this.label3.Size = new System.Drawing.Size(34, 15);
+			this.label3.Size = new System.Drawing.Size(39, 15);
 			this.label3.Text = "Color";
 			this.label3.UpdateFrameRate = 50;
 			this.label3.LoadingEnd();

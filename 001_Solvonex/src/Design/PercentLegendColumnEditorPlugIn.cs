@@ -60,7 +60,7 @@ namespace Solvonex.Design
 			this.VisibleCheckBox.Location = new System.Drawing.Point(128, 16);
 			this.VisibleCheckBox.Name = "VisibleCheckBox";
 			this.VisibleCheckBox.PropertyName = "Visible";
-			this.VisibleCheckBox.Size = new System.Drawing.Size(66, 24);
+			this.VisibleCheckBox.Size = new System.Drawing.Size(77, 24);
 			this.VisibleCheckBox.TabIndex = 0;
 			this.VisibleCheckBox.Text = "Visible";
 			// 
@@ -68,9 +68,9 @@ namespace Solvonex.Design
 			// 
 			this.label1.LoadingBegin();
 			this.label1.FocusControl = this.MarginNumericUpDown;
-			this.label1.Location = new System.Drawing.Point(88, 50);
+			this.label1.Location = new System.Drawing.Point(82, 50);
 			this.label1.Name = "label1";
-			this.label1.Size = new System.Drawing.Size(40, 15);
+			this.label1.Size = new System.Drawing.Size(46, 15);
 			this.label1.Text = "Margin";
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
@@ -93,9 +93,9 @@ namespace Solvonex.Design
 			// 
 			this.label2.LoadingBegin();
 			this.label2.FocusControl = this.WidthMinNumericUpDown;
-			this.label2.Location = new System.Drawing.Point(70, 82);
+			this.label2.Location = new System.Drawing.Point(61, 82);
 			this.label2.Name = "label2";
-			this.label2.Size = new System.Drawing.Size(58, 15);
+			this.label2.Size = new System.Drawing.Size(67, 15);
 			this.label2.Text = "Width Min";
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();

@@ -71,7 +71,7 @@ namespace Solvonex.Design
 			this.VisibleCheckBox.Location = new System.Drawing.Point(128, 16);
 			this.VisibleCheckBox.Name = "VisibleCheckBox";
 			this.VisibleCheckBox.PropertyName = "Visible";
-			this.VisibleCheckBox.Size = new System.Drawing.Size(66, 24);
+			this.VisibleCheckBox.Size = new System.Drawing.Size(77, 24);
 			this.VisibleCheckBox.TabIndex = 0;
 			this.VisibleCheckBox.Text = "Visible";
 			// 
@@ -79,9 +79,9 @@ namespace Solvonex.Design
 			// 
 			this.label1.LoadingBegin();
 			this.label1.FocusControl = this.MarginNumericUpDown;
-			this.label1.Location = new System.Drawing.Point(88, 50);
+			this.label1.Location = new System.Drawing.Point(82, 50);
 			this.label1.Name = "label1";
-			this.label1.Size = new System.Drawing.Size(40, 15);
+			this.label1.Size = new System.Drawing.Size(46, 15);
 			this.label1.Text = "Margin";
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
@@ -104,9 +104,9 @@ namespace Solvonex.Design
 			// 
 			this.label2.LoadingBegin();
 			this.label2.FocusControl = this.TitleMarginTextBox;
-			this.label2.Location = new System.Drawing.Point(52, 82);
+			this.label2.Location = new System.Drawing.Point(40, 82);
 			this.label2.Name = "label2";
-			this.label2.Size = new System.Drawing.Size(76, 15);
+			this.label2.Size = new System.Drawing.Size(88, 15);
 			this.label2.Text = "Title Margin";
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();
@@ -125,9 +125,9 @@ namespace Solvonex.Design
 			// 
 			this.label3.LoadingBegin();
 			this.label3.FocusControl = this.RowSpacingTextBox;
-			this.label3.Location = new System.Drawing.Point(58, 114);
+			this.label3.Location = new System.Drawing.Point(47, 114);
 			this.label3.Name = "label3";
-			this.label3.Size = new System.Drawing.Size(70, 15);
+			this.label3.Size = new System.Drawing.Size(81, 15);
 			this.label3.Text = "Row Spacing";
 			this.label3.UpdateFrameRate = 50;
 			this.label3.LoadingEnd();
@@ -146,9 +146,9 @@ namespace Solvonex.Design
 			// 
 			this.label4.LoadingBegin();
 			this.label4.FocusControl = this.ForeColorPicker;
-			this.label4.Location = new System.Drawing.Point(64, 146);
+			this.label4.Location = new System.Drawing.Point(54, 146);
 			this.label4.Name = "label4";
-			this.label4.Size = new System.Drawing.Size(64, 15);
+			this.label4.Size = new System.Drawing.Size(74, 15);
 			this.label4.Text = "Fore Color";
 			this.label4.UpdateFrameRate = 50;
 			this.label4.LoadingEnd();
@@ -165,9 +165,9 @@ namespace Solvonex.Design
 			// 
 			this.label5.LoadingBegin();
 			this.label5.FocusControl = this.FontButton;
-			this.label5.Location = new System.Drawing.Point(100, 178);
+			this.label5.Location = new System.Drawing.Point(96, 178);
 			this.label5.Name = "label5";
-			this.label5.Size = new System.Drawing.Size(28, 15);
+			this.label5.Size = new System.Drawing.Size(32, 15);
 			this.label5.Text = "Font";
 			this.label5.UpdateFrameRate = 50;
 			this.label5.LoadingEnd();

@@ -125,6 +125,9 @@ namespace Solvonex.Design
 					m_ButtonPanel.Controls.SetChildIndex(add, m_ButtonPanel.Controls.Count - 2);
 				}
 			}
+			// A collection that keeps its own items (AllowEdit off) is edited item by item only.
+			Solvonex.Classes.CollectionBase collection = Value as Solvonex.Classes.CollectionBase;
+			m_ButtonPanel.Enabled = collection == null || collection.AllowEdit;
 			FillList(0);
 		}
 		#endregion

@@ -63,9 +63,9 @@ namespace Solvonex.Design
 			// 
 			this.label1.LoadingBegin();
 			this.label1.FocusControl = this.OriginXTextBox;
-			this.label1.Location = new System.Drawing.Point(76, 18);
+			this.label1.Location = new System.Drawing.Point(68, 18);
 			this.label1.Name = "label1";
-			this.label1.Size = new System.Drawing.Size(52, 15);
+			this.label1.Size = new System.Drawing.Size(60, 15);
 			this.label1.Text = "Origin X";
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
@@ -84,9 +84,9 @@ namespace Solvonex.Design
 			// 
 			this.label2.LoadingBegin();
 			this.label2.FocusControl = this.OriginYTextBox;
-			this.label2.Location = new System.Drawing.Point(76, 50);
+			this.label2.Location = new System.Drawing.Point(68, 50);
 			this.label2.Name = "label2";
-			this.label2.Size = new System.Drawing.Size(52, 15);
+			this.label2.Size = new System.Drawing.Size(60, 15);
 			this.label2.Text = "Origin Y";
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();
@@ -105,9 +105,9 @@ namespace Solvonex.Design
 			// 
 			this.label3.LoadingBegin();
 			this.label3.FocusControl = this.SpanXTextBox;
-			this.label3.Location = new System.Drawing.Point(88, 82);
+			this.label3.Location = new System.Drawing.Point(82, 82);
 			this.label3.Name = "label3";
-			this.label3.Size = new System.Drawing.Size(40, 15);
+			this.label3.Size = new System.Drawing.Size(46, 15);
 			this.label3.Text = "Span X";
 			this.label3.UpdateFrameRate = 50;
 			this.label3.LoadingEnd();
@@ -126,9 +126,9 @@ namespace Solvonex.Design
 			// 
 			this.label4.LoadingBegin();
 			this.label4.FocusControl = this.SpanYTextBox;
-			this.label4.Location = new System.Drawing.Point(88, 114);
+			this.label4.Location = new System.Drawing.Point(82, 114);
 			this.label4.Name = "label4";
-			this.label4.Size = new System.Drawing.Size(40, 15);
+			this.label4.Size = new System.Drawing.Size(46, 15);
 			this.label4.Text = "Span Y";
 			this.label4.UpdateFrameRate = 50;
 			this.label4.LoadingEnd();

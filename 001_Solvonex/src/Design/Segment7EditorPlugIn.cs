@@ -59,9 +59,9 @@ namespace Solvonex.Design
 			// 
 			this.label1.LoadingBegin();
 			this.label1.FocusControl = this.SizeNumericUpDown;
-			this.label1.Location = new System.Drawing.Point(100, 18);
+			this.label1.Location = new System.Drawing.Point(96, 18);
 			this.label1.Name = "label1";
-			this.label1.Size = new System.Drawing.Size(28, 15);
+			this.label1.Size = new System.Drawing.Size(32, 15);
 			this.label1.Text = "Size";
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
@@ -84,9 +84,9 @@ namespace Solvonex.Design
 			// 
 			this.label2.LoadingBegin();
 			this.label2.FocusControl = this.ColorPicker;
-			this.label2.Location = new System.Drawing.Point(94, 50);
+			this.label2.Location = new System.Drawing.Point(89, 50);
 			this.label2.Name = "label2";
-			this.label2.Size = new System.Drawing.Size(34, 15);
+			this.label2.Size = new System.Drawing.Size(39, 15);
 			this.label2.Text = "Color";
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();
@@ -103,9 +103,9 @@ namespace Solvonex.Design
 			// 
 			this.label3.LoadingBegin();
 			this.label3.FocusControl = this.ColorOffPicker;
-			this.label3.Location = new System.Drawing.Point(70, 82);
+			this.label3.Location = new System.Drawing.Point(61, 82);
 			this.label3.Name = "label3";
-			this.label3.Size = new System.Drawing.Size(58, 15);
+			this.label3.Size = new System.Drawing.Size(67, 15);
 			this.label3.Text = "Color Off";
 			this.label3.UpdateFrameRate = 50;
 			this.label3.LoadingEnd();

@@ -63,9 +63,9 @@ namespace Solvonex.Design
 			// 
 			this.label1.LoadingBegin();
 			this.label1.FocusControl = this.CountNumericUpDown;
-			this.label1.Location = new System.Drawing.Point(94, 18);
+			this.label1.Location = new System.Drawing.Point(89, 18);
 			this.label1.Name = "label1";
-			this.label1.Size = new System.Drawing.Size(34, 15);
+			this.label1.Size = new System.Drawing.Size(39, 15);
 			this.label1.Text = "Count";
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
@@ -88,9 +88,9 @@ namespace Solvonex.Design
 			// 
 			this.label2.LoadingBegin();
 			this.label2.FocusControl = this.WidthNumericUpDown;
-			this.label2.Location = new System.Drawing.Point(94, 50);
+			this.label2.Location = new System.Drawing.Point(89, 50);
 			this.label2.Name = "label2";
-			this.label2.Size = new System.Drawing.Size(34, 15);
+			this.label2.Size = new System.Drawing.Size(39, 15);
 			this.label2.Text = "Width";
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();
@@ -113,9 +113,9 @@ namespace Solvonex.Design
 			// 
 			this.label3.LoadingBegin();
 			this.label3.FocusControl = this.SpacingNumericUpDown;
-			this.label3.Location = new System.Drawing.Point(82, 82);
+			this.label3.Location = new System.Drawing.Point(75, 82);
 			this.label3.Name = "label3";
-			this.label3.Size = new System.Drawing.Size(46, 15);
+			this.label3.Size = new System.Drawing.Size(53, 15);
 			this.label3.Text = "Spacing";
 			this.label3.UpdateFrameRate = 50;
 			this.label3.LoadingEnd();
@@ -138,9 +138,9 @@ namespace Solvonex.Design
 			// 
 			this.label4.LoadingBegin();
 			this.label4.FocusControl = this.ColorPicker;
-			this.label4.Location = new System.Drawing.Point(94, 114);
+			this.label4.Location = new System.Drawing.Point(89, 114);
 			this.label4.Name = "label4";
-			this.label4.Size = new System.Drawing.Size(34, 15);
+			this.label4.Size = new System.Drawing.Size(39, 15);
 			this.label4.Text = "Color";
 			this.label4.UpdateFrameRate = 50;
 			this.label4.LoadingEnd();

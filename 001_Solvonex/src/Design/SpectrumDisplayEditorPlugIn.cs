@@ -64,9 +64,9 @@ namespace Solvonex.Design
 			// 
 			this.label1.LoadingBegin();
 			this.label1.FocusControl = this.BackColorPicker;
-			this.label1.Location = new System.Drawing.Point(64, 18);
+			this.label1.Location = new System.Drawing.Point(54, 18);
 			this.label1.Name = "label1";
-			this.label1.Size = new System.Drawing.Size(64, 15);
+			this.label1.Size = new System.Drawing.Size(74, 15);
 			this.label1.Text = "Back Color";
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
@@ -83,9 +83,9 @@ namespace Solvonex.Design
 			// 
 			this.label2.LoadingBegin();
 			this.label2.FocusControl = this.RotationComboBox;
-			this.label2.Location = new System.Drawing.Point(76, 50);
+			this.label2.Location = new System.Drawing.Point(68, 50);
 			this.label2.Name = "label2";
-			this.label2.Size = new System.Drawing.Size(52, 15);
+			this.label2.Size = new System.Drawing.Size(60, 15);
 			this.label2.Text = "Rotation";
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();
@@ -104,7 +104,7 @@ namespace Solvonex.Design
 			this.AutoSizeCheckBox.Location = new System.Drawing.Point(128, 80);
 			this.AutoSizeCheckBox.Name = "AutoSizeCheckBox";
 			this.AutoSizeCheckBox.PropertyName = "AutoSize";
-			this.AutoSizeCheckBox.Size = new System.Drawing.Size(78, 24);
+			this.AutoSizeCheckBox.Size = new System.Drawing.Size(91, 24);
 			this.AutoSizeCheckBox.TabIndex = 2;
 			this.AutoSizeCheckBox.Text = "Auto Size";
 			// 
@@ -112,9 +112,9 @@ namespace Solvonex.Design
 			// 
 			this.label3.LoadingBegin();
 			this.label3.FocusControl = this.UpdateFrameRateTextBox;
-			this.label3.Location = new System.Drawing.Point(22, 114);
+			this.label3.Location = new System.Drawing.Point(5, 114);
 			this.label3.Name = "label3";
-			this.label3.Size = new System.Drawing.Size(106, 15);
+			this.label3.Size = new System.Drawing.Size(123, 15);
 			this.label3.Text = "Update Frame Rate";
 			this.label3.UpdateFrameRate = 50;
 			this.label3.LoadingEnd();

@@ -64,7 +64,7 @@ namespace Solvonex.Design
 			this.ShowCheckBox.Location = new System.Drawing.Point(128, 16);
 			this.ShowCheckBox.Name = "ShowCheckBox";
 			this.ShowCheckBox.PropertyName = "Show";
-			this.ShowCheckBox.Size = new System.Drawing.Size(48, 24);
+			this.ShowCheckBox.Size = new System.Drawing.Size(56, 24);
 			this.ShowCheckBox.TabIndex = 0;
 			this.ShowCheckBox.Text = "Show";
 			// 
@@ -72,9 +72,9 @@ namespace Solvonex.Design
 			// 
 			this.label1.LoadingBegin();
 			this.label1.FocusControl = this.ColorPicker;
-			this.label1.Location = new System.Drawing.Point(94, 50);
+			this.label1.Location = new System.Drawing.Point(89, 50);
 			this.label1.Name = "label1";
-			this.label1.Size = new System.Drawing.Size(34, 15);
+			this.label1.Size = new System.Drawing.Size(39, 15);
 			this.label1.Text = "Color";
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
@@ -92,7 +92,7 @@ namespace Solvonex.Design
 			this.DecayEnabledCheckBox.Location = new System.Drawing.Point(128, 80);
 			this.DecayEnabledCheckBox.Name = "DecayEnabledCheckBox";
 			this.DecayEnabledCheckBox.PropertyName = "DecayEnabled";
-			this.DecayEnabledCheckBox.Size = new System.Drawing.Size(102, 24);
+			this.DecayEnabledCheckBox.Size = new System.Drawing.Size(119, 24);
 			this.DecayEnabledCheckBox.TabIndex = 2;
 			this.DecayEnabledCheckBox.Text = "Decay Enabled";
 			// 
@@ -100,9 +100,9 @@ namespace Solvonex.Design
 			// 
 			this.label2.LoadingBegin();
 			this.label2.FocusControl = this.DecayInitialDelayNumericUpDown;
-			this.label2.Location = new System.Drawing.Point(46, 114);
+			this.label2.Location = new System.Drawing.Point(33, 114);
 			this.label2.Name = "label2";
-			this.label2.Size = new System.Drawing.Size(82, 15);
+			this.label2.Size = new System.Drawing.Size(95, 15);
 			this.label2.Text = "Initial Delay";
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();
@@ -125,9 +125,9 @@ namespace Solvonex.Design
 			// 
 			this.label3.LoadingBegin();
 			this.label3.FocusControl = this.DecayIntervalNumericUpDown;
-			this.label3.Location = new System.Drawing.Point(76, 146);
+			this.label3.Location = new System.Drawing.Point(68, 146);
 			this.label3.Name = "label3";
-			this.label3.Size = new System.Drawing.Size(52, 15);
+			this.label3.Size = new System.Drawing.Size(60, 15);
 			this.label3.Text = "Interval";
 			this.label3.UpdateFrameRate = 50;
 			this.label3.LoadingEnd();
