@@ -99,6 +99,17 @@ namespace Solvonex.Instrumentation.Standard
 		}
 
 		/// <summary>
+		/// Items added by code after loading (before the control is shown) get the item matching
+		/// Value selected when the control comes into view.
+		/// </summary>
+		protected override void OnVisibleChanged(EventArgs e)
+		{
+			base.OnVisibleChanged(e);
+			if(this.Visible)
+				SelectValue();
+		}
+
+		/// <summary>
 		/// A Value set by code selects its item.
 		/// </summary>
 		protected override void PropertyChangedHook(object sender, string propertyName)

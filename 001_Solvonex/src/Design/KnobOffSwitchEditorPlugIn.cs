@@ -6,16 +6,17 @@ using Solvonex.Design.Plugin.EditorControls;
 namespace Solvonex.Design
 {
 	/// <summary>
-	/// Editor page for a KnobOffSwitch: whether the knob has it and is on, its lamp and the pointer's offset while off.
+	/// Editor page for a KnobOffSwitch: whether the knob has it and is on, its lamp and the
+	/// pointer's offset while off.
 	/// </summary>
 	[ToolboxItem(false), DesignerCategory("Form")]
 	public class KnobOffSwitchEditorPlugIn : PlugInStandard
 	{
 		private Solvonex.Design.Plugin.EditorControls.CheckBox EnabledCheckBox;
 		private Solvonex.Design.Plugin.EditorControls.CheckBox OnCheckBox;
-		private Solvonex.Design.Plugin.EditorControls.ColorPicker ColorOnColorPicker;
+		private Solvonex.Design.Plugin.EditorControls.ColorPicker ColorOnPicker;
 		private Solvonex.Design.Plugin.EditorControls.FocusLabel label1;
-		private Solvonex.Design.Plugin.EditorControls.ColorPicker ColorOffColorPicker;
+		private Solvonex.Design.Plugin.EditorControls.ColorPicker ColorOffPicker;
 		private Solvonex.Design.Plugin.EditorControls.FocusLabel label2;
 		private Solvonex.Design.Plugin.EditorControls.NumericUpDown SizeNumericUpDown;
 		private Solvonex.Design.Plugin.EditorControls.FocusLabel label3;
@@ -55,9 +56,9 @@ namespace Solvonex.Design
 		{
 			this.EnabledCheckBox = new Solvonex.Design.Plugin.EditorControls.CheckBox();
 			this.OnCheckBox = new Solvonex.Design.Plugin.EditorControls.CheckBox();
-			this.ColorOnColorPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
+			this.ColorOnPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
 			this.label1 = new Solvonex.Design.Plugin.EditorControls.FocusLabel();
-			this.ColorOffColorPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
+			this.ColorOffPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
 			this.label2 = new Solvonex.Design.Plugin.EditorControls.FocusLabel();
 			this.SizeNumericUpDown = new Solvonex.Design.Plugin.EditorControls.NumericUpDown();
 			this.label3 = new Solvonex.Design.Plugin.EditorControls.FocusLabel();
@@ -85,18 +86,18 @@ namespace Solvonex.Design
 			this.OnCheckBox.TabIndex = 1;
 			this.OnCheckBox.Text = "On";
 			// 
-			// ColorOnColorPicker
+			// ColorOnPicker
 			// 
-			this.ColorOnColorPicker.Location = new System.Drawing.Point(88, 64);
-			this.ColorOnColorPicker.Name = "ColorOnColorPicker";
-			this.ColorOnColorPicker.PropertyName = "ColorOn";
-			this.ColorOnColorPicker.Size = new System.Drawing.Size(136, 21);
-			this.ColorOnColorPicker.TabIndex = 2;
+			this.ColorOnPicker.Location = new System.Drawing.Point(88, 64);
+			this.ColorOnPicker.Name = "ColorOnPicker";
+			this.ColorOnPicker.PropertyName = "ColorOn";
+			this.ColorOnPicker.Size = new System.Drawing.Size(136, 21);
+			this.ColorOnPicker.TabIndex = 2;
 			// 
 			// label1
 			// 
 			this.label1.LoadingBegin();
-			this.label1.FocusControl = this.ColorOnColorPicker;
+			this.label1.FocusControl = this.ColorOnPicker;
 			this.label1.Location = new System.Drawing.Point(32, 66);
 			this.label1.Name = "label1";
 			this.label1.Size = new System.Drawing.Size(56, 15);
@@ -104,18 +105,18 @@ namespace Solvonex.Design
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
 			// 
-			// ColorOffColorPicker
+			// ColorOffPicker
 			// 
-			this.ColorOffColorPicker.Location = new System.Drawing.Point(88, 96);
-			this.ColorOffColorPicker.Name = "ColorOffColorPicker";
-			this.ColorOffColorPicker.PropertyName = "ColorOff";
-			this.ColorOffColorPicker.Size = new System.Drawing.Size(136, 21);
-			this.ColorOffColorPicker.TabIndex = 3;
+			this.ColorOffPicker.Location = new System.Drawing.Point(88, 96);
+			this.ColorOffPicker.Name = "ColorOffPicker";
+			this.ColorOffPicker.PropertyName = "ColorOff";
+			this.ColorOffPicker.Size = new System.Drawing.Size(136, 21);
+			this.ColorOffPicker.TabIndex = 3;
 			// 
 			// label2
 			// 
 			this.label2.LoadingBegin();
-			this.label2.FocusControl = this.ColorOffColorPicker;
+			this.label2.FocusControl = this.ColorOffPicker;
 			this.label2.Location = new System.Drawing.Point(26, 98);
 			this.label2.Name = "label2";
 			this.label2.Size = new System.Drawing.Size(62, 15);
@@ -199,9 +200,9 @@ namespace Solvonex.Design
 			this.Controls.Add(this.EnabledCheckBox);
 			this.Controls.Add(this.OnCheckBox);
 			this.Controls.Add(this.label1);
-			this.Controls.Add(this.ColorOnColorPicker);
+			this.Controls.Add(this.ColorOnPicker);
 			this.Controls.Add(this.label2);
-			this.Controls.Add(this.ColorOffColorPicker);
+			this.Controls.Add(this.ColorOffPicker);
 			this.Controls.Add(this.label3);
 			this.Controls.Add(this.SizeNumericUpDown);
 			this.Controls.Add(this.label4);

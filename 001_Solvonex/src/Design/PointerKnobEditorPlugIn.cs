@@ -17,7 +17,7 @@ namespace Solvonex.Design
 		private Solvonex.Design.Plugin.EditorControls.FocusLabel label2;
 		private Solvonex.Design.Plugin.EditorControls.NumericUpDown MarginNumericUpDown;
 		private Solvonex.Design.Plugin.EditorControls.FocusLabel label3;
-		private Solvonex.Design.Plugin.EditorControls.ColorPicker ColorColorPicker;
+		private Solvonex.Design.Plugin.EditorControls.ColorPicker ColorPicker;
 		private Solvonex.Design.Plugin.EditorControls.FocusLabel label4;
 		/// <summary>
 		/// Required designer variable.
@@ -55,7 +55,7 @@ namespace Solvonex.Design
 			this.label2 = new Solvonex.Design.Plugin.EditorControls.FocusLabel();
 			this.MarginNumericUpDown = new Solvonex.Design.Plugin.EditorControls.NumericUpDown();
 			this.label3 = new Solvonex.Design.Plugin.EditorControls.FocusLabel();
-			this.ColorColorPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
+			this.ColorPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
 			this.label4 = new Solvonex.Design.Plugin.EditorControls.FocusLabel();
 			this.SuspendLayout();
 			// 
@@ -130,18 +130,18 @@ namespace Solvonex.Design
 			this.label3.UpdateFrameRate = 50;
 			this.label3.LoadingEnd();
 			// 
-			// ColorColorPicker
+			// ColorPicker
 			// 
-			this.ColorColorPicker.Location = new System.Drawing.Point(80, 104);
-			this.ColorColorPicker.Name = "ColorColorPicker";
-			this.ColorColorPicker.PropertyName = "Color";
-			this.ColorColorPicker.Size = new System.Drawing.Size(136, 21);
-			this.ColorColorPicker.TabIndex = 3;
+			this.ColorPicker.Location = new System.Drawing.Point(80, 104);
+			this.ColorPicker.Name = "ColorPicker";
+			this.ColorPicker.PropertyName = "Color";
+			this.ColorPicker.Size = new System.Drawing.Size(136, 21);
+			this.ColorPicker.TabIndex = 3;
 			// 
 			// label4
 			// 
 			this.label4.LoadingBegin();
-			this.label4.FocusControl = this.ColorColorPicker;
+			this.label4.FocusControl = this.ColorPicker;
 			this.label4.Location = new System.Drawing.Point(42, 106);
 			this.label4.Name = "label4";
 			this.label4.Size = new System.Drawing.Size(38, 15);
@@ -158,7 +158,7 @@ namespace Solvonex.Design
 			this.Controls.Add(this.label3);
 			this.Controls.Add(this.MarginNumericUpDown);
 			this.Controls.Add(this.label4);
-			this.Controls.Add(this.ColorColorPicker);
+			this.Controls.Add(this.ColorPicker);
 			this.Name = "PointerKnobEditorPlugIn";
 			this.Size = new System.Drawing.Size(424, 152);
 			this.Title = "Pointer Editor";

@@ -7,7 +7,8 @@ using Solvonex.Design.Plugin.EditorControls;
 namespace Solvonex.Design
 {
 	/// <summary>
-	/// Editor page for an angular scale display, with sub-pages for its generators, label format and ticks.
+	/// Editor page for an angular scale display, with sub-pages for its generators, label format
+	/// and ticks.
 	/// </summary>
 	[ToolboxItem(false), DesignerCategory("Form")]
 	public class ScaleDisplayAngularEditorPlugIn : PlugInStandard

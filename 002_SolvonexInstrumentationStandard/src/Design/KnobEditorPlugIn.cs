@@ -7,16 +7,17 @@ using Solvonex.Design.Plugin.EditorControls;
 namespace Solvonex.Design
 {
 	/// <summary>
-	/// Editor page for a Knob, with sub-pages for its value, body, pointer, off switch, scale, user interface and border.
+	/// Editor page for a Knob, with sub-pages for its value, body, pointer, off switch, scale, user
+	/// interface and border.
 	/// </summary>
 	[ToolboxItem(false), DesignerCategory("Form")]
 	public class KnobEditorPlugIn : PlugInStandard
 	{
 		private Solvonex.Design.Plugin.EditorControls.EditBox ValueTextBox;
 		private Solvonex.Design.Plugin.EditorControls.FocusLabel label1;
-		private Solvonex.Design.Plugin.EditorControls.ColorPicker ForeColorColorPicker;
+		private Solvonex.Design.Plugin.EditorControls.ColorPicker ForeColorPicker;
 		private Solvonex.Design.Plugin.EditorControls.FocusLabel label2;
-		private Solvonex.Design.Plugin.EditorControls.ColorPicker BackColorColorPicker;
+		private Solvonex.Design.Plugin.EditorControls.ColorPicker BackColorPicker;
 		private Solvonex.Design.Plugin.EditorControls.FocusLabel label3;
 		private Solvonex.Design.Plugin.EditorControls.FontButton FontButton;
 		private Solvonex.Design.Plugin.EditorControls.CheckBox AutoSizeCheckBox;
@@ -54,9 +55,9 @@ namespace Solvonex.Design
 		{
 			this.ValueTextBox = new Solvonex.Design.Plugin.EditorControls.EditBox();
 			this.label1 = new Solvonex.Design.Plugin.EditorControls.FocusLabel();
-			this.ForeColorColorPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
+			this.ForeColorPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
 			this.label2 = new Solvonex.Design.Plugin.EditorControls.FocusLabel();
-			this.BackColorColorPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
+			this.BackColorPicker = new Solvonex.Design.Plugin.EditorControls.ColorPicker();
 			this.label3 = new Solvonex.Design.Plugin.EditorControls.FocusLabel();
 			this.FontButton = new Solvonex.Design.Plugin.EditorControls.FontButton();
 			this.AutoSizeCheckBox = new Solvonex.Design.Plugin.EditorControls.CheckBox();
@@ -85,18 +86,18 @@ namespace Solvonex.Design
 			this.label1.UpdateFrameRate = 50;
 			this.label1.LoadingEnd();
 			// 
-			// ForeColorColorPicker
+			// ForeColorPicker
 			// 
-			this.ForeColorColorPicker.Location = new System.Drawing.Point(128, 40);
-			this.ForeColorColorPicker.Name = "ForeColorColorPicker";
-			this.ForeColorColorPicker.PropertyName = "ForeColor";
-			this.ForeColorColorPicker.Size = new System.Drawing.Size(136, 21);
-			this.ForeColorColorPicker.TabIndex = 1;
+			this.ForeColorPicker.Location = new System.Drawing.Point(128, 40);
+			this.ForeColorPicker.Name = "ForeColorPicker";
+			this.ForeColorPicker.PropertyName = "ForeColor";
+			this.ForeColorPicker.Size = new System.Drawing.Size(136, 21);
+			this.ForeColorPicker.TabIndex = 1;
 			// 
 			// label2
 			// 
 			this.label2.LoadingBegin();
-			this.label2.FocusControl = this.ForeColorColorPicker;
+			this.label2.FocusControl = this.ForeColorPicker;
 			this.label2.Location = new System.Drawing.Point(60, 42);
 			this.label2.Name = "label2";
 			this.label2.Size = new System.Drawing.Size(68, 15);
@@ -104,18 +105,18 @@ namespace Solvonex.Design
 			this.label2.UpdateFrameRate = 50;
 			this.label2.LoadingEnd();
 			// 
-			// BackColorColorPicker
+			// BackColorPicker
 			// 
-			this.BackColorColorPicker.Location = new System.Drawing.Point(128, 72);
-			this.BackColorColorPicker.Name = "BackColorColorPicker";
-			this.BackColorColorPicker.PropertyName = "BackColor";
-			this.BackColorColorPicker.Size = new System.Drawing.Size(136, 21);
-			this.BackColorColorPicker.TabIndex = 2;
+			this.BackColorPicker.Location = new System.Drawing.Point(128, 72);
+			this.BackColorPicker.Name = "BackColorPicker";
+			this.BackColorPicker.PropertyName = "BackColor";
+			this.BackColorPicker.Size = new System.Drawing.Size(136, 21);
+			this.BackColorPicker.TabIndex = 2;
 			// 
 			// label3
 			// 
 			this.label3.LoadingBegin();
-			this.label3.FocusControl = this.BackColorColorPicker;
+			this.label3.FocusControl = this.BackColorPicker;
 			this.label3.Location = new System.Drawing.Point(60, 74);
 			this.label3.Name = "label3";
 			this.label3.Size = new System.Drawing.Size(68, 15);
@@ -165,9 +166,9 @@ namespace Solvonex.Design
 			this.Controls.Add(this.label1);
 			this.Controls.Add(this.ValueTextBox);
 			this.Controls.Add(this.label2);
-			this.Controls.Add(this.ForeColorColorPicker);
+			this.Controls.Add(this.ForeColorPicker);
 			this.Controls.Add(this.label3);
-			this.Controls.Add(this.BackColorColorPicker);
+			this.Controls.Add(this.BackColorPicker);
 			this.Controls.Add(this.FontButton);
 			this.Controls.Add(this.AutoSizeCheckBox);
 			this.Controls.Add(this.label4);
