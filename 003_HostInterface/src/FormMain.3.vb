@@ -5,8 +5,8 @@ Imports System.Math
 Imports BinaryConvertor
 
 Imports Solvonex.Instrumentation.Standard
-Imports Solvonex.Instrumentation.Pro
-Imports Solvonex.Instrumentation.Plot
+Imports Solvonex.Instrumentation.Professional
+Imports Solvonex.Instrumentation.Plotting
 
 Imports Common.Constants
 Imports Common.Structures

@@ -663,7 +663,7 @@ Module TachComm
         FormMain.DefInstance.PutVerifyModeSetupIntoControls()
         FormMain.DefInstance.DisplayControls()
         FormMain.DefInstance.m_blnIgnoreChanges = False
-        FormMain.DefInstance.rtbDebugOutput.Text = FormMain.DefInstance.rtbDebugOutput.Text & "Received Database at " & Date.Now.ToString & vbCrLf
+        FormMain.DefInstance.AddDebugOutput("Received Database at " & Date.Now.ToString & vbCrLf)
     End Sub
 
     ''' <summary>
@@ -754,7 +754,7 @@ Module TachComm
                 If START_OF_MSG = bytNewByte Then
                     m_intRcvBufferIndex = 0
                     bRcvMsgTimeout = False
-                    FormMain.DefInstance.RcvMsgTimeoutTimer.Enabled = True
+                    FormMain.DefInstance.SetRcvMsgTimeoutTimer(True)
                     m_enmRcvState = TachComm.RECEIVE_STATE.WAITING_FOR_MSG_LENGTH
                 End If
             Case RECEIVE_STATE.WAITING_FOR_MSG_LENGTH 'Next byte will be the message length. Use that to calculate the number of bytes we are going to receive.
@@ -771,7 +771,7 @@ Module TachComm
                 ' length byte is L ends after L buffered bytes: length, address, command,
                 ' payload and checksum. Example: 2,4,1,2,249 on the wire buffers as 4,1,2,249.
                 If m_intRcvBufferIndex >= m_intRcvByteCtr Then
-                    FormMain.DefInstance.RcvMsgTimeoutTimer.Enabled = False
+                    FormMain.DefInstance.SetRcvMsgTimeoutTimer(False)
                     m_enmRcvState = TachComm.RECEIVE_STATE.MSG_RECEIVED
                 Else ' End of message not received yet
                     'Just Collect more Data
@@ -807,9 +807,9 @@ Module TachComm
 
     Public Function SendMsg(ByRef bytMsg() As Byte, ByVal intMsgLength As Integer) As Boolean
         If SerialComm.ComPort = 0 Then
-            SendMsgUSB(bytMsg, intMsgLength)
+            Return SendMsgUSB(bytMsg, intMsgLength)
         Else
-            SendMsgSerial(bytMsg, intMsgLength)
+            Return SendMsgSerial(bytMsg, intMsgLength)
         End If
 
     End Function
