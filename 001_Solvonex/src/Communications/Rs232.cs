@@ -12,7 +12,7 @@ namespace Solvonex.Communications
 	/// Port n is COM&lt;n&gt; on Windows. Elsewhere it is the device path named by the
 	/// environment variable COM&lt;n&gt; (for example one end of a pseudo-terminal pair), or
 	/// else the system's own name for that port, /dev/ttyS&lt;n-1&gt;. A pseudo-terminal has no
-	/// modem lines, which SerialPort cannot open without there; it is read and written as a
+	/// modem lines, so Mono's SerialPort fails to open it; it is then read and written as a
 	/// file, keeping the line settings its maker gave it.
 	/// </remarks>
 	public class Rs232
