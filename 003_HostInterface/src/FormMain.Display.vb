@@ -48,17 +48,6 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' ProcessInput starts the timer at a frame's first byte and stops it at its last.
-    ''' </summary>
-    Public Sub SetRcvMsgTimeoutTimer(ByVal blnEnable As Boolean)
-        If InvokeRequired Then
-            BeginInvoke(New Action(Of Boolean)(AddressOf SetRcvMsgTimeoutTimer), blnEnable)
-            Return
-        End If
-        RcvMsgTimeoutTimer.Enabled = blnEnable
-    End Sub
-
-    ''' <summary>
     ''' LedComm is on while messages arrive; after MSG_TIMEOUT seconds of silence the display goes
     ''' offline once.
     ''' </summary>
@@ -150,6 +139,32 @@ Partial Public Class FormMain
         End If
         StatusBar1.Panels(0).Text = STATUS_PROMPT & strMsg
         m_intStatusDisplayTime = CInt(intTime / SYSTEM_TIMER_TICK)
+    End Sub
+
+#End Region
+
+#Region " Called from the receive threads "
+
+    ''' <summary>
+    ''' ProcessInput starts the timer at a frame's first byte and stops it at its last.
+    ''' </summary>
+    Public Sub SetRcvMsgTimeoutTimer(ByVal blnEnable As Boolean)
+        If InvokeRequired Then
+            BeginInvoke(New Action(Of Boolean)(AddressOf SetRcvMsgTimeoutTimer), blnEnable)
+            Return
+        End If
+        RcvMsgTimeoutTimer.Enabled = blnEnable
+    End Sub
+
+    ''' <summary>
+    ''' The display has the calibration constants: AnalogOutputCalibration goes on to the next step.
+    ''' </summary>
+    Public Sub NextAnalogOutputCalState()
+        If InvokeRequired Then
+            Invoke(New MethodInvoker(AddressOf NextAnalogOutputCalState))
+            Return
+        End If
+        AnalogOutputCalibration.NextAnalogOutputCalState()
     End Sub
 
     Public Sub AddDebugOutput(ByVal strText As String)

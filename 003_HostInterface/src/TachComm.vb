@@ -740,7 +740,7 @@ Module TachComm
                         m_enmDisplayStatus = DISPLAY_STATUS.IDLE
                         SendCurrentStatus()
                         Console.WriteLine("Received Analog Cal Accepted")
-                        AnalogOutputCalibration.NextAnalogOutputCalState()
+                        FormMain.DefInstance.NextAnalogOutputCalState()
                 End Select
             End If
         End If
