@@ -33,10 +33,10 @@ Module DataLogging
             strFilename &= Now.ToString()
 
             ' Replace the slashes and colons from the date with dashes
-            Dim strPath As String = strFilename.Substring(0, 3)
-            ' The first three characters are kept as they are so that the colon in a drive prefix
-            ' such as "C:\" survives the replacement below.
-            Dim strTmp As String = strFilename.Substring(3)
+            Dim strPath As String = strFilename.Substring(0, strFilename.LastIndexOf("DataLog "))
+            ' The folder is kept as it is, so a drive colon or a "/" in its path survives the
+            ' replacement below.
+            Dim strTmp As String = strFilename.Substring(strFilename.LastIndexOf("DataLog "))
             ' Now.ToString() follows the current culture, and its "/" and ":" separators are not
             ' allowed in file names.
             strTmp = Replace(strTmp, "/", "-")
