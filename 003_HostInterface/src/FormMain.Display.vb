@@ -31,6 +31,7 @@ Partial Public Class FormMain
         If TachComm.blnTachStatusReady Then
             TachComm.blnTachStatusReady = False
             DisplayTachStatus()
+            PlotAndLogTachStatus()
         End If
 
         If m_intStatusDisplayTime > 0 Then

@@ -73,6 +73,15 @@ Partial Public Class FormMain
         Next
         ModeComboBoxDigOutput.Value.AsInteger = 0
 
+        ' The designer lists the equations "A" and "1/A"; the others follow in DatabaseComm.EQUATIONS order.
+        Dim strEquations() As String = {"B", "1/B", "A-B", "B-A", "1/A-1/B", "1/B-1/A", "A/B", "B/A", "(1/A)/(1/B)", "(1/B)/(1/A)", "Angle B to A"}
+        For i = 0 To strEquations.Length - 1
+            Dim item As New Solvonex.Classes.ModeComboBoxItem
+            item.Text = strEquations(i)
+            item.Value = DatabaseComm.EQUATIONS.PERIOD_B + i
+            ModeComboBoxEquation.Items.Add(item)
+        Next
+
         strSystemSecurityCode = String.Empty
         DisplayStringLogFilePath.Value.AsString = m_strLogFiles
 
