@@ -27,17 +27,12 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("EditDouble"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class EditDouble : ControlBase
+	public class EditDouble : EditBase
 	{
 		#region private variables...
 
 		private ValueDoubleMinMax		m_Value;
 		private TextFormatDouble		m_TextFormatting;
-		private TextBox					m_TextBox;
-		// True once the user has typed since the value was last shown.
-		private bool					m_Edited;
-		// True while the box's text is set from the value, so that is not taken as typing.
-		private bool					m_Showing;
 
 		#endregion
 
@@ -65,26 +60,13 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			DoCreate();
 		}
-
-		~EditDouble()
-		{
-			this.Dispose();
-		}
 		#endregion
 
 		#region public methods
 
 		protected override void CreateObjects()
 		{
-			// The typing is done in a text box that fills the control; the control itself is no
-			// tab stop, so TAB goes straight into and out of the box.
-			m_TextBox = new TextBox();
-			m_TextBox.Dock = DockStyle.Fill;
-			m_TextBox.TextChanged += new EventHandler(TextBox_TextChanged);
-			m_TextBox.KeyDown += new KeyEventHandler(TextBox_KeyDown);
-			m_TextBox.Leave += new EventHandler(TextBox_Leave);
-			this.Controls.Add(m_TextBox);
-			this.TabStop = false;
+			base.CreateObjects();
 
 			m_Value = new ValueDoubleMinMax();
 			AddSubClass(Value);
@@ -95,40 +77,33 @@ namespace Solvonex.Instrumentation.Standard
 			Value.Changed += new ValueDoubleEventHandler(OnValueChanged);
 		}
 
-		protected override void SetDefaults()
-		{
-			base.SetDefaults();
-
-			this.MaxLength = 32767;
-			this.TextAlign = HorizontalAlignment.Left;
-
-			ShowValue();
-		}
 		#endregion
 
 		#region protected methods
-		protected override Size GetDefaultSize()
+		protected override string ValueText
 		{
-			return new Size(100, 20);
+			get
+			{
+				return this.TextFormatting.GetText(Value.AsDouble);
+			}
 		}
 
 		/// <summary>
-		/// A new value or format is shown in the box at once.
+		/// Takes what the user typed: the number, with the units text left off, becomes the value
+		/// (kept between Min and Max); anything else is refused. The box then shows the value.
 		/// </summary>
-		protected override void PropertyChangedHook(object sender, string propertyName)
+		protected override void TakeText(string text)
 		{
-			if(sender == this.Value || sender == this.TextFormatting)
-				ShowValue();
+			text = text.Trim();
+			string units = (this.TextFormatting.UnitsText == null) ? "" : this.TextFormatting.UnitsText.Trim();
+			if(units.Length > 0 && text.EndsWith(units))
+				text = text.Substring(0, text.Length - units.Length).Trim();
 
-			base.PropertyChangedHook(sender, propertyName);
-		}
+			double value;
+			if(double.TryParse(text, NumberStyles.Float | NumberStyles.AllowThousands, CultureInfo.CurrentCulture, out value))
+				Value.AsDouble = value;
 
-		/// <summary>
-		/// Focus given to the control goes on to the text box.
-		/// </summary>
-		protected override void InternalOnGotFocus(EventArgs e)
-		{
-			m_TextBox.Focus();
+			ShowValue();
 		}
 		#endregion
 
@@ -194,111 +169,9 @@ namespace Solvonex.Instrumentation.Standard
 		}
 		#endregion
 
-		#region MaxLength
-
-		private bool ShouldSerializeMaxLength() { return PropertyShouldSerialize("MaxLength"); }
-		private void ResetMaxLength() { PropertyReset("MaxLength"); }
-		/// <summary>
-		/// The most characters the user can type; the shown value may be longer.
-		/// </summary>
-		[Category("Solvonex"),
-		Description("The most characters the user can type.")]
-		public int MaxLength
-		{
-			get { return m_TextBox.MaxLength; }
-			set
-			{
-				PropertyUpdateDefault("MaxLength", value);
-				m_TextBox.MaxLength = value;
-			}
-		}
-		#endregion
-
-		#region TextAlign
-
-		private bool ShouldSerializeTextAlign() { return PropertyShouldSerialize("TextAlign"); }
-		private void ResetTextAlign() { PropertyReset("TextAlign"); }
-		/// <summary>
-		/// Where the text sits in the box.
-		/// </summary>
-		[Category("Solvonex"),
-		Description("Where the text sits in the box.")]
-		public HorizontalAlignment TextAlign
-		{
-			get { return m_TextBox.TextAlign; }
-			set
-			{
-				PropertyUpdateDefault("TextAlign", value);
-				m_TextBox.TextAlign = value;
-			}
-		}
-		#endregion
-
 		#endregion
 
 		#region private methods
-
-		/// <summary>
-		/// Puts the formatted value in the box, on the control's own thread.
-		/// </summary>
-		private void ShowValue()
-		{
-			if(this.InvokeRequired)
-			{
-				if(this.IsHandleCreated)
-					this.BeginInvoke(new MethodInvoker(ShowValue));
-				return;
-			}
-
-			m_Showing = true;
-			try
-			{
-				m_TextBox.Text = this.TextFormatting.GetText(Value.AsDouble);
-			}
-			finally
-			{
-				m_Showing = false;
-			}
-			m_Edited = false;
-		}
-
-		/// <summary>
-		/// Takes what the user typed: the number, with the units text left off, becomes the value
-		/// (kept between Min and Max); anything else is refused. The box then shows the value.
-		/// </summary>
-		private void TakeText()
-		{
-			if(!m_Edited)
-				return;
-
-			string text = m_TextBox.Text.Trim();
-			string units = (this.TextFormatting.UnitsText == null) ? "" : this.TextFormatting.UnitsText.Trim();
-			if(units.Length > 0 && text.EndsWith(units))
-				text = text.Substring(0, text.Length - units.Length).Trim();
-
-			double value;
-			if(double.TryParse(text, NumberStyles.Float | NumberStyles.AllowThousands, CultureInfo.CurrentCulture, out value))
-				Value.AsDouble = value;
-
-			ShowValue();
-		}
-
-		private void TextBox_TextChanged(object sender, EventArgs e)
-		{
-			if(!m_Showing)
-				m_Edited = true;
-		}
-
-		private void TextBox_KeyDown(object sender, KeyEventArgs e)
-		{
-			if(e.KeyCode == Keys.Enter)
-				TakeText();
-		}
-
-		private void TextBox_Leave(object sender, EventArgs e)
-		{
-			TakeText();
-		}
 
 		private void OnValueChanged(object sender, ValueDoubleEventArgs e)
 		{
