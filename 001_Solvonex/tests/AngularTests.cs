@@ -1,64 +1,33 @@
 using System;
-using System.Collections;
-using System.Collections.Generic;
 using System.ComponentModel;
 using System.ComponentModel.Design;
 using System.Drawing;
 using System.Linq;
-using System.Reflection;
 using System.Windows.Forms;
 using Solvonex.Classes;
 using Solvonex.Design;
-using Solvonex.Design.Plugin.EditorControls;
 using Solvonex.Example;
 using Solvonex.Instrumentation.Professional;
 using Solvonex.Instrumentation.Standard;
 using Solvonex.Interfaces;
 using Solvonex.Types;
 using Xunit;
-using CheckBox = Solvonex.Design.Plugin.EditorControls.CheckBox;
-using ComboBox = Solvonex.Design.Plugin.EditorControls.ComboBox;
-using NumericUpDown = Solvonex.Design.Plugin.EditorControls.NumericUpDown;
+using static Solvonex.Tests.TestSupport;
 
 namespace Solvonex.Tests
 {
 	/// <summary>
 	/// The angular scale and the round controls: the Knob (002) drawing its scale and pointer and
 	/// turned by mouse, wheel and keys, its off switch; the Compass with its pointers and position
-	/// display; RotationDisplay turning its image; their editor windows; and the rules of the
+	/// display; RotationDisplay turning its image; their designers; and the rules of the
 	/// angular range (value to angle and back) and of the knob's fit to its size.
 	/// </summary>
 	public class AngularTests
 	{
 		#region Helpers
-		private const BindingFlags Internal = BindingFlags.Instance | BindingFlags.NonPublic;
-
-		private static Bitmap Paint(Control control)
-		{
-			Bitmap bitmap = new Bitmap(control.Width, control.Height);
-			control.DrawToBitmap(bitmap, new Rectangle(0, 0, control.Width, control.Height));
-			return bitmap;
-		}
-
-		private static void Raise(Control control, string name, EventArgs e)
-		{
-			typeof(Control).GetMethod(name, Internal).Invoke(control, new object[] { e });
-		}
-
-		private static void Press(Control control, Point p) { Raise(control, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)); }
-		private static void Move(Control control, Point p) { Raise(control, "OnMouseMove", new MouseEventArgs(MouseButtons.Left, 0, p.X, p.Y, 0)); }
-		private static void Release(Control control, Point p) { Raise(control, "OnMouseUp", new MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)); }
-		private static void Wheel(Control control, int delta) { Raise(control, "OnMouseWheel", new MouseEventArgs(MouseButtons.None, 0, 0, 0, delta)); }
-
-		private static void Key(Control control, Keys key)
-		{
-			Raise(control, "OnKeyDown", new KeyEventArgs(key));
-			Raise(control, "OnKeyUp", new KeyEventArgs(key));
-		}
-
 		private static Rectangle Inner(ControlBase control)
 		{
-			return (Rectangle)typeof(ControlBase).GetProperty("InnerRectangle", Internal).GetValue(control);
+			return (Rectangle)Get(control, "InnerRectangle");
 		}
 
 		private static Point Center(ControlBase control)
@@ -80,55 +49,11 @@ namespace Solvonex.Tests
 			return Math2.ToRotatedPoint(screenAngle, 300, Center(knob));
 		}
 
-		private static double[] Majors(ScaleDisplayBase display)
-		{
-			List<double> values = new List<double>();
-			foreach (object item in (IEnumerable)typeof(ScaleDisplayBase).GetProperty("TickItems", Internal).GetValue(display))
-			{
-				Type type = item.GetType();
-				if (type.GetProperty("Tick", Internal).GetValue(item) == display.TickMajor)
-					values.Add(Math.Round((double)type.GetProperty("Value", Internal).GetValue(item), 6));
-			}
-			return values.OrderBy(v => v).ToArray();
-		}
-
-		private static bool IsRed(Color c) { return c.R > 200 && c.G < 60 && c.B < 60; }
-		private static bool IsBlue(Color c) { return c.B > 200 && c.R < 60 && c.G < 60; }
 		private static bool IsLime(Color c) { return c.G > 200 && c.R < 60 && c.B < 60; }
 		private static bool IsYellow(Color c) { return c.R > 200 && c.G > 200 && c.B < 60; }
-
-		private static T Find<T>(Control parent, string name) where T : Control
-		{
-			return (T)parent.Controls.Find(name, true).Single();
-		}
-
-		private static IEnumerable<Control> AllControls(Control parent)
-		{
-			foreach (Control child in parent.Controls)
-			{
-				yield return child;
-				foreach (Control grandChild in AllControls(child)) yield return grandChild;
-			}
-		}
-
-		private static string[] Titles(TreeNode node)
-		{
-			return node.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray();
-		}
-
-		private static TreeNode Root(EditorWindow window)
-		{
-			return window.Controls.OfType<TreeView>().Single().Nodes.Cast<TreeNode>().Single();
-		}
 		#endregion
 
 		#region Knob
-		[Fact]
-		public void Knob_RefusesWithoutAKey()
-		{
-			Assert.Throws<LicenseException>(() => new Knob());
-		}
-
 		[Fact]
 		public void Knob_DrawsItsScaleAndThePointerAtValue()
 		{
@@ -137,7 +62,7 @@ namespace Solvonex.Tests
 				knob.Value.AsDouble = 75;
 				using (Bitmap bitmap = Paint(knob))
 				{
-					Assert.Equal(new double[] { 0, 20, 40, 60, 80, 100 }, Majors(knob.ScaleDisplay));
+					Assert.Equal(new double[] { 0, 20, 40, 60, 80, 100 }, Values(knob.ScaleDisplay, knob.ScaleDisplay.TickMajor));
 					Assert.True(IsRed(bitmap.GetPixel(Dot(knob, 75).X, Dot(knob, 75).Y)));
 					Assert.False(IsRed(bitmap.GetPixel(Dot(knob, 0).X, Dot(knob, 0).Y)));
 					// The major tick of 40 is drawn in black beyond the body, on its angle.
@@ -262,33 +187,6 @@ namespace Solvonex.Tests
 				Assert.False(knob.OffSwitch.On);
 			}
 		}
-
-		[Fact]
-		public void Knob_EditorWindowHasAllPagesAndEditsTheKnob()
-		{
-			Knob knob = BehindCheck.Create<Knob>();
-			using (EditorWindow window = new EditorWindow(knob))
-			{
-				window.Show();
-				TreeNode root = Root(window);
-				Assert.Equal("Knob", root.Text);
-				Assert.Equal(new[] { "Value", "Body", "Pointer", "Off Switch", "Scale Display", "Scale Range", "UI Control", "Border" }, Titles(root));
-				Assert.Equal(new[] { "Generator Auto", "Generator Fixed", "Text Format", "Tick Minor", "Tick Mid", "Tick Major" }, Titles(root.Nodes[4]));
-
-				Find<NumericUpDown>((PlugInStandard)root.Nodes[1].Tag, "RadiusNumericUpDown").Value = 40;
-				Assert.Equal(40, knob.Body.Radius);
-				Find<ComboBox>((PlugInStandard)root.Nodes[2].Tag, "StyleComboBox").SelectedItem = PointerStyleKnob.Line;
-				Assert.Equal(PointerStyleKnob.Line, knob.Pointer.Style);
-				Find<CheckBox>((PlugInStandard)root.Nodes[3].Tag, "EnabledCheckBox").Checked = true;
-				Assert.True(knob.OffSwitch.Enabled);
-				Find<ComboBox>((PlugInStandard)root.Nodes[4].Tag, "TextAlignmentComboBox").SelectedItem = StringAlignmentAngular.Rotate;
-				Assert.Equal(StringAlignmentAngular.Rotate, knob.ScaleDisplay.TextAlignment);
-				Find<CheckBox>((PlugInStandard)root.Nodes[5].Tag, "ReverseCheckBox").Checked = true;
-				Assert.True(knob.ScaleRange.Reverse);
-				Find<ComboBox>((PlugInStandard)root.Nodes[6].Tag, "MouseControlStyleComboBox").SelectedItem = MouseControlStyleKnob.Pointer;
-				Assert.Equal(MouseControlStyleKnob.Pointer, knob.UIControl.MouseControlStyle);
-			}
-		}
 		#endregion
 
 		#region Compass and RotationDisplay
@@ -356,52 +254,6 @@ namespace Solvonex.Tests
 					Assert.True(IsRed(bitmap.GetPixel(c.X, c.Y + 12)));
 					Assert.False(IsRed(bitmap.GetPixel(c.X + 12, c.Y)));
 				}
-			}
-		}
-
-		[Fact]
-		public void Compass_EditorWindowHasAllPagesAndEditsTheCompass()
-		{
-			Compass compass = BehindCheck.Create<Compass>();
-			using (EditorWindow window = new EditorWindow(compass))
-			{
-				window.Show();
-				TreeNode root = Root(window);
-				Assert.Equal("Compass", root.Text);
-				Assert.Equal(new[] { "Pointers", "Position Display", "Ticks", "Scale Display", "Bezel", "Border" }, Titles(root));
-				Assert.Equal(new[] { "Text Format" }, Titles(root.Nodes[1]));
-
-				PlugInStandard scale = (PlugInStandard)root.Nodes[3].Tag;
-				Find<NumericUpDown>(scale, "TickLengthNumericUpDown").Value = 9;
-				Assert.Equal(9, compass.ScaleDisplay.TickLength);
-				Find<NumericUpDown>(scale, "MarginInnerNumericUpDown").Value = 5;
-				Assert.Equal(5, compass.ScaleDisplay.MarginInner);
-				Find<NumericUpDown>((PlugInStandard)root.Nodes[1].Tag, "RadiusNumericUpDown").Value = 30;
-				Assert.Equal(30, compass.PositionDisplay.Radius);
-
-				// The pointer list shows the page of the selected pointer.
-				root.TreeView.SelectedNode = root.Nodes[0];
-				PointerCompassEditorPlugIn pointer = AllControls((PlugInStandard)root.Nodes[0].Tag).OfType<PointerCompassEditorPlugIn>().Single();
-				Assert.Same(compass.Pointers[0], pointer.Value);
-				NumericUpDown size = Find<NumericUpDown>(pointer, "SizeNumericUpDown");
-				Assert.Equal(5, size.Value);
-				size.Value = 8;
-				Assert.Equal(8, compass.Pointers[0].Size);
-			}
-		}
-
-		[Fact]
-		public void RotationDisplay_EditorWindowHasAllPagesAndEditsTheDisplay()
-		{
-			RotationDisplay display = BehindCheck.Create<RotationDisplay>();
-			using (EditorWindow window = new EditorWindow(display))
-			{
-				window.Show();
-				TreeNode root = Root(window);
-				Assert.Equal("Rotation Display", root.Text);
-				Assert.Equal(new[] { "Value", "Border" }, Titles(root));
-				Find<CheckBox>((PlugInStandard)root.Tag, "StretchedCheckBox").Checked = true;
-				Assert.True(display.Stretched);
 			}
 		}
 

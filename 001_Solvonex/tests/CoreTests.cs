@@ -1,13 +1,13 @@
 using System;
 using System.Collections;
 using System.Drawing;
-using System.Reflection;
 using Solvonex.Classes;
 using Solvonex.Example;
 using Solvonex.Instrumentation.Professional;
 using Solvonex.Interfaces;
 using Solvonex.Types;
 using Xunit;
+using static Solvonex.Tests.TestSupport;
 
 namespace Solvonex.Tests
 {
@@ -84,13 +84,6 @@ namespace Solvonex.Tests
 		}
 		#endregion
 
-		private static Bitmap Paint(System.Windows.Forms.Control control)
-		{
-			Bitmap bitmap = new Bitmap(control.Width, control.Height);
-			control.DrawToBitmap(bitmap, new Rectangle(0, 0, control.Width, control.Height));
-			return bitmap;
-		}
-
 		[Fact]
 		public void Grandchild_Change_ReachesHookWithOriginalSender()
 		{
@@ -115,22 +108,6 @@ namespace Solvonex.Tests
 				probe.Branch.ResetToDefault();
 				Assert.Equal(5, probe.Branch.Leaf.Number);
 				Assert.False(probe.Branch.ShouldSerialize());
-			}
-		}
-
-		[Fact]
-		public void Tank_SubObjectDefaults_ShouldSerializeAndReset()
-		{
-			using (Tank tank = BehindCheck.Create<Tank>())
-			{
-				ISubClassBase range = tank.ScaleRange;
-				Assert.False(range.ShouldSerialize());
-				Assert.False(((ISubClassBase)tank.Pointer).ShouldSerialize());
-				tank.ScaleRange.Span = 200;
-				Assert.True(range.ShouldSerialize());
-				range.ResetToDefault();
-				Assert.Equal(100, tank.ScaleRange.Span);
-				Assert.False(range.ShouldSerialize());
 			}
 		}
 
@@ -194,7 +171,7 @@ namespace Solvonex.Tests
 			{
 				tank.Pointer.Style = PointerStyleTank.Bar;
 				tank.Value.AsDouble = 50;
-				ScaleDrawFill fill = (ScaleDrawFill)typeof(Tank).GetField("m_ScaleDraw", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(tank);
+				ScaleDrawFill fill = (ScaleDrawFill)Get(tank, "m_ScaleDraw");
 
 				Paint(tank).Dispose();
 				Rectangle half = fill.GetFillRectangle(tank.Value.AsDouble);

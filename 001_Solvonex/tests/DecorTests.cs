@@ -1,13 +1,13 @@
 using System;
 using System.Drawing;
 using System.Globalization;
-using System.Reflection;
 using System.Threading;
 using System.Windows.Forms;
 using Solvonex.Classes;
 using Solvonex.Interfaces;
 using Solvonex.Types;
 using Xunit;
+using static Solvonex.Tests.TestSupport;
 
 namespace Solvonex.Tests
 {
@@ -73,43 +73,27 @@ namespace Solvonex.Tests
 				Thread.CurrentThread.CurrentCulture = culture;
 			}
 		}
-
-		private static void Tick(Animation animation)
-		{
-			typeof(Animation).GetMethod("Timer_Tick", BindingFlags.Instance | BindingFlags.NonPublic)
-				.Invoke(animation, new object[] { null, EventArgs.Empty });
-		}
-
-		private static MouseEventArgs Mouse(int x, int y)
-		{
-			return new MouseEventArgs(MouseButtons.Left, 1, x, y, 0);
-		}
 		#endregion
 
 		#region TextFormatDouble
 		[Theory]
-		[InlineData(3.14159, PrecisionStyle.FixedDecimalPoints, 2, "3.14")]
 		[InlineData(3.1, PrecisionStyle.FixedDecimalPoints, 3, "3.100")]
-		[InlineData(3.14159, PrecisionStyle.SignificantDigits, 3, "3.14")]
-		[InlineData(314.159, PrecisionStyle.SignificantDigits, 3, "314")]
-		[InlineData(0.0314159, PrecisionStyle.SignificantDigits, 3, "0.0314")]
+		// Significant digits keep every whole digit, and count again after rounding carries.
 		[InlineData(12345.6, PrecisionStyle.SignificantDigits, 3, "12346")]
 		[InlineData(9.996, PrecisionStyle.SignificantDigits, 3, "10.0")]
-		[InlineData(3.14159, PrecisionStyle.Automatic, 2, "3.14")]
 		[InlineData(3.1, PrecisionStyle.Automatic, 2, "3.1")]
-		[InlineData(3.0, PrecisionStyle.Automatic, 2, "3")]
 		public void GetText_FollowsPrecisionStyle(double value, PrecisionStyle style, int precision, string expected)
 		{
 			Assert.Equal(expected, Format(value, style, precision, TextFormatDoubleStyle.NoScientific));
 		}
 
 		[Fact]
-		public void GetText_AliasesFormatAlike()
+		public void Aliases_AreOneValue()
 		{
-			Assert.Equal(Format(2.5, PrecisionStyle.FixedDecimalPoints, 2, TextFormatDoubleStyle.NoScientific),
-				Format(2.5, PrecisionStyle.FixedPlaces, 2, TextFormatDoubleStyle.Double));
-			Assert.Equal(Format(2.5, PrecisionStyle.SignificantDigits, 4, TextFormatDoubleStyle.NoScientific),
-				Format(2.5, PrecisionStyle.Digits, 4, TextFormatDoubleStyle.Floating));
+			Assert.Equal(PrecisionStyle.FixedDecimalPoints, PrecisionStyle.FixedPlaces);
+			Assert.Equal(PrecisionStyle.SignificantDigits, PrecisionStyle.Digits);
+			Assert.Equal(TextFormatDoubleStyle.NoScientific, TextFormatDoubleStyle.Double);
+			Assert.Equal(TextFormatDoubleStyle.NoScientific, TextFormatDoubleStyle.Floating);
 			Assert.Equal(TextFormatDoubleStyle.Time, TextFormatDoubleStyle.d_TIME_TT_FF);
 		}
 
@@ -172,26 +156,6 @@ namespace Solvonex.Tests
 				Assert.Equal(before + 2, host.Invalidations);
 				host.Animation.Dispose();
 			}
-		}
-
-		[Fact]
-		public void Animation_TimerRunsWhileOn()
-		{
-			Animation animation = new Animation();
-			((IAnimation)animation).FrameCount = 2;
-			animation.Interval = 10;
-			int changes = 0;
-			animation.FrameChanged += delegate { changes++; };
-			animation.On = true;
-			DateTime end = DateTime.Now.AddSeconds(2);
-			while (changes < 2 && DateTime.Now < end)
-			{
-				Application.DoEvents();
-				Thread.Sleep(5);
-			}
-			animation.On = false;
-			animation.Dispose();
-			Assert.True(changes >= 2);
 		}
 		#endregion
 

@@ -1,35 +1,27 @@
 using System;
-using System.Drawing;
 using System.Linq;
-using System.Reflection;
 using System.Windows.Forms;
+using Solvonex.Classes;
 using Solvonex.Design;
 using Solvonex.Design.Plugin.EditorControls;
 using Solvonex.Example;
 using Solvonex.Instrumentation.Professional;
+using Solvonex.Instrumentation.Standard;
 using Solvonex.Types;
 using Xunit;
+using static Solvonex.Tests.TestSupport;
 using CheckBox = Solvonex.Design.Plugin.EditorControls.CheckBox;
 using ComboBox = Solvonex.Design.Plugin.EditorControls.ComboBox;
+using Panel = Solvonex.Instrumentation.Professional.Panel;
 
 namespace Solvonex.Tests
 {
 	/// <summary>
-	/// The design side: editor pages bound to a live control, the editor window and its Cancel.
+	/// The design side: editor pages bound to a live control, the editor window of every control
+	/// and its Cancel.
 	/// </summary>
 	public class DesignTests
 	{
-		private static T Find<T>(Control parent, string name) where T : Control
-		{
-			return (T)parent.Controls.Find(name, true).Single();
-		}
-
-		/// <summary>Presses Enter in an EditBox, which commits its text.</summary>
-		private static void PressEnter(EditBox box)
-		{
-			typeof(Control).GetMethod("OnKeyDown", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(box, new object[] { new KeyEventArgs(Keys.Enter) });
-		}
-
 		[Fact]
 		public void PageShowsTankAndWritesToItAtOnce()
 		{
@@ -45,8 +37,9 @@ namespace Solvonex.Tests
 				Assert.Equal(tank.AutoSize, autoSize.Checked);
 				Assert.Equal(tank.Rotation, rotation.SelectedItem);
 
+				// An EditBox commits its text on Enter.
 				valueBox.Text = "17.25";
-				PressEnter(valueBox);
+				Key(valueBox, Keys.Enter);
 				Assert.Equal(17.25, tank.Value.AsDouble);
 				autoSize.Checked = !autoSize.Checked;
 				Assert.Equal(autoSize.Checked, tank.AutoSize);
@@ -55,27 +48,72 @@ namespace Solvonex.Tests
 			}
 		}
 
+		/// <summary>
+		/// Each control's editor window: its title, its page tree (depth first), each page on a value
+		/// and every editor of a page bound to a property it has. The generator and tick pages
+		/// disable what their kind lacks.
+		/// </summary>
+		[Theory]
+		[InlineData(typeof(Tank), "Tank", "Value|Pointer|Body|Scale Range|Border")]
+		[InlineData(typeof(ClockAnalog), "Clock Analog", "Value|Border")]
+		[InlineData(typeof(PipeJoint), "Pipe Joint", "Surface|Border")]
+		[InlineData(typeof(Motor), "Motor", "Animation|Port|Fan|Base|Border")]
+		[InlineData(typeof(Pipe), "Pipe", "Animation|Flow|Tube|Border")]
+		[InlineData(typeof(LedArrow), "Led Arrow", "Value|Indicator|Border")]
+		[InlineData(typeof(Panel), "Panel", "Title|Text Layout|Alignment|Bevel|Border")]
+		[InlineData(typeof(ImageDisplay), "Image Display", "Animation|Border")]
+		[InlineData(typeof(SwitchLever), "Switch Lever", "Value|Switch|UI Control|Border")]
+		[InlineData(typeof(SwitchRocker), "Switch Rocker", "Value|Switch|Bevel|Indicator|UI Control|Outline|Border")]
+		[InlineData(typeof(SwitchRocker3Way), "Switch Rocker 3-Way", "Value|Switch|Stepper|UI Control|Outline|Border")]
+		[InlineData(typeof(SwitchQuad), "Switch Quad", "Switch|Value X|Value Y|Stepper X|Stepper Y|UI Control|Border")]
+		[InlineData(typeof(Valve), "Valve", "Value|Body|Head|UI Control|Border")]
+		[InlineData(typeof(PercentBar), "Percent Bar", "Items|Legend|Value Column|Format|Percent Column|Format|Border")]
+		[InlineData(typeof(PercentPie), "Percent Pie", "Items|Legend|Value Column|Format|Percent Column|Format|Border")]
+		[InlineData(typeof(SpectrumDisplay), "Spectrum Display", "Bars|Peaks|Scale Range|Border")]
+		[InlineData(typeof(SevenSegmentClockSmpte), "Seven Segment Clock SMPTE", "Value|Segment|Outline|Border")]
+		[InlineData(typeof(ObjectCanvas), "Object Canvas", "Display|Items|Border")]
+		[InlineData(typeof(MatrixButtons), "Matrix Buttons", "Buttons|Matrix Settings|Border")]
+		[InlineData(typeof(PhonePad), "Phone Pad", "Buttons|Matrix Settings|Border")]
+		[InlineData(typeof(LcdMatrix), "Lcd Matrix", "Matrix Settings|Cell Settings|Border")]
+		[InlineData(typeof(GaugeTube), "Gauge Tube", "Value|Tube|Scale Display|Generator Auto|Generator Fixed|Text Format|Tick Minor|Tick Mid|Tick Major|Scale Range|Border")]
+		[InlineData(typeof(SlidingScale), "Sliding Scale", "Pointers|Scale Display|Generator Auto|Generator Fixed|Text Format|Tick Minor|Tick Mid|Tick Major|Scale Range|Scale Background|Border")]
+		[InlineData(typeof(SlidingCompass), "Sliding Compass", "Pointers|Scale Display|Generator Auto|Generator Fixed|Text Format|Tick Minor|Tick Mid|Tick Major|Scale Range|Scale Background|Border")]
+		[InlineData(typeof(Knob), "Knob", "Value|Body|Pointer|Off Switch|Scale Display|Generator Auto|Generator Fixed|Text Format|Tick Minor|Tick Mid|Tick Major|Scale Range|UI Control|Border")]
+		[InlineData(typeof(Compass), "Compass", "Pointers|Position Display|Text Format|Ticks|Scale Display|Bezel|Border")]
+		[InlineData(typeof(RotationDisplay), "Rotation Display", "Value|Border")]
+		public void EditorWindowShowsEveryPageBound(Type type, string title, string pages)
+		{
+			ControlBase control = Create(type);
+			using (EditorWindow window = Open(control))
+			{
+				TreeNode root = Root(window);
+				Assert.Equal(title, root.Text);
+				Assert.Equal(pages, string.Join("|", Below(root).Select(n => n.Text)));
+				Assert.Same(control, Page(root).Value);
+				foreach (TreeNode node in new[] { root }.Concat(Below(root)))
+				{
+					PlugInStandard page = Page(node);
+					Assert.NotNull(page.Value);
+					if (page is ScaleGeneratorEditorPlugIn || page is ScaleTickEditorPlugIn) continue;
+					foreach (Control editor in AllControls(page).Where(c => !string.IsNullOrEmpty(c.GetType().GetProperty("PropertyName")?.GetValue(c, null) as string)))
+						Assert.True(editor.Enabled, node.Text + ": " + editor.Name);
+				}
+			}
+		}
+
 		[Fact]
-		public void EditorWindowHasAllTankPagesAndCancelRestores()
+		public void EditorWindowCancelRestores()
 		{
 			Tank tank = BehindCheck.Create<Tank>();
 			tank.Value.AsDouble = 10;
 			bool reverse = tank.ScaleRange.Reverse;
-			using (EditorWindow window = new EditorWindow(tank))
+			using (EditorWindow window = Open(tank))
 			{
-				window.Show();
-				TreeNode root = window.Controls.OfType<TreeView>().Single().Nodes.Cast<TreeNode>().Single();
-				Assert.Equal("Tank", root.Text);
-				Assert.Equal(new[] { "Value", "Pointer", "Body", "Scale Range", "Border" }, root.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray());
-				Assert.Same(tank, ((PlugInStandard)root.Tag).Value);
-				Assert.Same(tank.Body, ((PlugInStandard)root.Nodes[2].Tag).Value);
-				Assert.Same(tank.Border, ((PlugInStandard)root.Nodes[4].Tag).Value);
-
-				EditBox valueBox = Find<EditBox>((PlugInStandard)root.Nodes[0].Tag, "ValueTextBox");
+				TreeNode root = Root(window);
+				EditBox valueBox = Find<EditBox>(Page(root.Nodes[0]), "ValueTextBox");
 				valueBox.Text = "99";
-				PressEnter(valueBox);
-				CheckBox reverseBox = Find<CheckBox>((PlugInStandard)root.Nodes[3].Tag, "ReverseCheckBox");
-				reverseBox.Checked = !reverse;
+				Key(valueBox, Keys.Enter);
+				Find<CheckBox>(Page(root.Nodes[3]), "ReverseCheckBox").Checked = !reverse;
 				Assert.Equal(99, tank.Value.AsDouble);
 				Assert.Equal(!reverse, tank.ScaleRange.Reverse);
 

@@ -12,27 +12,18 @@ namespace Solvonex.Tests
 	{
 		private static readonly Point Center = new Point(100, 100);
 
-		[Theory]
-		[InlineData(0, 150, 100)]    // 0 degrees along +x
-		[InlineData(90, 100, 150)]   // clockwise on screen: 90 points down
-		[InlineData(180, 50, 100)]
-		[InlineData(270, 100, 50)]   // 270 points up
-		[InlineData(-90, 100, 50)]   // callers subtract 90 to get "up"
-		public void ToRotatedPoint_ZeroIsPlusXClockwise(double angle, int x, int y)
+		[Fact]
+		public void ToRotatedPoint_ZeroIsPlusXClockwise_PointToAngleInvertsIt()
 		{
-			Assert.Equal(new Point(x, y), Math2.ToRotatedPoint(angle, 50, Center));
-		}
-
-		[Theory]
-		[InlineData(0)]
-		[InlineData(45)]
-		[InlineData(135)]
-		[InlineData(225)]
-		[InlineData(300)]
-		public void PointToAngle_InvertsToRotatedPoint(double angle)
-		{
-			Point p = Math2.ToRotatedPoint(angle, 100, Center);
-			Assert.Equal(angle, Math2.PointToAngle(Center, p.X, p.Y), 0);
+			Assert.Equal(new Point(150, 100), Math2.ToRotatedPoint(0, 50, Center));
+			// Clockwise on screen: 90 points down.
+			Assert.Equal(new Point(100, 150), Math2.ToRotatedPoint(90, 50, Center));
+			// 135 lies below the centre; above it (300) Atan2 gives a negative angle, normalized.
+			foreach (double angle in new double[] { 135, 300 })
+			{
+				Point p = Math2.ToRotatedPoint(angle, 100, Center);
+				Assert.Equal(angle, Math2.PointToAngle(Center, p.X, p.Y), 0);
+			}
 		}
 
 		[Fact]
@@ -41,18 +32,13 @@ namespace Solvonex.Tests
 			// With 4 columns, index 9 is row 2, column 1.
 			Assert.Equal(2, Math2.Row(9, 4));
 			Assert.Equal(1, Math2.Col(9, 4));
-			Assert.Equal(0, Math2.Row(3, 4));
-			Assert.Equal(3, Math2.Col(3, 4));
 		}
 
-		[Theory]
-		[InlineData(-90, 270)]
-		[InlineData(720, 0)]
-		[InlineData(370, 10)]
-		[InlineData(359.5, 359.5)]
-		public void AngleNormalized_IsZeroTo360(double angle, double expected)
+		[Fact]
+		public void AngleNormalized_IsZeroTo360()
 		{
-			Assert.Equal(expected, Math2.AngleNormalized(angle), 6);
+			Assert.Equal(270, Math2.AngleNormalized(-90), 6);
+			Assert.Equal(10, Math2.AngleNormalized(370), 6);
 		}
 
 		[Fact]

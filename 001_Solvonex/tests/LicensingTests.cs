@@ -7,9 +7,11 @@ namespace Solvonex.Tests
 	public class LicensingTests
 	{
 		[Fact]
-		public void NewTankRefusesWithoutKey()
+		public void NewLicensedControlsRefuseWithoutKey()
 		{
+			// Tank under the Professional provider, Knob under the Standard one.
 			Assert.Throws<LicenseException>(() => new Tank());
+			Assert.Throws<LicenseException>(() => new Solvonex.Instrumentation.Standard.Knob());
 		}
 	}
 }

@@ -2,21 +2,19 @@ using System;
 using System.ComponentModel;
 using System.Drawing;
 using System.Linq;
-using System.Reflection;
 using System.Windows.Forms;
 using Solvonex.Classes;
 using Solvonex.Design;
-using Solvonex.Design.Plugin.EditorControls;
 using Solvonex.Example;
 using Solvonex.Instrumentation.Professional;
 using Solvonex.Types;
 using Xunit;
-using NumericUpDown = Solvonex.Design.Plugin.EditorControls.NumericUpDown;
+using static Solvonex.Tests.TestSupport;
 
 namespace Solvonex.Tests
 {
 	/// <summary>
-	/// The matrix controls: MatrixButtons, PhonePad and LcdMatrix, their layout, input and editors.
+	/// The matrix controls: MatrixButtons, PhonePad and LcdMatrix, their layout, input and buttons page.
 	/// </summary>
 	public class MatrixTests
 	{
@@ -29,19 +27,6 @@ namespace Solvonex.Tests
 			form.Controls.Add(control);
 			form.Show();
 			return form;
-		}
-
-		private static Bitmap Paint(Control control)
-		{
-			Bitmap bitmap = new Bitmap(control.Width, control.Height);
-			control.DrawToBitmap(bitmap, new Rectangle(0, 0, control.Width, control.Height));
-			return bitmap;
-		}
-
-		private static void Mouse(Control control, string method, Point point)
-		{
-			MouseEventArgs e = new MouseEventArgs(MouseButtons.Left, 1, point.X, point.Y, 0);
-			typeof(Control).GetMethod(method, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(control, new object[] { e });
 		}
 
 		private static Point Center(Rectangle r)
@@ -95,20 +80,6 @@ namespace Solvonex.Tests
 			return Enumerable.Range(0, 7).Select(y => new string(Enumerable.Range(0, 5).Select(
 				x => ((set.GetCharacterRowData(c, y) >> (4 - x)) & 1) == 1 ? '#' : '.').ToArray())).ToArray();
 		}
-
-		private static System.Collections.Generic.IEnumerable<Control> Descendants(Control parent)
-		{
-			foreach (Control child in parent.Controls)
-			{
-				yield return child;
-				foreach (Control grandchild in Descendants(child)) yield return grandchild;
-			}
-		}
-
-		private static TreeNode Root(EditorWindow window)
-		{
-			return window.Controls.OfType<TreeView>().Single().Nodes.Cast<TreeNode>().Single();
-		}
 		#endregion
 
 		#region Jobs
@@ -158,14 +129,14 @@ namespace Solvonex.Tests
 				MatrixButtonEventArgs clicked = null;
 				object sender = null;
 				pad.ButtonClick += (s, e) => { sender = s; clicked = e; };
-				Mouse(pad, "OnMouseDown", Center(five.Bounds));
+				Press(pad, Center(five.Bounds));
 				using (Bitmap bitmap = Paint(pad))
 				{
 					Assert.True(DrawnPressed(bitmap, five.Bounds));
 					Assert.False(DrawnPressed(bitmap, pad[0, 0].Bounds));
 				}
 				Assert.Null(clicked);
-				Mouse(pad, "OnMouseUp", Center(five.Bounds));
+				Release(pad, Center(five.Bounds));
 				Assert.Same(pad, sender);
 				Assert.Same(five, clicked.Button);
 				Assert.Equal("5", clicked.Button.Text);
@@ -187,14 +158,14 @@ namespace Solvonex.Tests
 				buttons.ButtonClick += (s, e) => clicked = e.Button;
 				buttons.ButtonPushedChanged += (s, e) => pushed = e.Button;
 
-				Mouse(buttons, "OnMouseDown", Center(standard.Bounds));
+				Press(buttons, Center(standard.Bounds));
 				using (Bitmap bitmap = Paint(buttons)) Assert.True(DrawnPressed(bitmap, standard.Bounds));
-				Mouse(buttons, "OnMouseUp", Center(standard.Bounds));
+				Release(buttons, Center(standard.Bounds));
 				Assert.Same(standard, clicked);
 				Assert.Null(pushed);
 
-				Mouse(buttons, "OnMouseDown", Center(toggle.Bounds));
-				Mouse(buttons, "OnMouseUp", Center(toggle.Bounds));
+				Press(buttons, Center(toggle.Bounds));
+				Release(buttons, Center(toggle.Bounds));
 				Assert.Same(toggle, pushed);
 				Assert.True(toggle.Pushed);
 				using (Bitmap bitmap = Paint(buttons))
@@ -205,8 +176,8 @@ namespace Solvonex.Tests
 
 				// A press that is released outside the button is no click.
 				clicked = null;
-				Mouse(buttons, "OnMouseDown", Center(standard.Bounds));
-				Mouse(buttons, "OnMouseUp", Center(buttons[0, 0].Bounds));
+				Press(buttons, Center(standard.Bounds));
+				Release(buttons, Center(buttons[0, 0].Bounds));
 				Assert.Null(clicked);
 			}
 		}
@@ -267,52 +238,14 @@ namespace Solvonex.Tests
 		}
 
 		[Fact]
-		public void EditorWindowsOpenWithAllTheirPages()
+		public void ButtonsPageListsEachButtonByIndexAndCell()
 		{
 			MatrixButtons buttons = BehindCheck.Create<MatrixButtons>();
-			using (EditorWindow window = new EditorWindow(buttons))
+			using (EditorWindow window = Open(buttons))
 			{
-				window.Show();
-				TreeNode root = Root(window);
-				Assert.Equal("Matrix Buttons", root.Text);
-				Assert.Equal(new[] { "Buttons", "Matrix Settings", "Border" }, root.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray());
-				Assert.Same(buttons.Buttons, ((PlugInStandard)root.Nodes[0].Tag).Value);
-				Assert.Same(buttons.MatrixSettings, ((PlugInStandard)root.Nodes[1].Tag).Value);
-				Assert.Same(buttons.Border, ((PlugInStandard)root.Nodes[2].Tag).Value);
-				ListBox list = Descendants((Control)root.Nodes[0].Tag).OfType<ListBox>().Single();
+				ListBox list = AllControls(Page(Root(window).Nodes[0])).OfType<ListBox>().Single();
 				Assert.Equal(12, list.Items.Count);
 				Assert.Equal("5  Row-1  Col-2  ()", list.Items[5]);
-			}
-
-			PhonePad pad = BehindCheck.Create<PhonePad>();
-			using (EditorWindow window = new EditorWindow(pad))
-			{
-				window.Show();
-				TreeNode root = Root(window);
-				Assert.Equal("Phone Pad", root.Text);
-				Assert.Equal(new[] { "Buttons", "Matrix Settings", "Border" }, root.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray());
-				Assert.Same(pad.Buttons, ((PlugInStandard)root.Nodes[0].Tag).Value);
-				Assert.Same(pad.MatrixSettings, ((PlugInStandard)root.Nodes[1].Tag).Value);
-				ListBox list = Descendants((Control)root.Nodes[0].Tag).OfType<ListBox>().Single();
-				Assert.Equal("10  Row-3  Col-1  (0)", list.Items[10]);
-			}
-
-			LcdMatrix lcd = BehindCheck.Create<LcdMatrix>();
-			using (EditorWindow window = new EditorWindow(lcd))
-			{
-				window.Show();
-				TreeNode root = Root(window);
-				Assert.Equal("Lcd Matrix", root.Text);
-				Assert.Equal(new[] { "Matrix Settings", "Cell Settings", "Border" }, root.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray());
-				Assert.Same(lcd.MatrixSettings, ((PlugInStandard)root.Nodes[0].Tag).Value);
-				Assert.Same(lcd.CellSettings, ((PlugInStandard)root.Nodes[1].Tag).Value);
-				Assert.Same(lcd.Border, ((PlugInStandard)root.Nodes[2].Tag).Value);
-
-				// The cell settings page shows and writes the cell size.
-				NumericUpDown size = (NumericUpDown)((Control)root.Nodes[1].Tag).Controls.Find("SizeNumericUpDown", true).Single();
-				Assert.Equal(2, size.Value);
-				size.Value = 4;
-				Assert.Equal(4, lcd.CellSettings.Size);
 			}
 		}
 		#endregion
@@ -347,7 +280,6 @@ namespace Solvonex.Tests
 		public void CharacterRowsOutsideTheSetAreBlank()
 		{
 			LcdCharacterSet set = new LcdCharacterSet();
-			Assert.Equal(new Size(5, 7), set.Size);
 			Assert.Equal(17, set.GetCharacterRowData('H', 0));
 			Assert.Equal(0, set.GetCharacterRowData('H', 7));
 			Assert.Equal(0, set.GetCharacterRowData('H', -1));

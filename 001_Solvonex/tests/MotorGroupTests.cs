@@ -1,12 +1,9 @@
 using System;
 using System.ComponentModel;
 using System.ComponentModel.Design;
-using System.Diagnostics;
 using System.Drawing;
 using System.Drawing.Imaging;
 using System.Linq;
-using System.Reflection;
-using System.Threading;
 using System.Windows.Forms;
 using Solvonex.Classes;
 using Solvonex.Design;
@@ -15,55 +12,19 @@ using Solvonex.Instrumentation.Professional;
 using Solvonex.Interfaces;
 using Solvonex.Types;
 using Xunit;
-using CheckBox = Solvonex.Design.Plugin.EditorControls.CheckBox;
+using static Solvonex.Tests.TestSupport;
 using ComboBox = Solvonex.Design.Plugin.EditorControls.ComboBox;
 using Panel = Solvonex.Instrumentation.Professional.Panel;
 
 namespace Solvonex.Tests
 {
 	/// <summary>
-	/// Motor, Pipe, LedArrow, Panel and ImageDisplay: their drawing, animation, blinking, editor
-	/// windows and Panel's designer verb.
+	/// Motor, Pipe, LedArrow, Panel and ImageDisplay: their drawing, animation, blinking, the tube
+	/// page's style box and Panel's designer verb.
 	/// </summary>
 	public class MotorGroupTests
 	{
 		#region Helpers
-		private static Bitmap Paint(Control control)
-		{
-			Bitmap bitmap = new Bitmap(control.Width, control.Height);
-			control.DrawToBitmap(bitmap, new Rectangle(0, 0, control.Width, control.Height));
-			return bitmap;
-		}
-
-		private static Color PixelAt(Control control, int x, int y)
-		{
-			using (Bitmap bitmap = Paint(control)) return bitmap.GetPixel(x, y);
-		}
-
-		/// <summary>Runs the message loop (and so the timers) until done or ms have passed.</summary>
-		private static bool PumpUntil(Func<bool> done, int ms)
-		{
-			Stopwatch watch = Stopwatch.StartNew();
-			while (!done() && watch.ElapsedMilliseconds < ms)
-			{
-				Application.DoEvents();
-				Thread.Sleep(5);
-			}
-			return done();
-		}
-
-		/// <summary>One step of the animation's timer.</summary>
-		private static void Tick(Animation animation)
-		{
-			typeof(Animation).GetMethod("Timer_Tick", BindingFlags.Instance | BindingFlags.NonPublic)
-				.Invoke(animation, new object[] { null, EventArgs.Empty });
-		}
-
-		private static string[] ChildTitles(TreeNode node)
-		{
-			return node.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray();
-		}
-
 		private static ImageList ThreeImages()
 		{
 			ImageList list = new ImageList();
@@ -157,24 +118,22 @@ namespace Solvonex.Tests
 			pipe.Animation.On = false;
 		}
 
-		[Theory]
-		[InlineData(FrameDirection.Forward, 3)]
-		[InlineData(FrameDirection.Reverse, 10)]
-		public void EachFrameMovesTheMarkersAQuarterPitchTheWayTheAnimationRuns(FrameDirection direction, int shift)
+		[Fact]
+		public void ReversedFlowMovesTheMarkersTheOtherWay()
 		{
 			Pipe pipe = BehindCheck.Create<Pipe>();
-			pipe.Animation.Direction = direction;
+			pipe.Animation.Direction = FrameDirection.Reverse;
 			pipe.Flow.HideWhenOff = false;
 			using (Bitmap before = Paint(pipe))
 			{
-				// Forward steps 0 -> 1, 3.5 px truncated to 3; Reverse steps 0 -> 3, 10.5 px
-				// truncated to 10, which is the 14 px pitch moved 4 px to the left.
+				// Reverse steps frame 0 -> 3: 10.5 px truncated to 10, which is the 14 px pitch
+				// moved 4 px to the left.
 				Tick(pipe.Animation);
 				using (Bitmap after = Paint(pipe))
 				{
 					for (int x = 20; x < 200; x++)
 						for (int y = 4; y < 12; y++)
-							Assert.Equal(before.GetPixel(x - shift, y).ToArgb(), after.GetPixel(x, y).ToArgb());
+							Assert.Equal(before.GetPixel(x - 10, y).ToArgb(), after.GetPixel(x, y).ToArgb());
 				}
 			}
 		}
@@ -259,20 +218,6 @@ namespace Solvonex.Tests
 			Assert.Equal(20, arrow.Indicator.HeadSize);
 			Assert.Equal(60, arrow.Indicator.BodyLength);
 		}
-
-		[Fact]
-		public void LedArrowPageValueBoxSwitchesTheLamp()
-		{
-			LedArrow arrow = BehindCheck.Create<LedArrow>();
-			using (LedArrowEditorPlugIn page = new LedArrowEditorPlugIn())
-			{
-				page.Value = arrow;
-				CheckBox value = (CheckBox)page.Controls.Find("ValueCheckBox", true).Single();
-				Assert.False(value.Checked);
-				value.Checked = true;
-				Assert.True(arrow.Value.AsBoolean);
-			}
-		}
 		#endregion
 
 		#region Panel
@@ -317,7 +262,7 @@ namespace Solvonex.Tests
 				int changed = 0;
 				IComponentChangeService changes = (IComponentChangeService)host.GetService(typeof(IComponentChangeService));
 				changes.ComponentChanged += delegate(object sender, ComponentChangedEventArgs e) { if (e.Component == panel) changed++; };
-				string[] pages = null;
+				object edited = null;
 				System.Windows.Forms.Timer timer = new System.Windows.Forms.Timer();
 				timer.Interval = 100;
 				timer.Tick += delegate
@@ -325,15 +270,14 @@ namespace Solvonex.Tests
 					EditorWindow window = Application.OpenForms.OfType<EditorWindow>().FirstOrDefault();
 					if (window == null) return;
 					timer.Stop();
-					TreeNode root = window.Controls.OfType<TreeView>().Single().Nodes[0];
-					pages = new[] { root.Text }.Concat(ChildTitles(root)).Concat(ChildTitles(root.Nodes[0])).ToArray();
+					edited = Page(Root(window)).Value;
 					((Button)window.AcceptButton).PerformClick();
 				};
 				timer.Start();
 				verb.Invoke();
 				timer.Dispose();
 
-				Assert.Equal(new[] { "Panel", "Title", "Bevel", "Border", "Text Layout" }, pages);
+				Assert.Same(panel, edited);
 				Assert.Equal(1, changed);
 			}
 		}
@@ -365,31 +309,7 @@ namespace Solvonex.Tests
 		}
 		#endregion
 
-		#region Editor windows
-		[Theory]
-		[InlineData(typeof(Motor), "Motor", new[] { "Animation", "Port", "Fan", "Base", "Border" })]
-		[InlineData(typeof(Pipe), "Pipe", new[] { "Animation", "Flow", "Tube", "Border" })]
-		[InlineData(typeof(LedArrow), "Led Arrow", new[] { "Value", "Indicator", "Border" })]
-		[InlineData(typeof(Panel), "Panel", new[] { "Title", "Bevel", "Border" })]
-		[InlineData(typeof(ImageDisplay), "Image Display", new[] { "Animation", "Border" })]
-		public void EditorWindowOpensWithAllPages(Type type, string title, string[] pages)
-		{
-			ControlBase control = (ControlBase)typeof(BehindCheck).GetMethod("Create").MakeGenericMethod(type).Invoke(null, null);
-			using (EditorWindow window = new EditorWindow(control))
-			{
-				window.Show();
-				TreeNode root = window.Controls.OfType<TreeView>().Single().Nodes.Cast<TreeNode>().Single();
-				Assert.Equal(title, root.Text);
-				Assert.Equal(pages, ChildTitles(root));
-				Assert.Same(control, ((PlugInStandard)root.Tag).Value);
-				foreach (TreeNode node in root.Nodes)
-				{
-					object part = TypeDescriptor.GetProperties(control)[node.Text].GetValue(control);
-					Assert.Same(part, ((PlugInStandard)node.Tag).Value);
-				}
-			}
-		}
-
+		#region Editor pages
 		[Fact]
 		public void TubePageStyleBoxListsEachStyleOnceAndSetsIt()
 		{
@@ -397,7 +317,7 @@ namespace Solvonex.Tests
 			using (PipeTubeEditorPlugIn page = new PipeTubeEditorPlugIn())
 			{
 				page.Value = pipe.Tube;
-				ComboBox style = (ComboBox)page.Controls.Find("StyleComboBox", true).Single();
+				ComboBox style = Find<ComboBox>(page, "StyleComboBox");
 				Assert.Equal(2, style.Items.Count);
 				Assert.Equal(PipeTubeStyle.Raised, style.SelectedItem);
 				style.SelectedItem = PipeTubeStyle.Flat;

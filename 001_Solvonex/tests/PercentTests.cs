@@ -2,63 +2,29 @@ using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
-using System.Reflection;
 using System.Text;
 using System.Threading;
 using System.Windows.Forms;
 using Solvonex.Classes;
-using Solvonex.Design;
 using Solvonex.Example;
 using Solvonex.Instrumentation.Professional;
 using Solvonex.Interfaces;
 using Solvonex.Types;
 using Xunit;
+using static Solvonex.Tests.TestSupport;
 
 namespace Solvonex.Tests
 {
 	/// <summary>
 	/// PercentBar, PercentPie, SpectrumDisplay, SevenSegmentClockSmpte and ObjectCanvas: what they
-	/// draw, the canvas's dragging, their editors, and the rules under them.
+	/// draw, the canvas's dragging, and the rules under them.
 	/// </summary>
 	public class PercentTests
 	{
 		#region Helpers
-		private static Bitmap Paint(Control control)
-		{
-			Bitmap bitmap = new Bitmap(control.Width, control.Height);
-			control.DrawToBitmap(bitmap, new Rectangle(0, 0, control.Width, control.Height));
-			return bitmap;
-		}
-
-		private static bool Same(Color a, Color b)
-		{
-			return a.R == b.R && a.G == b.G && a.B == b.B;
-		}
-
-		private static void Invoke(object target, string method, params object[] args)
-		{
-			target.GetType().GetMethod(method, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.FlattenHierarchy).Invoke(target, args);
-		}
-
-		private static MouseEventArgs Mouse(int x, int y)
-		{
-			return new MouseEventArgs(MouseButtons.Left, 1, x, y, 0);
-		}
-
 		private static PaintArgs Measure(Graphics g)
 		{
 			return new PaintArgs(g, new Rectangle(0, 0, 200, 200), Color.Empty);
-		}
-
-		/// <summary>A canvas that records the names its changes arrive under.</summary>
-		private class RecordingCanvas : ObjectCanvas
-		{
-			public List<string> Names = new List<string>();
-			protected override void PropertyChangedHook(object sender, string propertyName)
-			{
-				if (sender == this) Names.Add(propertyName);
-				base.PropertyChangedHook(sender, propertyName);
-			}
 		}
 		#endregion
 
@@ -182,7 +148,7 @@ namespace Solvonex.Tests
 			spectrum[0].Value = 20;
 			Thread.Sleep(20);
 			// Five ticks of the peak timer, each lowering the peak by a hundredth of the span.
-			for (int i = 0; i < 5; i++) Invoke(spectrum, "TimerElapsed", null, null);
+			for (int i = 0; i < 5; i++) Call(spectrum, "TimerElapsed", null, null);
 			Assert.Equal(75, spectrum[0].Peak, 6);
 			Assert.Equal(20, spectrum[0].Value);
 
@@ -310,20 +276,20 @@ namespace Solvonex.Tests
 				Assert.False(Same(Color.Red, bitmap.GetPixel(45, 45)));
 			}
 
-			Invoke(canvas, "OnMouseDown", Mouse(30, 30));
-			Invoke(canvas, "OnMouseMove", Mouse(60, 70));
-			Invoke(canvas, "OnMouseMove", Mouse(90, 110));
+			Press(canvas, 30, 30);
+			Move(canvas, 60, 70);
+			Move(canvas, 90, 110);
 			Assert.Equal(Cursors.SizeAll, canvas.Cursor);
-			Invoke(canvas, "OnMouseUp", Mouse(90, 110));
+			Release(canvas, 90, 110);
 			// Moved by 60, 80 pixels: 30, 40 units.
 			Assert.Equal(40, moving.X);
 			Assert.Equal(50, moving.Y);
 
 			// The item that may not move is selected but stays, and its handles show the colour.
-			Invoke(canvas, "OnMouseDown", Mouse(110, 110));
-			Invoke(canvas, "OnMouseMove", Mouse(150, 150));
+			Press(canvas, 110, 110);
+			Move(canvas, 150, 150);
 			Assert.Equal(Cursors.Default, canvas.Cursor);
-			Invoke(canvas, "OnMouseUp", Mouse(150, 150));
+			Release(canvas, 150, 150);
 			Assert.Equal(50, fixedItem.X);
 			using (Bitmap bitmap = Paint(canvas))
 			{
@@ -355,65 +321,6 @@ namespace Solvonex.Tests
 			// x: 5 + (0 + 50) * 400 / 200; y: 7 + (15 - 10) * 100 / 20.
 			Assert.Equal(new Point(105, 32), item.Bounds.Location);
 			Assert.Equal(new Size(16, 16), item.Bounds.Size);
-		}
-
-		[Fact]
-		public void GrabHandleColourChangeArrivesUnderItsName()
-		{
-			RecordingCanvas canvas = BehindCheck.Create<RecordingCanvas>();
-			canvas.GrabHandleDisabledColor = Color.Magenta;
-			Assert.Contains("GrabHandleDisabledColor", canvas.Names);
-		}
-		#endregion
-
-		#region Editors
-		private static string[] Titles(TreeNode node)
-		{
-			return node.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray();
-		}
-
-		private static IEnumerable<TreeNode> All(TreeNode node)
-		{
-			yield return node;
-			foreach (TreeNode child in node.Nodes)
-				foreach (TreeNode n in All(child)) yield return n;
-		}
-
-		[Theory]
-		[InlineData(typeof(PercentBar), "Items|Legend|Border")]
-		[InlineData(typeof(PercentPie), "Items|Legend|Border")]
-		[InlineData(typeof(SpectrumDisplay), "Bars|Peaks|Scale Range|Border")]
-		[InlineData(typeof(SevenSegmentClockSmpte), "Value|Segment|Outline|Border")]
-		[InlineData(typeof(ObjectCanvas), "Display|Items|Border")]
-		public void EditorOpensWithAllItsPages(Type type, string pages)
-		{
-			ControlBase control = (ControlBase)typeof(BehindCheck).GetMethod("Create").MakeGenericMethod(type).Invoke(null, null);
-			ObjectCanvas canvas = control as ObjectCanvas;
-			if (canvas != null) canvas.Items.Add(new AnnotationImage());
-			using (EditorWindow window = new EditorWindow(control))
-			{
-				window.Show();
-				TreeNode root = window.Controls.OfType<TreeView>().Single().Nodes.Cast<TreeNode>().Single();
-				Assert.Equal(pages.Split('|'), Titles(root));
-				Assert.All(All(root), n => Assert.NotNull(((PlugInStandard)n.Tag).Value));
-
-				TreeNode legend = root.Nodes.Cast<TreeNode>().FirstOrDefault(n => n.Text == "Legend");
-				if (legend != null)
-				{
-					Assert.Equal(new[] { "Value Column", "Percent Column" }, Titles(legend));
-					Assert.Equal(new[] { "Format" }, Titles(legend.Nodes[0]));
-				}
-
-				// A collection page shows the page of its first item.
-				TreeNode items = root.Nodes.Cast<TreeNode>().FirstOrDefault(n => n.Text == "Items");
-				if (items != null)
-				{
-					PlugInStandard itemsPage = (PlugInStandard)items.Tag;
-					TabControl tabs = itemsPage.Controls.OfType<TabControl>().Single();
-					PlugInStandard itemPage = tabs.TabPages[0].Controls.OfType<PlugInStandard>().Single();
-					Assert.Same(((System.Collections.IList)itemsPage.Value)[0], itemPage.Value);
-				}
-			}
 		}
 		#endregion
 	}

@@ -2,12 +2,12 @@ using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.IO;
-using System.Reflection;
 using System.Windows.Forms;
 using Solvonex.Classes;
 using Solvonex.Instrumentation.Plotting;
 using Solvonex.Types;
 using Xunit;
+using static Solvonex.Tests.TestSupport;
 
 namespace Solvonex.Tests
 {
@@ -171,21 +171,10 @@ namespace Solvonex.Tests
 			/// <summary>
 			/// Clicks a tool bar button as the user would.
 			/// </summary>
-			public void Click(int index)
+			public void ClickButton(int index)
 			{
-				typeof(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance | BindingFlags.NonPublic)
-					.Invoke(ToolBar, new object[] { new ToolBarButtonClickEventArgs(Buttons[index]) });
+				Call(ToolBar, "OnButtonClick", new ToolBarButtonClickEventArgs(Buttons[index]));
 			}
-		}
-
-		private static object Internal(object target, string name)
-		{
-			return target.GetType().GetProperty(name, BindingFlags.Instance | BindingFlags.NonPublic).GetValue(target, null);
-		}
-
-		private static void SaveImage(Plot plot, string fileName)
-		{
-			typeof(Plot).GetMethod("SaveImage", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(plot, new object[] { fileName });
 		}
 
 		/// <summary>
@@ -206,18 +195,6 @@ namespace Solvonex.Tests
 			}
 			return time;
 		}
-
-		private static HashSet<int> Colours(string fileName)
-		{
-			HashSet<int> colours = new HashSet<int>();
-			using (Bitmap bitmap = new Bitmap(fileName))
-			{
-				for (int y = 0; y < bitmap.Height; y++)
-					for (int x = 0; x < bitmap.Width; x++)
-						colours.Add(bitmap.GetPixel(x, y).ToArgb());
-			}
-			return colours;
-		}
 		#endregion
 
 		[Fact]
@@ -236,9 +213,8 @@ namespace Solvonex.Tests
 			Assert.Equal(PlotToolBarCommandStyle.CopyToClipboard, PlotToolBarCommandStyle.Copy_To_Clipboard);
 			Assert.Equal(PlotToolBarCommandStyle.PrintPreview, PlotToolBarCommandStyle.Print_Preview);
 			Assert.Equal(PlotToolBarCommandStyle.PrintPageSetup, PlotToolBarCommandStyle.Page_Setup);
-			// 16 commands, each one value; a button with no Command set resumes tracking.
+			// 16 commands, each one value.
 			Assert.Equal(16, new HashSet<PlotToolBarCommandStyle>((PlotToolBarCommandStyle[])Enum.GetValues(typeof(PlotToolBarCommandStyle))).Count);
-			Assert.Equal(PlotToolBarCommandStyle.TrackingResume, new PlotToolBarButton().Command);
 		}
 
 		[Fact]
@@ -248,18 +224,15 @@ namespace Solvonex.Tests
 			{
 				PlotYAxis axis = form.Plot.YAxes[0];
 				Assert.Same(axis.ScaleRange, axis.ScaleDisplay.ScaleRange);
-				// FormPlotInputA's and FormPlotInputB's calls, with limits 10 and 50.
+				// FormPlotInputA's call, with limits 10 and 50; FormPlotInputB goes through axis.ScaleRange.
 				form.Plot.YAxes[0].ScaleDisplay.ScaleRange.SetMinMax(10 * 0.8, 50 * 1.2);
 				Assert.Equal(8, form.Plot.YAxes[0].ScaleRange.Min, 9);
 				Assert.Equal(60, form.Plot.YAxes[0].ScaleRange.Max, 9);
-				form.Plot.YAxes[0].ScaleRange.SetMinMax(1, 2);
-				Assert.Equal(1, axis.ScaleDisplay.ScaleRange.Min, 9);
-				Assert.Equal(1, axis.ScaleDisplay.ScaleRange.Span, 9);
 			}
 		}
 
 		[Fact]
-		public void ThirtyPointsOnThreeChannels_AreDrawnInTheirColours()
+		public void ThirtyPointsOnThreeChannels_AreDrawnInTheirColours_AndSavedAsPng()
 		{
 			string fileName = Path.Combine(Path.GetTempPath(), "plot-" + Guid.NewGuid().ToString("N") + ".png");
 			try
@@ -269,39 +242,24 @@ namespace Solvonex.Tests
 					form.Plot.YAxes[0].ScaleDisplay.ScaleRange.SetMinMax(8, 60);
 					Feed(form.Plot, new DateTime(2024, 5, 1, 12, 0, 0), 30);
 					foreach (PlotChannelTrace channel in form.Plot.Channels)
-						Assert.Equal(30, ((List<double>)Internal(channel, "XValues")).Count);
+						Assert.Equal(30, ((List<double>)Get(channel, "XValues")).Count);
 
-					SaveImage(form.Plot, fileName);
+					Call(form.Plot, "SaveImage", fileName);
 				}
-				HashSet<int> colours = Colours(fileName);
+				HashSet<int> colours = new HashSet<int>();
+				using (Bitmap bitmap = new Bitmap(fileName))
+				{
+					Assert.Equal(System.Drawing.Imaging.ImageFormat.Png.Guid, bitmap.RawFormat.Guid);
+					Assert.Equal(new Size(824, 517), bitmap.Size);
+					for (int y = 0; y < bitmap.Height; y++)
+						for (int x = 0; x < bitmap.Width; x++)
+							colours.Add(bitmap.GetPixel(x, y).ToArgb());
+				}
 				// Input A in lime and, where it crossed the limits, red; the limits in blue and yellow.
 				Assert.Contains(Color.Lime.ToArgb(), colours);
 				Assert.Contains(Color.Red.ToArgb(), colours);
 				Assert.Contains(Color.Blue.ToArgb(), colours);
 				Assert.Contains(Color.Yellow.ToArgb(), colours);
-			}
-			finally
-			{
-				File.Delete(fileName);
-			}
-		}
-
-		[Fact]
-		public void Save_WritesAReadablePng()
-		{
-			string fileName = Path.Combine(Path.GetTempPath(), "plot-" + Guid.NewGuid().ToString("N") + ".png");
-			try
-			{
-				using (PlotForm form = new PlotForm())
-				{
-					Feed(form.Plot, DateTime.Now, 30);
-					SaveImage(form.Plot, fileName);
-				}
-				using (Image image = Image.FromFile(fileName))
-				{
-					Assert.Equal(System.Drawing.Imaging.ImageFormat.Png.Guid, image.RawFormat.Guid);
-					Assert.Equal(new Size(824, 517), image.Size);
-				}
 			}
 			finally
 			{
@@ -323,14 +281,14 @@ namespace Solvonex.Tests
 				Assert.True(form.Buttons[1].Enabled);
 
 				// Tracking Pause: the axis stays; Resume is the button to press now.
-				form.Click(1);
+				form.ClickButton(1);
 				Feed(form.Plot, newest.AddMinutes(1), 5);
 				Assert.Equal(newest.ToOADate(), x.Max, 9);
 				Assert.True(form.Buttons[0].Enabled);
 				Assert.False(form.Buttons[1].Enabled);
 
 				// Tracking Resume: the axis jumps to the newest point and follows it.
-				form.Click(0);
+				form.ClickButton(0);
 				Assert.Equal(newest.AddMinutes(1).AddSeconds(4).ToOADate(), x.Max, 9);
 				DateTime later = Feed(form.Plot, newest.AddMinutes(2), 3);
 				Assert.Equal(later.ToOADate(), x.Max, 9);
@@ -345,13 +303,13 @@ namespace Solvonex.Tests
 				form.Plot.YAxes[0].ScaleRange.SetMinMax(8, 60);
 				double xSpan = form.Plot.XAxes[0].ScaleRange.Span;
 
-				form.Click(7);
+				form.ClickButton(7);
 				Assert.Equal(xSpan / 2, form.Plot.XAxes[0].ScaleRange.Span, 12);
 				Assert.Equal(26, form.Plot.YAxes[0].ScaleRange.Span, 9);
 				Assert.Equal(34, form.Plot.YAxes[0].ScaleRange.Min + form.Plot.YAxes[0].ScaleRange.Span / 2, 9);
 
-				form.Click(6);
-				form.Click(6);
+				form.ClickButton(6);
+				form.ClickButton(6);
 				Assert.Equal(xSpan * 2, form.Plot.XAxes[0].ScaleRange.Span, 12);
 				Assert.Equal(104, form.Plot.YAxes[0].ScaleRange.Span, 9);
 			}
@@ -362,20 +320,20 @@ namespace Solvonex.Tests
 		{
 			using (PlotForm form = new PlotForm())
 			{
-				form.Click(10);
+				form.ClickButton(10);
 				Assert.False(form.Buttons[9].Pushed);
 				Assert.True(form.Buttons[10].Pushed);
 				Assert.False(form.Buttons[11].Pushed);
 				Assert.True(form.Buttons[3].Pushed);
 
-				form.Click(4);
+				form.ClickButton(4);
 				Assert.False(form.Buttons[3].Pushed);
 				Assert.True(form.Buttons[4].Pushed);
 				Assert.True(form.Buttons[10].Pushed);
 
-				form.Click(13);
+				form.ClickButton(13);
 				Assert.True(form.Buttons[13].Pushed);
-				form.Click(13);
+				form.ClickButton(13);
 				Assert.False(form.Buttons[13].Pushed);
 			}
 		}

@@ -1,59 +1,28 @@
 using System;
-using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
-using System.Reflection;
 using System.Windows.Forms;
 using Solvonex.Classes;
 using Solvonex.Design;
-using Solvonex.Design.Plugin.EditorControls;
 using Solvonex.Example;
 using Solvonex.Instrumentation.Professional;
 using Solvonex.Interfaces;
 using Solvonex.Types;
 using Xunit;
-using ComboBox = Solvonex.Design.Plugin.EditorControls.ComboBox;
+using static Solvonex.Tests.TestSupport;
 using NumericUpDown = Solvonex.Design.Plugin.EditorControls.NumericUpDown;
 
 namespace Solvonex.Tests
 {
 	/// <summary>
 	/// The linear scales: GaugeTube, SlidingScale and SlidingCompass drawing their scales and
-	/// following Value, their editor windows, and the rules of the linear scale display (value to
-	/// pixel, tick generation, clamping to the range).
+	/// following Value, their tick and pointer pages, and the rules of the linear scale display
+	/// (value to pixel, tick generation, clamping to the range).
 	/// </summary>
 	public class ScalesTests
 	{
 		#region Helpers
-		private const BindingFlags Internal = BindingFlags.Instance | BindingFlags.NonPublic;
-
-		private static Bitmap Paint(Control control)
-		{
-			Bitmap bitmap = new Bitmap(control.Width, control.Height);
-			control.DrawToBitmap(bitmap, new Rectangle(0, 0, control.Width, control.Height));
-			return bitmap;
-		}
-
-		/// <summary>
-		/// The ticks the display worked out last: value, label (null when none) and kind.
-		/// </summary>
-		private static List<Tuple<double, string, ScaleTick>> Ticks(ScaleDisplayBase display)
-		{
-			List<Tuple<double, string, ScaleTick>> ticks = new List<Tuple<double, string, ScaleTick>>();
-			foreach (object item in (IEnumerable)typeof(ScaleDisplayBase).GetProperty("TickItems", Internal).GetValue(display))
-			{
-				Type type = item.GetType();
-				ticks.Add(Tuple.Create((double)type.GetProperty("Value", Internal).GetValue(item), (string)type.GetProperty("Text", Internal).GetValue(item), (ScaleTick)type.GetProperty("Tick", Internal).GetValue(item)));
-			}
-			return ticks;
-		}
-
-		private static double[] Values(ScaleDisplayBase display, ScaleTick kind)
-		{
-			return Ticks(display).Where(t => t.Item3 == kind).Select(t => Math.Round(t.Item1, 6)).OrderBy(v => v).ToArray();
-		}
-
 		private static ScaleRangeLinear Range(double min, double span)
 		{
 			ScaleRangeLinear range = new ScaleRangeLinear();
@@ -80,38 +49,11 @@ namespace Solvonex.Tests
 			return display;
 		}
 
-		private static bool IsRed(Color c) { return c.R > 200 && c.G < 60 && c.B < 60; }
-		private static bool IsBlue(Color c) { return c.B > c.R + 60 && c.B > c.G + 60; }
-
 		private static bool RowHas(Bitmap bitmap, int y, int x0, int x1, Func<Color, bool> test)
 		{
 			for (int x = Math.Max(0, x0); x < Math.Min(bitmap.Width, x1); x++)
 				if (test(bitmap.GetPixel(x, y))) return true;
 			return false;
-		}
-
-		private static T Find<T>(Control parent, string name) where T : Control
-		{
-			return (T)parent.Controls.Find(name, true).Single();
-		}
-
-		private static IEnumerable<Control> AllControls(Control parent)
-		{
-			foreach (Control child in parent.Controls)
-			{
-				yield return child;
-				foreach (Control grandChild in AllControls(child)) yield return grandChild;
-			}
-		}
-
-		private static string[] Titles(TreeNode node)
-		{
-			return node.Nodes.Cast<TreeNode>().Select(n => n.Text).ToArray();
-		}
-
-		private static TreeNode Root(EditorWindow window)
-		{
-			return window.Controls.OfType<TreeView>().Single().Nodes.Cast<TreeNode>().Single();
 		}
 		#endregion
 
@@ -219,90 +161,46 @@ namespace Solvonex.Tests
 					Assert.InRange(row, compass.Height / 2 - 2, compass.Height / 2 + 2);
 					Assert.True(RowHas(bitmap, row, 0, 12, IsRed));
 				}
-			}
-		}
-		#endregion
 
-		#region Editor windows
-		[Fact]
-		public void GaugeTube_EditorWindowHasAllPagesAndEditsTheGauge()
-		{
-			GaugeTube gauge = BehindCheck.Create<GaugeTube>();
-			using (EditorWindow window = new EditorWindow(gauge))
-			{
-				window.Show();
-				TreeNode root = Root(window);
-				Assert.Equal("Gauge Tube", root.Text);
-				Assert.Equal(new[] { "Value", "Tube", "Scale Display", "Scale Range", "Border" }, Titles(root));
-				Assert.Equal(new[] { "Generator Auto", "Generator Fixed", "Text Format", "Tick Minor", "Tick Mid", "Tick Major" }, Titles(root.Nodes[2]));
-
-				Find<NumericUpDown>((PlugInStandard)root.Nodes[1].Tag, "WidthNumericUpDown").Value = 30;
-				Assert.Equal(30, gauge.Tube.Width);
-				Find<ComboBox>((PlugInStandard)root.Nodes[1].Tag, "AlignmentComboBox").SelectedItem = AlignmentSide.Left;
-				Assert.Equal(AlignmentSide.Left, gauge.Tube.Alignment);
-
-				PlugInStandard tickMajor = (PlugInStandard)root.Nodes[2].Nodes[5].Tag;
-				Find<NumericUpDown>(tickMajor, "LengthNumericUpDown").Value = 12;
-				Assert.Equal(12, gauge.ScaleDisplay.TickMajor.Length);
-				// The minor ticks have no labels: their text boxes stay disabled.
-				Assert.False(Find<NumericUpDown>((PlugInStandard)root.Nodes[2].Nodes[3].Tag, "TextMarginNumericUpDown").Enabled);
-
-				Find<ComboBox>((PlugInStandard)root.Nodes[2].Tag, "GeneratorStyleComboBox").SelectedItem = ScaleGeneratorStyle.Fixed;
-				Assert.Equal(ScaleGeneratorStyle.Fixed, gauge.ScaleDisplay.GeneratorStyle);
-				Find<NumericUpDown>((PlugInStandard)root.Nodes[2].Nodes[1].Tag, "MajorCountNumericUpDown").Value = 3;
-				Paint(gauge).Dispose();
-				Assert.Equal(new double[] { 0, 50, 100 }, Values(gauge.ScaleDisplay, gauge.ScaleDisplay.TickMajor));
-			}
-		}
-
-		[Fact]
-		public void SlidingScale_EditorWindowHasAllPagesAndEditsTheScale()
-		{
-			SlidingScale scale = BehindCheck.Create<SlidingScale>();
-			using (EditorWindow window = new EditorWindow(scale))
-			{
-				window.Show();
-				TreeNode root = Root(window);
-				Assert.Equal("Sliding Scale", root.Text);
-				Assert.Equal(new[] { "Pointers", "Scale Display", "Scale Range", "Scale Background", "Border" }, Titles(root));
-
-				Find<ComboBox>((PlugInStandard)root.Nodes[3].Tag, "StyleComboBox").SelectedItem = SlidingScaleBackgroundStyle.BGStyleAuto;
-				Assert.Equal(SlidingScaleBackgroundStyle.BGStyleAuto, scale.ScaleBackground.Style);
-
-				// The pointer list adds a pointer and shows the pointer page for it.
-				root.TreeView.SelectedNode = root.Nodes[0];
-				PlugInStandard pointers = (PlugInStandard)root.Nodes[0].Tag;
-				AllControls(pointers).OfType<Button>().Single(b => b.Text == "Add PointerSlidingScale").PerformClick();
-				Assert.Equal(2, scale.Pointers.Count);
-				PointerSlidingScaleEditorPlugIn page = AllControls(pointers).OfType<PointerSlidingScaleEditorPlugIn>().Single();
-				Assert.Same(scale.Pointers[1], page.Value);
-				Find<ComboBox>(page, "AlignmentComboBox").SelectedItem = AlignmentSide.Right;
-				Assert.Equal(AlignmentSide.Right, scale.Pointers[1].Alignment);
-			}
-		}
-
-		[Fact]
-		public void SlidingCompass_EditorWindowHasAllPagesAndEditsTheCompass()
-		{
-			SlidingCompass compass = BehindCheck.Create<SlidingCompass>();
-			using (EditorWindow window = new EditorWindow(compass))
-			{
-				window.Show();
-				TreeNode root = Root(window);
-				Assert.Equal("Sliding Compass", root.Text);
-				Assert.Equal(new[] { "Pointers", "Scale Display", "Scale Range", "Scale Background", "Border" }, Titles(root));
-				Assert.Equal(6, root.Nodes[1].Nodes.Count);
-
-				Find<ComboBox>((PlugInStandard)root.Nodes[1].Tag, "DirectionComboBox").SelectedItem = SideDirection.Left;
-				Assert.Equal(SideDirection.Left, compass.ScaleDisplay.Direction);
-				EditBox span = Find<EditBox>((PlugInStandard)root.Nodes[2].Tag, "SpanTextBox");
-				span.Text = "60";
-				typeof(Control).GetMethod("OnKeyDown", Internal).Invoke(span, new object[] { new KeyEventArgs(Keys.Enter) });
-				Assert.Equal(60, compass.ScaleRange.Span);
+				// A new span is laid round the value again.
+				compass.Value.AsDouble = 0;
+				compass.ScaleRange.Span = 60;
 				Assert.Equal(-30, compass.ScaleRange.Min);
 			}
 		}
 		#endregion
+
+		#region Editor pages
+		[Fact]
+		public void MinorTickPage_DisablesTheLabelEditors()
+		{
+			GaugeTube gauge = BehindCheck.Create<GaugeTube>();
+			using (EditorWindow window = Open(gauge))
+			{
+				TreeNode display = Root(window).Nodes[2];
+				// The minor ticks have no labels: their text boxes stay disabled.
+				Assert.False(Find<NumericUpDown>(Page(display.Nodes[3]), "TextMarginNumericUpDown").Enabled);
+				Assert.True(Find<NumericUpDown>(Page(display.Nodes[5]), "TextMarginNumericUpDown").Enabled);
+			}
+		}
+
+		[Fact]
+		public void PointerList_AddsAPointerAndShowsItsPage()
+		{
+			SlidingScale scale = BehindCheck.Create<SlidingScale>();
+			using (EditorWindow window = Open(scale))
+			{
+				TreeNode root = Root(window);
+				root.TreeView.SelectedNode = root.Nodes[0];
+				PlugInStandard pointers = Page(root.Nodes[0]);
+				AllControls(pointers).OfType<Button>().Single(b => b.Text == "Add PointerSlidingScale").PerformClick();
+				Assert.Equal(2, scale.Pointers.Count);
+				PointerSlidingScaleEditorPlugIn page = AllControls(pointers).OfType<PointerSlidingScaleEditorPlugIn>().Single();
+				Assert.Same(scale.Pointers[1], page.Value);
+			}
+		}
+		#endregion
+
 		#region Rules of the linear scale display
 		[Fact]
 		public void ValueToPixels_MinAtTheBottomMaxAtTheTop_ReverseSwapsThem()

@@ -1,80 +1,25 @@
 using System;
 using System.Collections.Generic;
-using System.Diagnostics;
 using System.Drawing;
 using System.Linq;
-using System.Reflection;
-using System.Threading;
 using System.Windows.Forms;
 using Solvonex.Classes;
-using Solvonex.Design;
 using Solvonex.Example;
 using Solvonex.Instrumentation.Professional;
 using Solvonex.Interfaces;
 using Solvonex.Types;
 using Xunit;
+using static Solvonex.Tests.TestSupport;
 
 namespace Solvonex.Tests
 {
 	/// <summary>
 	/// The switch family and the valve: drawing in their states, mouse, keys and wheel changing
-	/// Value with ValueChanged, stepping while held, and their editor windows.
+	/// Value with ValueChanged, and stepping while held.
 	/// </summary>
 	public class SwitchTests
 	{
 		#region Helpers
-		/// <summary>Paints the control once, which lays out the hit areas its mouse code tests.</summary>
-		private static Bitmap Paint(Control control)
-		{
-			Bitmap bitmap = new Bitmap(control.Width, control.Height);
-			control.DrawToBitmap(bitmap, new Rectangle(0, 0, control.Width, control.Height));
-			return bitmap;
-		}
-
-		private static void Raise(Control control, string name, EventArgs e)
-		{
-			typeof(Control).GetMethod(name, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(control, new object[] { e });
-		}
-
-		private static void Press(Control control, int x, int y)
-		{
-			Raise(control, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, x, y, 0));
-		}
-
-		private static void Release(Control control, int x, int y)
-		{
-			Raise(control, "OnMouseUp", new MouseEventArgs(MouseButtons.Left, 1, x, y, 0));
-		}
-
-		private static void Click(Control control, int x, int y)
-		{
-			Paint(control);
-			Press(control, x, y);
-			Release(control, x, y);
-		}
-
-		private static void Wheel(Control control, int delta)
-		{
-			Raise(control, "OnMouseWheel", new MouseEventArgs(MouseButtons.None, 0, control.Width / 2, control.Height / 2, delta));
-		}
-
-		private static void Key(Control control, Keys key)
-		{
-			Raise(control, "OnKeyDown", new KeyEventArgs(key));
-			Raise(control, "OnKeyUp", new KeyEventArgs(key));
-		}
-
-		/// <summary>Runs the message loop (and so the timers) until done or the time is up.</summary>
-		private static void Pump(int milliseconds, Func<bool> done)
-		{
-			Stopwatch watch = Stopwatch.StartNew();
-			while (watch.ElapsedMilliseconds < milliseconds && !done())
-			{
-				Application.DoEvents();
-				Thread.Sleep(5);
-			}
-		}
-
 		/// <summary>The number of different colours in part of the bitmap.</summary>
 		private static int ColorCount(Bitmap bitmap, Rectangle part)
 		{
@@ -146,7 +91,7 @@ namespace Solvonex.Tests
 			lever.UIControl.MouseControlStyle = MouseControlStyleSwitchLever.DragToDestination;
 			Paint(lever);
 			Press(lever, 14, 10);
-			Raise(lever, "OnMouseMove", new MouseEventArgs(MouseButtons.Left, 0, 14, 42, 0));
+			Move(lever, 14, 42);
 			Release(lever, 14, 42);
 			Assert.False(lever.Value.AsBoolean);
 		}
@@ -214,11 +159,11 @@ namespace Solvonex.Tests
 			Paint(quad);
 			Press(quad, quad.Width / 2, quad.Height / 6);
 			Assert.Equal(1, quad.ValueY.AsDouble);
-			Pump(3000, () => quad.ValueY.AsDouble >= 4);
+			PumpUntil(() => quad.ValueY.AsDouble >= 4, 3000);
 			Release(quad, quad.Width / 2, quad.Height / 6);
 			double held = quad.ValueY.AsDouble;
 			Assert.True(held >= 4);
-			Pump(200, () => false);
+			PumpUntil(() => false, 200);
 			Assert.Equal(held, quad.ValueY.AsDouble);
 			Assert.Equal(0, quad.ValueX.AsDouble);
 			Assert.Equal(Enumerable.Range(1, (int)held).Select(i => (double)i), values);
@@ -265,12 +210,12 @@ namespace Solvonex.Tests
 			Paint(rocker);
 			Press(rocker, 14, 12);
 			Assert.Equal(DirectionState.Increasing, rocker.State);
-			Pump(3000, () => rocker.Value.AsDouble >= 4);
+			PumpUntil(() => rocker.Value.AsDouble >= 4, 3000);
 			// Released over the other half: the stepping still ends.
 			Release(rocker, 14, 40);
 			double held = rocker.Value.AsDouble;
 			Assert.True(held >= 4);
-			Pump(200, () => false);
+			PumpUntil(() => false, 200);
 			Assert.Equal(held, rocker.Value.AsDouble);
 			Assert.Equal((int)held, changes);
 			Assert.Equal(DirectionState.None, rocker.State);
@@ -365,57 +310,6 @@ namespace Solvonex.Tests
 			steps.StartStep(DirectionState.Decrement);
 			Assert.Equal(5, stepper.Value.AsDouble);
 			stepper.Dispose();
-		}
-		#endregion
-
-		#region Editors
-		public static IEnumerable<object[]> EditorPages()
-		{
-			yield return new object[] { typeof(SwitchLever), "Switch Lever", new[] { "Value", "Switch", "UI Control", "Border" } };
-			yield return new object[] { typeof(SwitchRocker), "Switch Rocker", new[] { "Value", "Switch", "Bevel", "Indicator", "UI Control", "Outline", "Border" } };
-			yield return new object[] { typeof(SwitchRocker3Way), "Switch Rocker 3-Way", new[] { "Value", "Switch", "Stepper", "UI Control", "Outline", "Border" } };
-			yield return new object[] { typeof(SwitchQuad), "Switch Quad", new[] { "Switch", "Value X", "Value Y", "Stepper X", "Stepper Y", "UI Control", "Border" } };
-			yield return new object[] { typeof(Valve), "Valve", new[] { "Value", "Body", "Head", "UI Control", "Border" } };
-		}
-
-		private static IEnumerable<TreeNode> Below(TreeNode node)
-		{
-			foreach (TreeNode child in node.Nodes)
-			{
-				yield return child;
-				foreach (TreeNode grandChild in Below(child)) yield return grandChild;
-			}
-		}
-
-		private static IEnumerable<Control> Bound(Control parent)
-		{
-			foreach (Control child in parent.Controls)
-			{
-				PropertyInfo name = child.GetType().GetProperty("PropertyName");
-				if (name != null && !string.IsNullOrEmpty((string)name.GetValue(child, null))) yield return child;
-				foreach (Control grandChild in Bound(child)) yield return grandChild;
-			}
-		}
-
-		[Theory]
-		[MemberData(nameof(EditorPages))]
-		public void EditorWindow_OpensWithAllPagesBound(Type type, string title, string[] pages)
-		{
-			ControlBase control = (ControlBase)typeof(BehindCheck).GetMethod("Create").MakeGenericMethod(type).Invoke(null, null);
-			using (EditorWindow window = new EditorWindow(control))
-			{
-				window.Show();
-				TreeNode root = window.Controls.OfType<TreeView>().Single().Nodes.Cast<TreeNode>().Single();
-				Assert.Equal(title, root.Text);
-				Assert.Equal(pages, Below(root).Select(n => n.Text).ToArray());
-				foreach (TreeNode node in new[] { root }.Concat(Below(root)))
-				{
-					PlugInStandard page = (PlugInStandard)node.Tag;
-					Assert.NotNull(page.Value);
-					foreach (Control editor in Bound(page))
-						Assert.True(editor.Enabled, node.Text + ": " + editor.Name);
-				}
-			}
 		}
 		#endregion
 	}

@@ -6,12 +6,9 @@ namespace Solvonex.Instrumentation.Standard
 
 	using System;
 	using System.ComponentModel;
-	using System.Drawing;
-	using System.Windows.Forms;
 
 	using Solvonex.Classes;
 	using Solvonex.Delegates;
-	using Solvonex.Interfaces;
 
 	#endregion
 
@@ -24,13 +21,12 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("DisplayDouble"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class DisplayDouble : ControlBase
+	public class DisplayDouble : DisplayBase
 	{
 		#region private variables...
 
 		private ValueDouble				m_Value;
 		private TextFormatDouble		m_TextFormatting;
-		private TextLayoutFull			m_TextLayout;
 
 		#endregion
 
@@ -58,43 +54,31 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			DoCreate();
 		}
-
-		~DisplayDouble()
-		{
-			this.Dispose();
-		}
 		#endregion
 
 		#region public methods
 
 		protected override void CreateObjects()
 		{
+			base.CreateObjects();
+
 			m_Value = new ValueDouble();
 			AddSubClass(Value);
 
 			m_TextFormatting = new TextFormatDouble();
 			AddSubClass(TextFormatting);
 
-			m_TextLayout = new TextLayoutFull();
-			AddSubClass(TextLayout);
-
 			Value.Changed += new ValueDoubleEventHandler(OnValueChanged);
-		}
-
-		protected override void SetDefaults()
-		{
-			base.SetDefaults();
-
-			// The number sits in the middle of the control unless the layout says otherwise.
-			this.TextLayout.AlignmentHorizontal.Style = StringAlignment.Center;
-			this.TextLayout.AlignmentVertical.Style = StringAlignment.Center;
 		}
 		#endregion
 
 		#region protected methods
-		protected override Size GetDefaultSize()
+		protected override string ValueText
 		{
-			return new Size(100, 20);
+			get
+			{
+				return this.TextFormatting.GetText(Value.AsDouble);
+			}
 		}
 		#endregion
 
@@ -102,6 +86,8 @@ namespace Solvonex.Instrumentation.Standard
 
 		#region Value
 
+		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
+		private void ResetValue() { Value.ResetToDefault(); }
 		/// <summary>
 		/// The displayed value.
 		/// </summary>
@@ -111,30 +97,16 @@ namespace Solvonex.Instrumentation.Standard
 		[Bindable(true)]
 		public ValueDouble Value
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				// Only the number is copied, so handlers attached to m_Value stay connected.
-				m_Value.AsDouble = value.AsDouble;
-			}
-		}
-
-		private bool ShouldSerializeValue()
-		{
-			return Value.ShouldSerialize();
-		}
-
-		private void ResetValue()
-		{
-			Value.ResetToDefault();
+			get { return m_Value; }
+			// Only the number is copied, so handlers attached to m_Value stay connected.
+			set { m_Value.AsDouble = value.AsDouble; }
 		}
 		#endregion
 
 		#region TextFormatting
 
+		private bool ShouldSerializeTextFormatting() { return TextFormatting.ShouldSerialize(); }
+		private void ResetTextFormatting() { TextFormatting.ResetToDefault(); }
 		/// <summary>
 		/// How the number is turned into text.
 		/// </summary>
@@ -143,47 +115,7 @@ namespace Solvonex.Instrumentation.Standard
 		Description("How the number is turned into text.")]
 		public TextFormatDouble TextFormatting
 		{
-			get
-			{
-				return m_TextFormatting;
-			}
-		}
-
-		private bool ShouldSerializeTextFormatting()
-		{
-			return TextFormatting.ShouldSerialize();
-		}
-
-		private void ResetTextFormatting()
-		{
-			TextFormatting.ResetToDefault();
-		}
-		#endregion
-
-		#region TextLayout
-
-		/// <summary>
-		/// Where the text is placed in the control.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("Where the text is placed in the control.")]
-		public TextLayoutFull TextLayout
-		{
-			get
-			{
-				return m_TextLayout;
-			}
-		}
-
-		private bool ShouldSerializeTextLayout()
-		{
-			return TextLayout.ShouldSerialize();
-		}
-
-		private void ResetTextLayout()
-		{
-			TextLayout.ResetToDefault();
+			get { return m_TextFormatting; }
 		}
 		#endregion
 
@@ -196,17 +128,6 @@ namespace Solvonex.Instrumentation.Standard
 			if(ValueChanged != null)
 				ValueChanged(this, e);
 		}
-
-		#region DoPaint
-		/// <summary>
-		/// Draws the formatted value in the control's font and fore colour.
-		/// </summary>
-		protected override void DoPaint(PaintArgs p)
-		{
-			string text = this.TextFormatting.GetText(Value.AsDouble);
-			((ITextLayoutBase)this.TextLayout).Draw(p.Graphics, this.Font, p.Graphics.Brush(this.ForeColor), text, p.DrawRectangle);
-		}
-		#endregion
 
 		#endregion
 	}

@@ -6,12 +6,9 @@ namespace Solvonex.Instrumentation.Standard
 
 	using System;
 	using System.ComponentModel;
-	using System.Drawing;
-	using System.Windows.Forms;
 
 	using Solvonex.Classes;
 	using Solvonex.Delegates;
-	using Solvonex.Interfaces;
 
 	#endregion
 
@@ -24,12 +21,11 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("DisplayString"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class DisplayString : ControlBase
+	public class DisplayString : DisplayBase
 	{
 		#region private variables...
 
 		private ValueString				m_Value;
-		private TextLayoutFull			m_TextLayout;
 
 		#endregion
 
@@ -57,40 +53,28 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			DoCreate();
 		}
-
-		~DisplayString()
-		{
-			this.Dispose();
-		}
 		#endregion
 
 		#region public methods
 
 		protected override void CreateObjects()
 		{
+			base.CreateObjects();
+
 			m_Value = new ValueString();
 			AddSubClass(Value);
 
-			m_TextLayout = new TextLayoutFull();
-			AddSubClass(TextLayout);
-
 			Value.Changed += new ValueStringEventHandler(OnValueChanged);
-		}
-
-		protected override void SetDefaults()
-		{
-			base.SetDefaults();
-
-			// The text sits in the middle of the control unless the layout says otherwise.
-			this.TextLayout.AlignmentHorizontal.Style = StringAlignment.Center;
-			this.TextLayout.AlignmentVertical.Style = StringAlignment.Center;
 		}
 		#endregion
 
 		#region protected methods
-		protected override Size GetDefaultSize()
+		protected override string ValueText
 		{
-			return new Size(100, 20);
+			get
+			{
+				return Value.AsString ?? "";
+			}
 		}
 		#endregion
 
@@ -98,6 +82,8 @@ namespace Solvonex.Instrumentation.Standard
 
 		#region Value
 
+		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
+		private void ResetValue() { Value.ResetToDefault(); }
 		/// <summary>
 		/// The displayed text.
 		/// </summary>
@@ -107,52 +93,9 @@ namespace Solvonex.Instrumentation.Standard
 		[Bindable(true)]
 		public ValueString Value
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				// Only the text is copied, so handlers attached to m_Value stay connected.
-				m_Value.AsString = value.AsString;
-			}
-		}
-
-		private bool ShouldSerializeValue()
-		{
-			return Value.ShouldSerialize();
-		}
-
-		private void ResetValue()
-		{
-			Value.ResetToDefault();
-		}
-		#endregion
-
-		#region TextLayout
-
-		/// <summary>
-		/// Where the text is placed in the control.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("Where the text is placed in the control.")]
-		public TextLayoutFull TextLayout
-		{
-			get
-			{
-				return m_TextLayout;
-			}
-		}
-
-		private bool ShouldSerializeTextLayout()
-		{
-			return TextLayout.ShouldSerialize();
-		}
-
-		private void ResetTextLayout()
-		{
-			TextLayout.ResetToDefault();
+			get { return m_Value; }
+			// Only the text is copied, so handlers attached to m_Value stay connected.
+			set { m_Value.AsString = value.AsString; }
 		}
 		#endregion
 
@@ -165,16 +108,6 @@ namespace Solvonex.Instrumentation.Standard
 			if(ValueChanged != null)
 				ValueChanged(this, e);
 		}
-
-		#region DoPaint
-		/// <summary>
-		/// Draws the text in the control's font and fore colour.
-		/// </summary>
-		protected override void DoPaint(PaintArgs p)
-		{
-			((ITextLayoutBase)this.TextLayout).Draw(p.Graphics, this.Font, p.Graphics.Brush(this.ForeColor), Value.AsString ?? "", p.DrawRectangle);
-		}
-		#endregion
 
 		#endregion
 	}

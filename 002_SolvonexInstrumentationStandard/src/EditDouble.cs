@@ -6,9 +6,7 @@ namespace Solvonex.Instrumentation.Standard
 
 	using System;
 	using System.ComponentModel;
-	using System.Drawing;
 	using System.Globalization;
-	using System.Windows.Forms;
 
 	using Solvonex.Classes;
 	using Solvonex.Delegates;
@@ -76,7 +74,6 @@ namespace Solvonex.Instrumentation.Standard
 
 			Value.Changed += new ValueDoubleEventHandler(OnValueChanged);
 		}
-
 		#endregion
 
 		#region protected methods
@@ -111,6 +108,8 @@ namespace Solvonex.Instrumentation.Standard
 
 		#region Value
 
+		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
+		private void ResetValue() { Value.ResetToDefault(); }
 		/// <summary>
 		/// The number, with the range it is kept in.
 		/// </summary>
@@ -120,30 +119,16 @@ namespace Solvonex.Instrumentation.Standard
 		[Bindable(true)]
 		public ValueDoubleMinMax Value
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				// Only the number is copied, so handlers attached to m_Value stay connected.
-				m_Value.AsDouble = value.AsDouble;
-			}
-		}
-
-		private bool ShouldSerializeValue()
-		{
-			return Value.ShouldSerialize();
-		}
-
-		private void ResetValue()
-		{
-			Value.ResetToDefault();
+			get { return m_Value; }
+			// Only the number is copied, so handlers attached to m_Value stay connected.
+			set { m_Value.AsDouble = value.AsDouble; }
 		}
 		#endregion
 
 		#region TextFormatting
 
+		private bool ShouldSerializeTextFormatting() { return TextFormatting.ShouldSerialize(); }
+		private void ResetTextFormatting() { TextFormatting.ResetToDefault(); }
 		/// <summary>
 		/// How the number is turned into text.
 		/// </summary>
@@ -152,20 +137,7 @@ namespace Solvonex.Instrumentation.Standard
 		Description("How the number is turned into text.")]
 		public TextFormatDouble TextFormatting
 		{
-			get
-			{
-				return m_TextFormatting;
-			}
-		}
-
-		private bool ShouldSerializeTextFormatting()
-		{
-			return TextFormatting.ShouldSerialize();
-		}
-
-		private void ResetTextFormatting()
-		{
-			TextFormatting.ResetToDefault();
+			get { return m_TextFormatting; }
 		}
 		#endregion
 

@@ -6,8 +6,6 @@ namespace Solvonex.Instrumentation.Standard
 
 	using System;
 	using System.ComponentModel;
-	using System.Drawing;
-	using System.Windows.Forms;
 
 	using Solvonex.Classes;
 	using Solvonex.Delegates;
@@ -24,16 +22,11 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("EditString"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class EditString : ControlBase
+	public class EditString : EditBase
 	{
 		#region private variables...
 
 		private ValueString				m_Value;
-		private TextBox					m_TextBox;
-		// True once the user has typed since the value was last shown.
-		private bool					m_Edited;
-		// True while the box's text is set from the value, so that is not taken as typing.
-		private bool					m_Showing;
 
 		#endregion
 
@@ -61,26 +54,13 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			DoCreate();
 		}
-
-		~EditString()
-		{
-			this.Dispose();
-		}
 		#endregion
 
 		#region public methods
 
 		protected override void CreateObjects()
 		{
-			// The typing is done in a text box that fills the control; the control itself is no
-			// tab stop, so TAB goes straight into and out of the box.
-			m_TextBox = new TextBox();
-			m_TextBox.Dock = DockStyle.Fill;
-			m_TextBox.TextChanged += new EventHandler(TextBox_TextChanged);
-			m_TextBox.KeyDown += new KeyEventHandler(TextBox_KeyDown);
-			m_TextBox.Leave += new EventHandler(TextBox_Leave);
-			this.Controls.Add(m_TextBox);
-			this.TabStop = false;
+			base.CreateObjects();
 
 			m_Value = new ValueString();
 			AddSubClass(Value);
@@ -92,37 +72,25 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			base.SetDefaults();
 
-			this.MaxLength = 32767;
 			this.PasswordChar = '\0';
-			this.TextAlign = HorizontalAlignment.Left;
-
-			ShowValue();
 		}
 		#endregion
 
 		#region protected methods
-		protected override Size GetDefaultSize()
+		protected override string ValueText
 		{
-			return new Size(100, 20);
+			get
+			{
+				return Value.AsString;
+			}
 		}
 
 		/// <summary>
-		/// A new value is shown in the box at once.
+		/// Takes what the user typed as the value.
 		/// </summary>
-		protected override void PropertyChangedHook(object sender, string propertyName)
+		protected override void TakeText(string text)
 		{
-			if(sender == this.Value)
-				ShowValue();
-
-			base.PropertyChangedHook(sender, propertyName);
-		}
-
-		/// <summary>
-		/// Focus given to the control goes on to the text box.
-		/// </summary>
-		protected override void InternalOnGotFocus(EventArgs e)
-		{
-			m_TextBox.Focus();
+			Value.AsString = text;
 		}
 		#endregion
 
@@ -130,6 +98,8 @@ namespace Solvonex.Instrumentation.Standard
 
 		#region Value
 
+		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
+		private void ResetValue() { Value.ResetToDefault(); }
 		/// <summary>
 		/// The text.
 		/// </summary>
@@ -139,45 +109,9 @@ namespace Solvonex.Instrumentation.Standard
 		[Bindable(true)]
 		public ValueString Value
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				// Only the text is copied, so handlers attached to m_Value stay connected.
-				m_Value.AsString = value.AsString;
-			}
-		}
-
-		private bool ShouldSerializeValue()
-		{
-			return Value.ShouldSerialize();
-		}
-
-		private void ResetValue()
-		{
-			Value.ResetToDefault();
-		}
-		#endregion
-
-		#region MaxLength
-
-		private bool ShouldSerializeMaxLength() { return PropertyShouldSerialize("MaxLength"); }
-		private void ResetMaxLength() { PropertyReset("MaxLength"); }
-		/// <summary>
-		/// The most characters the user can type.
-		/// </summary>
-		[Category("Solvonex"),
-		Description("The most characters the user can type.")]
-		public int MaxLength
-		{
-			get { return m_TextBox.MaxLength; }
-			set
-			{
-				PropertyUpdateDefault("MaxLength", value);
-				m_TextBox.MaxLength = value;
-			}
+			get { return m_Value; }
+			// Only the text is copied, so handlers attached to m_Value stay connected.
+			set { m_Value.AsString = value.AsString; }
 		}
 		#endregion
 
@@ -192,31 +126,11 @@ namespace Solvonex.Instrumentation.Standard
 		Description("The character shown for each typed one.")]
 		public char PasswordChar
 		{
-			get { return m_TextBox.PasswordChar; }
+			get { return this.TextBox.PasswordChar; }
 			set
 			{
 				PropertyUpdateDefault("PasswordChar", value);
-				m_TextBox.PasswordChar = value;
-			}
-		}
-		#endregion
-
-		#region TextAlign
-
-		private bool ShouldSerializeTextAlign() { return PropertyShouldSerialize("TextAlign"); }
-		private void ResetTextAlign() { PropertyReset("TextAlign"); }
-		/// <summary>
-		/// Where the text sits in the box.
-		/// </summary>
-		[Category("Solvonex"),
-		Description("Where the text sits in the box.")]
-		public HorizontalAlignment TextAlign
-		{
-			get { return m_TextBox.TextAlign; }
-			set
-			{
-				PropertyUpdateDefault("TextAlign", value);
-				m_TextBox.TextAlign = value;
+				this.TextBox.PasswordChar = value;
 			}
 		}
 		#endregion
@@ -224,59 +138,6 @@ namespace Solvonex.Instrumentation.Standard
 		#endregion
 
 		#region private methods
-
-		/// <summary>
-		/// Puts the value in the box, on the control's own thread.
-		/// </summary>
-		private void ShowValue()
-		{
-			if(this.InvokeRequired)
-			{
-				if(this.IsHandleCreated)
-					this.BeginInvoke(new MethodInvoker(ShowValue));
-				return;
-			}
-
-			m_Showing = true;
-			try
-			{
-				m_TextBox.Text = Value.AsString;
-			}
-			finally
-			{
-				m_Showing = false;
-			}
-			m_Edited = false;
-		}
-
-		/// <summary>
-		/// Takes what the user typed as the value.
-		/// </summary>
-		private void TakeText()
-		{
-			if(!m_Edited)
-				return;
-
-			m_Edited = false;
-			Value.AsString = m_TextBox.Text;
-		}
-
-		private void TextBox_TextChanged(object sender, EventArgs e)
-		{
-			if(!m_Showing)
-				m_Edited = true;
-		}
-
-		private void TextBox_KeyDown(object sender, KeyEventArgs e)
-		{
-			if(e.KeyCode == Keys.Enter)
-				TakeText();
-		}
-
-		private void TextBox_Leave(object sender, EventArgs e)
-		{
-			TakeText();
-		}
 
 		private void OnValueChanged(object sender, ValueStringEventArgs e)
 		{

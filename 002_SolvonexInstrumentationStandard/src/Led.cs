@@ -86,6 +86,8 @@ namespace Solvonex.Instrumentation.Standard
 
 		#region Value
 
+		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
+		private void ResetValue() { Value.ResetToDefault(); }
 		/// <summary>
 		/// The state of the LED; true lights it.
 		/// </summary>
@@ -95,25 +97,9 @@ namespace Solvonex.Instrumentation.Standard
 		[Bindable(true)]
 		public ValueBoolean Value
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				// Only the state is copied, so handlers attached to m_Value stay connected.
-				m_Value.AsBoolean = value.AsBoolean;
-			}
-		}
-
-		private bool ShouldSerializeValue()
-		{
-			return Value.ShouldSerialize();
-		}
-
-		private void ResetValue()
-		{
-			Value.ResetToDefault();
+			get { return m_Value; }
+			// Only the state is copied, so handlers attached to m_Value stay connected.
+			set { m_Value.AsBoolean = value.AsBoolean; }
 		}
 		#endregion
 
@@ -134,17 +120,23 @@ namespace Solvonex.Instrumentation.Standard
 		protected override void DoPaint(PaintArgs p)
 		{
 			int size = Math.Min(p.Width, p.Height) - 1;
-			if(size <= 0)
-				return;
+			if(size > 0)
+				DrawLed(p, new Rectangle(p.Left + (p.Width - size) / 2, p.Top + (p.Height - size) / 2, size, size));
+		}
+		#endregion
 
-			Rectangle r = new Rectangle(p.Left + (p.Width - size) / 2, p.Top + (p.Height - size) / 2, size, size);
+		/// <summary>
+		/// Draws the LED as a circle in r: lime while Value is true, a dim lime while it is false,
+		/// with a darker rim.
+		/// </summary>
+		protected void DrawLed(PaintArgs p, Rectangle r)
+		{
 			Color color = Value.AsBoolean ? ColorActive : iColors.ToOffColor(ColorActive);
 
 			p.Graphics.SmoothingMode = SmoothingMode.AntiAlias;
 			p.Graphics.FillEllipse(p.Graphics.Brush(color), r);
 			p.Graphics.DrawEllipse(p.Graphics.Pen(iColors.Darken2(color)), r);
 		}
-		#endregion
 
 		#endregion
 	}

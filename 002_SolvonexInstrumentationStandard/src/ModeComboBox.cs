@@ -24,7 +24,7 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("ModeComboBox"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class ModeComboBox : ControlBase
+	public class ModeComboBox : HostedControlBase
 	{
 		#region private variables...
 
@@ -57,25 +57,16 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			DoCreate();
 		}
-
-		~ModeComboBox()
-		{
-			this.Dispose();
-		}
 		#endregion
 
 		#region public methods
 
 		protected override void CreateObjects()
 		{
-			// The list is a drop-down list box that fills the control; the control itself is no
-			// tab stop, so TAB goes straight into and out of the list box.
 			m_ComboBox = new ComboBox();
 			m_ComboBox.DropDownStyle = ComboBoxStyle.DropDownList;
-			m_ComboBox.Dock = DockStyle.Fill;
 			m_ComboBox.SelectedIndexChanged += new EventHandler(ComboBox_SelectedIndexChanged);
-			this.Controls.Add(m_ComboBox);
-			this.TabStop = false;
+			Host(m_ComboBox);
 
 			m_Value = new ValueInteger();
 			AddSubClass(Value);
@@ -95,7 +86,7 @@ namespace Solvonex.Instrumentation.Standard
 		/// </summary>
 		protected override void Loaded()
 		{
-			SelectValue();
+			ShowValue();
 		}
 
 		/// <summary>
@@ -106,26 +97,7 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			base.OnVisibleChanged(e);
 			if(this.Visible)
-				SelectValue();
-		}
-
-		/// <summary>
-		/// A Value set by code selects its item.
-		/// </summary>
-		protected override void PropertyChangedHook(object sender, string propertyName)
-		{
-			if(sender == this.Value)
-				SelectValue();
-
-			base.PropertyChangedHook(sender, propertyName);
-		}
-
-		/// <summary>
-		/// Focus given to the control goes on to the list box.
-		/// </summary>
-		protected override void InternalOnGotFocus(EventArgs e)
-		{
-			m_ComboBox.Focus();
+				ShowValue();
 		}
 		#endregion
 
@@ -133,6 +105,8 @@ namespace Solvonex.Instrumentation.Standard
 
 		#region Value
 
+		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
+		private void ResetValue() { Value.ResetToDefault(); }
 		/// <summary>
 		/// The Value of the selected item.
 		/// </summary>
@@ -142,25 +116,9 @@ namespace Solvonex.Instrumentation.Standard
 		[Bindable(true)]
 		public ValueInteger Value
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				// Only the number is copied, so handlers attached to m_Value stay connected.
-				m_Value.AsInteger = value.AsInteger;
-			}
-		}
-
-		private bool ShouldSerializeValue()
-		{
-			return Value.ShouldSerialize();
-		}
-
-		private void ResetValue()
-		{
-			Value.ResetToDefault();
+			get { return m_Value; }
+			// Only the number is copied, so handlers attached to m_Value stay connected.
+			set { m_Value.AsInteger = value.AsInteger; }
 		}
 		#endregion
 
@@ -200,18 +158,10 @@ namespace Solvonex.Instrumentation.Standard
 		#region private methods
 
 		/// <summary>
-		/// Selects the first item whose Value is the control's Value (none when no item has it),
-		/// on the control's own thread.
+		/// Selects the first item whose Value is the control's Value (none when no item has it).
 		/// </summary>
-		private void SelectValue()
+		protected override void InternalShowValue()
 		{
-			if(this.InvokeRequired)
-			{
-				if(this.IsHandleCreated)
-					this.BeginInvoke(new MethodInvoker(SelectValue));
-				return;
-			}
-
 			ModeComboBoxItem selected = m_ComboBox.SelectedItem as ModeComboBoxItem;
 			if(selected != null && selected.Value == Value.AsInteger)
 				return;

@@ -7,11 +7,9 @@ namespace Solvonex.Instrumentation.Standard
 	using System;
 	using System.ComponentModel;
 	using System.Drawing;
-	using System.Drawing.Drawing2D;
 	using System.Windows.Forms;
 
 	using Solvonex.Classes;
-	using Solvonex.Delegates;
 
 	#endregion
 
@@ -25,54 +23,20 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("SwitchLed"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class SwitchLed : ControlBase
+	public class SwitchLed : Led
 	{
-		#region private variables...
-
-		private static readonly Color	ColorActive = Color.Lime;
-		private ValueBoolean			m_Value;
-
-		#endregion
-
 		protected override string GetPlugInTitle()
 		{
 			return "Switch Led";
 		}
 
-		#region public events
-
-		/// <summary>
-		/// An event that occurs when the Value has changed.
-		/// </summary>
-		[Category("Solvonex")]
-		public event ValueBooleanEventHandler ValueChanged;
-
-		#endregion
-
 		#region public constructor and destructor
 
 		/// <summary>
-		/// Default constructor
+		/// Default constructor; the Led constructor builds the control.
 		/// </summary>
 		public SwitchLed() : base()
 		{
-			DoCreate();
-		}
-
-		~SwitchLed()
-		{
-			this.Dispose();
-		}
-		#endregion
-
-		#region public methods
-
-		protected override void CreateObjects()
-		{
-			m_Value = new ValueBoolean();
-			AddSubClass(Value);
-
-			Value.Changed += new ValueBooleanEventHandler(OnValueChanged);
 		}
 		#endregion
 
@@ -90,43 +54,6 @@ namespace Solvonex.Instrumentation.Standard
 			base.OnTextChanged(e);
 			DoPropertyChange(this, "Text");
 		}
-		#endregion
-
-		#region public properties
-
-		#region Value
-
-		/// <summary>
-		/// The state of the switch; true lights the LED.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("")]
-		[Bindable(true)]
-		public ValueBoolean Value
-		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				// Only the state is copied, so handlers attached to m_Value stay connected.
-				m_Value.AsBoolean = value.AsBoolean;
-			}
-		}
-
-		private bool ShouldSerializeValue()
-		{
-			return Value.ShouldSerialize();
-		}
-
-		private void ResetValue()
-		{
-			Value.ResetToDefault();
-		}
-		#endregion
-
 		#endregion
 
 		#region private methods
@@ -179,12 +106,6 @@ namespace Solvonex.Instrumentation.Standard
 			this.IsKeyDown = false;
 			CodeInvalidate(this);
 		}
-
-		private void OnValueChanged(object sender, ValueBooleanEventArgs e)
-		{
-			if(ValueChanged != null)
-				ValueChanged(this, e);
-		}
 		#endregion
 
 		#region DoPaint
@@ -201,14 +122,7 @@ namespace Solvonex.Instrumentation.Standard
 			int offset = this.IsDown ? 1 : 0;
 			int size = p.Height - 12;
 			if(size > 0)
-			{
-				Rectangle r = new Rectangle(p.Left + 6 + offset, p.Top + 6 + offset, size, size);
-				Color color = Value.AsBoolean ? ColorActive : iColors.ToOffColor(ColorActive);
-
-				p.Graphics.SmoothingMode = SmoothingMode.AntiAlias;
-				p.Graphics.FillEllipse(p.Graphics.Brush(color), r);
-				p.Graphics.DrawEllipse(p.Graphics.Pen(iColors.Darken2(color)), r);
-			}
+				DrawLed(p, new Rectangle(p.Left + 6 + offset, p.Top + 6 + offset, size, size));
 
 			DrawStringFormat f = DrawStringFormat.GenericDefault;
 			f.Alignment = StringAlignment.Near;

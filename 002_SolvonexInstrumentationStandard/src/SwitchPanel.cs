@@ -90,6 +90,8 @@ namespace Solvonex.Instrumentation.Standard
 
 		#region Value
 
+		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
+		private void ResetValue() { Value.ResetToDefault(); }
 		/// <summary>
 		/// The position of the switch, 0 for the first.
 		/// </summary>
@@ -99,30 +101,16 @@ namespace Solvonex.Instrumentation.Standard
 		[Bindable(true)]
 		public ValueInteger Value
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				// Only the number is copied, so handlers attached to m_Value stay connected.
-				m_Value.AsInteger = value.AsInteger;
-			}
-		}
-
-		private bool ShouldSerializeValue()
-		{
-			return Value.ShouldSerialize();
-		}
-
-		private void ResetValue()
-		{
-			Value.ResetToDefault();
+			get { return m_Value; }
+			// Only the number is copied, so handlers attached to m_Value stay connected.
+			set { m_Value.AsInteger = value.AsInteger; }
 		}
 		#endregion
 
 		#region Panel
 
+		private bool ShouldSerializePanel() { return Panel.ShouldSerialize(); }
+		private void ResetPanel() { Panel.ResetToDefault(); }
 		/// <summary>
 		/// The number of positions and their labels.
 		/// </summary>
@@ -131,20 +119,7 @@ namespace Solvonex.Instrumentation.Standard
 		Description("Panel properties")]
 		public SwitchPanelPositions Panel
 		{
-			get
-			{
-				return m_Panel;
-			}
-		}
-
-		private bool ShouldSerializePanel()
-		{
-			return Panel.ShouldSerialize();
-		}
-
-		private void ResetPanel()
-		{
-			Panel.ResetToDefault();
+			get { return m_Panel; }
 		}
 		#endregion
 
