@@ -67,9 +67,8 @@ namespace TachUnit
 
 			// One frame per poll, then the host's reply. Replies that come later answer frames
 			// already given up on (sent while the host was not listening, say): they are shown
-			// and dropped, so each reply is taken as the answer to the frame just sent. When the
-			// host first answers, the unit sends it the setup. Without answers it polls once a
-			// second.
+			// and dropped, so each reply is taken as the answer to the frame just sent. Without
+			// answers it polls once a second.
 			bool online = false;
 			while (true)
 			{
@@ -92,8 +91,6 @@ namespace TachUnit
 				{
 					lock (unit)
 					{
-						if (!online)
-							unit.QueueSetup();
 						online = true;
 						Link.Print("<-", Protocol.DescribeHostFrame(reply) + unit.Answer(reply));
 					}
