@@ -8,13 +8,11 @@ namespace Solvonex.Classes
 	/// apart; the minor and mid ticks divide each major interval.
 	/// </summary>
 	[DefaultProperty("DesiredIncrement"), Description("Settings of the automatic tick generator.")]
-	public class ScaleGeneratorAuto : SubClassBase
+	public class ScaleGeneratorAuto : ScaleGeneratorBase
 	{
 		#region Fields
 		private double m_DesiredIncrement;
 		private double m_MinTextSpacing;
-		private int m_MinorCount;
-		private bool m_MidIncluded;
 		#endregion
 
 		#region Plug-in
@@ -40,8 +38,6 @@ namespace Solvonex.Classes
 			base.SetDefaults();
 			DesiredIncrement = 0;
 			MinTextSpacing = 1;
-			MinorCount = 4;
-			MidIncluded = false;
 		}
 		#endregion
 
@@ -83,47 +79,6 @@ namespace Solvonex.Classes
 				{
 					m_MinTextSpacing = value;
 					DoPropertyChange(this, "MinTextSpacing");
-				}
-			}
-		}
-
-		private bool ShouldSerializeMinorCount() { return PropertyShouldSerialize("MinorCount"); }
-		private void ResetMinorCount() { PropertyReset("MinorCount"); }
-		/// <summary>
-		/// The number of minor ticks between two major ticks.
-		/// </summary>
-		[Description("The number of minor ticks between two major ticks.")]
-		public int MinorCount
-		{
-			get { return m_MinorCount; }
-			set
-			{
-				PropertyUpdateDefault("MinorCount", value);
-				if (m_MinorCount != value)
-				{
-					m_MinorCount = value;
-					DoPropertyChange(this, "MinorCount");
-				}
-			}
-		}
-
-		private bool ShouldSerializeMidIncluded() { return PropertyShouldSerialize("MidIncluded"); }
-		private void ResetMidIncluded() { PropertyReset("MidIncluded"); }
-		/// <summary>
-		/// Whether a mid tick marks the middle of each major interval (it takes the place of a
-		/// minor tick that falls there).
-		/// </summary>
-		[Description("Whether a mid tick marks the middle of each major interval.")]
-		public bool MidIncluded
-		{
-			get { return m_MidIncluded; }
-			set
-			{
-				PropertyUpdateDefault("MidIncluded", value);
-				if (m_MidIncluded != value)
-				{
-					m_MidIncluded = value;
-					DoPropertyChange(this, "MidIncluded");
 				}
 			}
 		}

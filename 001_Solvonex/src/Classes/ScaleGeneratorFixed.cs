@@ -7,11 +7,9 @@ namespace Solvonex.Classes
 	/// evenly over the range, each interval divided by the minor and mid ticks.
 	/// </summary>
 	[DefaultProperty("MajorCount"), Description("Settings of the fixed tick generator.")]
-	public class ScaleGeneratorFixed : SubClassBase
+	public class ScaleGeneratorFixed : ScaleGeneratorBase
 	{
 		#region Fields
-		private int m_MinorCount;
-		private bool m_MidIncluded;
 		private int m_MajorCount;
 		#endregion
 
@@ -36,54 +34,11 @@ namespace Solvonex.Classes
 		protected override void SetDefaults()
 		{
 			base.SetDefaults();
-			MinorCount = 4;
-			MidIncluded = false;
 			MajorCount = 6;
 		}
 		#endregion
 
 		#region Properties
-		private bool ShouldSerializeMinorCount() { return PropertyShouldSerialize("MinorCount"); }
-		private void ResetMinorCount() { PropertyReset("MinorCount"); }
-		/// <summary>
-		/// The number of minor ticks between two major ticks.
-		/// </summary>
-		[Description("The number of minor ticks between two major ticks.")]
-		public int MinorCount
-		{
-			get { return m_MinorCount; }
-			set
-			{
-				PropertyUpdateDefault("MinorCount", value);
-				if (m_MinorCount != value)
-				{
-					m_MinorCount = value;
-					DoPropertyChange(this, "MinorCount");
-				}
-			}
-		}
-
-		private bool ShouldSerializeMidIncluded() { return PropertyShouldSerialize("MidIncluded"); }
-		private void ResetMidIncluded() { PropertyReset("MidIncluded"); }
-		/// <summary>
-		/// Whether a mid tick marks the middle of each major interval (it takes the place of a
-		/// minor tick that falls there).
-		/// </summary>
-		[Description("Whether a mid tick marks the middle of each major interval.")]
-		public bool MidIncluded
-		{
-			get { return m_MidIncluded; }
-			set
-			{
-				PropertyUpdateDefault("MidIncluded", value);
-				if (m_MidIncluded != value)
-				{
-					m_MidIncluded = value;
-					DoPropertyChange(this, "MidIncluded");
-				}
-			}
-		}
-
 		private bool ShouldSerializeMajorCount() { return PropertyShouldSerialize("MajorCount"); }
 		private void ResetMajorCount() { PropertyReset("MajorCount"); }
 		/// <summary>

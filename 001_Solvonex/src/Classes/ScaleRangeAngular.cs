@@ -11,12 +11,9 @@ namespace Solvonex.Classes
 	/// clockwise, so 225 is the lower left. Reverse puts Max at the start of the arc.
 	/// </summary>
 	[DefaultProperty("Span"), Description("The range of the scale and the arc it lies on.")]
-	public class ScaleRangeAngular : SubClassBase, IScaleRangeAngular
+	public class ScaleRangeAngular : ScaleRangeLinear, IScaleRangeAngular
 	{
 		#region Fields
-		private double m_Min;
-		private double m_Span;
-		private bool m_Reverse;
 		private double m_AngleMin;
 		private double m_AngleSpan;
 		#endregion
@@ -34,92 +31,18 @@ namespace Solvonex.Classes
 		#endregion
 
 		#region Constructor
-		public ScaleRangeAngular()
-		{
-			DoCreate();
-		}
-
+		/// <summary>
+		/// ScaleRangeLinear's constructor sets the defaults, these too.
+		/// </summary>
 		protected override void SetDefaults()
 		{
 			base.SetDefaults();
 			AngleMin = 225;
 			AngleSpan = 270;
-			Span = 100;
-			Min = 0;
-			Reverse = false;
 		}
 		#endregion
 
 		#region Properties
-		private bool ShouldSerializeMin() { return PropertyShouldSerialize("Min"); }
-		private void ResetMin() { PropertyReset("Min"); }
-		/// <summary>
-		/// The lowest value of the scale.
-		/// </summary>
-		[Description("The lowest value of the scale."), RefreshProperties(RefreshProperties.All)]
-		public double Min
-		{
-			get { return m_Min; }
-			set
-			{
-				PropertyUpdateDefault("Min", value);
-				if (m_Min != value)
-				{
-					m_Min = value;
-					DoPropertyChange(this, "Min");
-				}
-			}
-		}
-
-		private bool ShouldSerializeSpan() { return PropertyShouldSerialize("Span"); }
-		private void ResetSpan() { PropertyReset("Span"); }
-		/// <summary>
-		/// The width of the scale, from Min to Max.
-		/// </summary>
-		[Description("The width of the scale, from Min to Max."), RefreshProperties(RefreshProperties.All)]
-		public double Span
-		{
-			get { return m_Span; }
-			set
-			{
-				PropertyUpdateDefault("Span", value);
-				if (m_Span != value)
-				{
-					m_Span = value;
-					DoPropertyChange(this, "Span");
-				}
-			}
-		}
-
-		/// <summary>
-		/// The highest value of the scale, Min + Span.
-		/// </summary>
-		[Browsable(false)]
-		public double Max
-		{
-			get { return m_Min + m_Span; }
-		}
-
-		private bool ShouldSerializeReverse() { return PropertyShouldSerialize("Reverse"); }
-		private void ResetReverse() { PropertyReset("Reverse"); }
-		/// <summary>
-		/// Puts Max at the start of the arc and Min at its end.
-		/// </summary>
-		[Description("Puts Max at the start of the arc and Min at its end.")]
-		public bool Reverse
-		{
-			get { return m_Reverse; }
-			set
-			{
-				PropertyUpdateDefault("Reverse", value);
-				if (m_Reverse != value)
-				{
-					m_Reverse = value;
-					DoPropertyChange(this, "Reverse");
-				}
-			}
-		}
-
 		private bool ShouldSerializeAngleMin() { return PropertyShouldSerialize("AngleMin"); }
 		private void ResetAngleMin() { PropertyReset("AngleMin"); }
 		/// <summary>
@@ -176,8 +99,8 @@ namespace Solvonex.Classes
 		/// </summary>
 		public double ValueToAngle(double value)
 		{
-			double fraction = m_Span == 0 ? 0 : (value - m_Min) / m_Span;
-			if (m_Reverse) fraction = 1 - fraction;
+			double fraction = Span == 0 ? 0 : (value - Min) / Span;
+			if (Reverse) fraction = 1 - fraction;
 			return ScreenAngleMin + fraction * m_AngleSpan;
 		}
 
@@ -193,8 +116,8 @@ namespace Solvonex.Classes
 			// Past the middle of the gap the angle is nearer the start: count it backwards.
 			if (along > sweep + (360 - sweep) / 2) along -= 360;
 			double fraction = sweep == 0 ? 0 : along / sweep;
-			if (m_Reverse) fraction = 1 - fraction;
-			return m_Min + fraction * m_Span;
+			if (Reverse) fraction = 1 - fraction;
+			return Min + fraction * Span;
 		}
 		#endregion
 	}

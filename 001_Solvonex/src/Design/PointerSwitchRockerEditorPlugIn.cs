@@ -91,7 +91,7 @@ namespace Solvonex.Design
         /// </summary>
         public override void CreateSubPlugIns()
         {
-            AddSubPlugIn(new BevelEditorPlugIn(), "Bevel", false);
+            AddSubPlugIn(new BevelMarginEditorPlugIn(), "Bevel", false);
         }
 
         public override void SetSubPlugInsValue()
