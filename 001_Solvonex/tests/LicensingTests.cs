@@ -9,8 +9,9 @@ namespace Solvonex.Tests
 		[Fact]
 		public void NewLicensedControlsRefuseWithoutKey()
 		{
-			// Tank under the Professional provider, Knob under the Standard one.
+			// Tank and MatrixLeds under the Professional provider, Knob under the Standard one.
 			Assert.Throws<LicenseException>(() => new Tank());
+			Assert.Throws<LicenseException>(() => new MatrixLeds());
 			Assert.Throws<LicenseException>(() => new Solvonex.Instrumentation.Standard.Knob());
 		}
 	}

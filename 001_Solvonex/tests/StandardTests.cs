@@ -6,6 +6,7 @@ using System.Windows.Forms;
 using Solvonex.Classes;
 using Solvonex.Design;
 using Solvonex.Design.Plugin.EditorControls;
+using Solvonex.Example;
 using Solvonex.Instrumentation.Professional;
 using Solvonex.Instrumentation.Standard;
 using Solvonex.Types;
@@ -25,7 +26,7 @@ namespace Solvonex.Tests
 			public DisplayString DisplayStringInputA = new DisplayString();
 			public DisplayDouble DisplayDoubleInputA = new DisplayDouble();
 			public Led LedComm = new Led();
-			public MatrixLeds MatrixLedsOutputStatus = new MatrixLeds();
+			public MatrixLeds MatrixLedsOutputStatus = BehindCheck.Create<MatrixLeds>();
 			public EditDouble EditDoubleAvgPeriod = new EditDouble();
 			public EditString EditStringUnits = new EditString();
 			public ModeComboBox ModeComboBoxDirection = new ModeComboBox();

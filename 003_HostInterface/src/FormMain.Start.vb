@@ -138,7 +138,9 @@ Partial Public Class FormMain
         ' Cancel returns an empty string.
         If Not Short.TryParse(strPort, shtPort) OrElse shtPort < 0 Then Exit Sub
 
+        ' Offline as a lost link is, so the unit on the new port gets its setup asked for.
         CloseCommLink()
+        TachComm.GoOffline()
         SerialComm.ComPort = shtPort
         OpenCommLink()
         SaveSettings()

@@ -13,9 +13,11 @@ Public Class CalibrationLoggingTests
 
     Private ReadOnly m_strFolder As String = Path.Combine(Path.GetTempPath(), "logging-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_strLogFiles As String = FormMain.m_strLogFiles
-    Private ReadOnly m_frmMain As FormMain = FormMain.DefInstance
+    Private ReadOnly m_frmMain As FormMain
 
     Public Sub New()
+        BehindLicenceCheck()
+        m_frmMain = FormMain.DefInstance
         m_frmMain.m_enmTachModel = FormMain.TACH_MODELS.TACHTROL30
     End Sub
 

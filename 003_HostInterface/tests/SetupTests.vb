@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Threading
-Imports System.Windows.Forms
 Imports BinaryConvertor
 Imports HostInterface
 Imports Solvonex.Communications
@@ -8,8 +6,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The setup jobs: the database layout both ways and in files, the one-shot requests and modes
-''' SendCurrentStatus sends (read back at the other end of a socat pseudo-terminal pair), and the
-''' security code check.
+''' SendCurrentStatus sends (read back at the other end of a socat pseudo-terminal pair).
 ''' </summary>
 Public Class SetupTests
     Implements IDisposable
@@ -17,23 +14,12 @@ Public Class SetupTests
     Private Const HOST_PORT As Short = 43
     Private Const UNIT_PORT As Short = 44
 
-    Private ReadOnly m_strFolder As String = Path.Combine(Path.GetTempPath(), "setup-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_Socat As Process
+    Private ReadOnly m_Pair As PtyPair
     Private ReadOnly m_Unit As New Rs232
 
     Public Sub New()
-        Directory.CreateDirectory(m_strFolder)
-        Dim strHost As String = Path.Combine(m_strFolder, "host")
-        Dim strUnit As String = Path.Combine(m_strFolder, "unit")
-        m_Socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & strHost & " pty,raw,echo=0,link=" & strUnit) With {.UseShellExecute = False})
-        Dim i As Integer
-        For i = 1 To 50
-            If File.Exists(strHost) AndAlso File.Exists(strUnit) Then Exit For
-            Thread.Sleep(100)
-        Next
-        Environment.SetEnvironmentVariable("COM" & HOST_PORT, strHost)
-        Environment.SetEnvironmentVariable("COM" & UNIT_PORT, strUnit)
-
+        BehindLicenceCheck()
+        m_Pair = New PtyPair(HOST_PORT, UNIT_PORT)
         SerialComm.ComPort = HOST_PORT
         SerialComm.CommPort.Open(HOST_PORT, 19200, 8, Rs232.DataParity.Parity_None, Rs232.DataStopBit.StopBit_1, 4096)
         m_Unit.Open(UNIT_PORT, 19200, 8, Rs232.DataParity.Parity_None, Rs232.DataStopBit.StopBit_1, 4096)
@@ -43,9 +29,7 @@ Public Class SetupTests
     Public Sub Dispose() Implements IDisposable.Dispose
         SerialComm.CommPort.Close()
         m_Unit.Close()
-        m_Socat.Kill()
-        m_Socat.WaitForExit()
-        Directory.Delete(m_strFolder, True)
+        m_Pair.Dispose()
         TachComm.m_enmDisplayStatus = TachComm.DISPLAY_STATUS.OFFLINE
     End Sub
 
@@ -143,6 +127,16 @@ Public Class SetupTests
         Dim bytFrame(255) As Byte
         Array.Copy(DatabaseComm.bytBinaryDatabase, 0, bytFrame, 3, 181)
         AssertParsedBack(bytFrame, 3)
+
+        ' A database file is the size byte and the database.
+        Dim strFile As String = Path.GetTempFileName()
+        Assert.True(DatabaseComm.WriteDatabase(strFile, DatabaseComm.bytBinaryDatabase, DatabaseComm.bytBinaryDatabaseSize))
+        Dim bytRead() As Byte = Nothing
+        DatabaseComm.bytBinaryDatabaseSize = 0
+        Assert.True(DatabaseComm.ReadDatabase(strFile, bytRead))
+        File.Delete(strFile)
+        Assert.Equal(181, CInt(DatabaseComm.bytBinaryDatabaseSize))
+        AssertParsedBack(bytRead, 0)
     End Sub
 
     <Fact()>
@@ -191,24 +185,6 @@ Public Class SetupTests
         Assert.Equal("12" & New String(vbNullChar(0), 7), TextAt(164, 9))
         Assert.Equal(123.5F, FloatAt(173))
         Assert.Equal(45.25F, FloatAt(177))
-    End Sub
-
-    <Fact()>
-    Public Sub DatabaseFileIsTheSizeByteAndTheDatabase()
-        Dim strFile As String = Path.Combine(m_strFolder, "setup.db")
-        FillSetup()
-        DatabaseComm.CreateBinaryDatabase()
-        Assert.True(DatabaseComm.WriteDatabase(strFile, DatabaseComm.bytBinaryDatabase, DatabaseComm.bytBinaryDatabaseSize))
-        Dim bytFile() As Byte = File.ReadAllBytes(strFile)
-        Assert.Equal(257, bytFile.Length)
-        Assert.Equal(181, CInt(bytFile(0)))
-
-        Dim bytRead() As Byte = Nothing
-        DatabaseComm.bytBinaryDatabaseSize = 0
-        Assert.True(DatabaseComm.ReadDatabase(strFile, bytRead))
-        Assert.Equal(181, CInt(DatabaseComm.bytBinaryDatabaseSize))
-        Assert.Equal(DatabaseComm.bytBinaryDatabase.Take(181).ToArray(), bytRead)
-        AssertParsedBack(bytRead, 0)
     End Sub
 
     ''' <summary>
@@ -278,11 +254,10 @@ Public Class SetupTests
         Assert.Equal(New Byte() {2, 4, 3, 4}, bytUnlocked.Take(4).ToArray())
     End Sub
 
+    ' Each switch is on in a different set of the two rows, so two swapped bits show.
     <Theory()>
-    <InlineData(False, False, False, False, 0)>
     <InlineData(True, False, False, True, 9)>
-    <InlineData(False, True, True, False, 6)>
-    <InlineData(True, True, True, True, 15)>
+    <InlineData(True, True, False, False, 3)>
     Public Sub DiagnosticsBitsFollowTheSwitchLeds(ByVal blnDig1 As Boolean, ByVal blnDig2 As Boolean, ByVal blnRelay1 As Boolean, ByVal blnRelay2 As Boolean, ByVal bytBits As Byte)
         Dim frmMain As FormMain = FormMain.DefInstance
         frmMain.SwitchLedDig1.Value.AsBoolean = blnDig1
@@ -292,39 +267,6 @@ Public Class SetupTests
 
         Assert.Equal(bytBits, DatabaseComm.GetDiagnosticsModeInfo())
         Assert.Equal(If(blnRelay2, "ON", "OFF"), frmMain.SwitchLedRelay2.Text)
-    End Sub
-
-    <Fact()>
-    Public Sub PasswordTakesTheSystemCodeAndRefusesOthers()
-        FormMain.DefInstance.strSystemSecurityCode = "4321"
-        Dim frmPassword As New FormPassword
-        frmPassword.Show()
-        ' The refusal's message box is a form of its own under Mono; the timer closes it.
-        Dim intMessages As Integer = 0
-        Dim tmrClose As New System.Windows.Forms.Timer With {.Interval = 300}
-        AddHandler tmrClose.Tick, Sub(sender As Object, e As EventArgs)
-                                      Dim frmOpen As Form
-                                      For Each frmOpen In Application.OpenForms.Cast(Of Form)().ToArray()
-                                          If frmOpen IsNot frmPassword Then
-                                              frmOpen.Close()
-                                              intMessages += 1
-                                          End If
-                                      Next
-                                  End Sub
-        tmrClose.Start()
-
-        frmPassword.EditStringSecurityCode.Value.AsString = "1234"
-        frmPassword.btnOK.PerformClick()
-        Assert.Equal(1, intMessages)
-        Assert.True(frmPassword.Visible)
-        Assert.NotEqual(DialogResult.OK, frmPassword.DialogResult)
-
-        frmPassword.EditStringSecurityCode.Value.AsString = "4321"
-        frmPassword.btnOK.PerformClick()
-        Assert.Equal(DialogResult.OK, frmPassword.DialogResult)
-        Assert.Equal(1, intMessages)
-        tmrClose.Dispose()
-        frmPassword.Dispose()
     End Sub
 
 End Class

@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Threading
-Imports System.Windows.Forms
 Imports BinaryConvertor
 Imports Solvonex.Communications
 Imports Xunit
@@ -8,8 +6,8 @@ Imports Xunit
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Frames go in through ProcessInput and ProcessRcvMsg; the replies go out on SerialComm.CommPort,
-''' one end of a socat pseudo-terminal pair, and are read back at the other end.
+''' Frames go in at the unit's end of a socat pseudo-terminal pair and through the program's own
+''' receive thread; the replies are read back at the unit's end.
 ''' </summary>
 Public Class TachCommTests
     Implements IDisposable
@@ -18,40 +16,30 @@ Public Class TachCommTests
     Private Const UNIT_PORT As Short = 42
     Private Const SERIAL_ADDRESS As Byte = 3
 
-    Private ReadOnly m_strFolder As String = Path.Combine(Path.GetTempPath(), "tachcomm-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_Socat As Process
+    Private ReadOnly m_Pair As PtyPair
     Private ReadOnly m_Unit As New Rs232
 
     Public Sub New()
-        Directory.CreateDirectory(m_strFolder)
-        Dim strHost As String = Path.Combine(m_strFolder, "host")
-        Dim strUnit As String = Path.Combine(m_strFolder, "unit")
-        m_Socat = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & strHost & " pty,raw,echo=0,link=" & strUnit) With {.UseShellExecute = False})
-        Dim i As Integer
-        For i = 1 To 50
-            If File.Exists(strHost) AndAlso File.Exists(strUnit) Then Exit For
-            Thread.Sleep(100)
-        Next
-        Environment.SetEnvironmentVariable("COM" & HOST_PORT, strHost)
-        Environment.SetEnvironmentVariable("COM" & UNIT_PORT, strUnit)
-
-        SerialComm.ComPort = HOST_PORT
-        SerialComm.CommPort.Open(HOST_PORT, 19200, 8, Rs232.DataParity.Parity_None, Rs232.DataStopBit.StopBit_1, 4096)
-        m_Unit.Open(UNIT_PORT, 19200, 8, Rs232.DataParity.Parity_None, Rs232.DataStopBit.StopBit_1, 4096)
-        m_Unit.Timeout = 500
-
+        BehindLicenceCheck()
+        ' The receive thread hands the form's work (the frame timer) to the form's thread, which
+        ' needs the window made.
+        Dim hWnd As IntPtr = FormMain.DefInstance.Handle
+        m_Pair = New PtyPair(HOST_PORT, UNIT_PORT)
         TachComm.m_enmRcvState = TachComm.RECEIVE_STATE.WAITING_FOR_MSG_START
         TachComm.m_enmDisplayStatus = TachComm.DISPLAY_STATUS.OFFLINE
         TachComm.blnTachStatusReady = False
         TachComm.dblInputA = 0
+
+        SerialComm.ComPort = HOST_PORT
+        Assert.True(SerialComm.InitSerialCommunications())
+        m_Unit.Open(UNIT_PORT, 19200, 8, Rs232.DataParity.Parity_None, Rs232.DataStopBit.StopBit_1, 4096)
+        m_Unit.Timeout = 500
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        SerialComm.CommPort.Close()
+        SerialComm.CloseSerialCommunications()
         m_Unit.Close()
-        m_Socat.Kill()
-        m_Socat.WaitForExit()
-        Directory.Delete(m_strFolder, True)
+        m_Pair.Dispose()
     End Sub
 
     ''' <summary>
@@ -84,20 +72,9 @@ Public Class TachCommTests
         Return Frame(bytAddress, CByte(TachComm.CMD_CODES.TACH_STATUS), bytPayload)
     End Function
 
-    ''' <summary>
-    ''' Feeds the bytes as the receive threads do; True when they completed a frame, which is then
-    ''' processed.
-    ''' </summary>
-    Private Shared Function Receive(ByVal bytFrame() As Byte) As Boolean
-        Dim bytByte As Byte
-        For Each bytByte In bytFrame
-            TachComm.ProcessInput(bytByte)
-        Next
-        If TachComm.m_enmRcvState <> TachComm.RECEIVE_STATE.MSG_RECEIVED Then Return False
-        TachComm.ProcessRcvMsg(TachComm.m_bytRcvBuffer)
-        TachComm.m_enmRcvState = TachComm.RECEIVE_STATE.WAITING_FOR_MSG_START
-        Return True
-    End Function
+    Private Sub Send(ByVal bytFrame() As Byte)
+        m_Unit.Write(bytFrame, bytFrame.Length)
+    End Sub
 
     ''' <summary>
     ''' The bytes the host sent, up to the first pause of the unit's timeout.
@@ -115,15 +92,15 @@ Public Class TachCommTests
 
     <Fact()>
     Public Sub GoodTachStatusIsReadAndAnsweredIdle()
-        Assert.True(Receive(TachStatus(SERIAL_ADDRESS, 1500.5F, 2.25F, 666.0F, TachComm.INPUTB_OPEN_STATUS Or TachComm.DIG1_STATUS)))
+        Send(TachStatus(SERIAL_ADDRESS, 1500.5F, 2.25F, 666.0F, TachComm.INPUTB_OPEN_STATUS Or TachComm.DIG1_STATUS))
 
+        Assert.Equal(New Byte() {2, 4, 3, 2, &HF7}, Sent())
         Assert.True(TachComm.blnTachStatusReady)
         Assert.Equal(1500.5, TachComm.dblInputA)
         Assert.Equal(2.25, TachComm.dblInputB)
         Assert.Equal(666.0, TachComm.dblEquation)
         Assert.Equal(TachComm.INPUTB_OPEN_STATUS Or TachComm.DIG1_STATUS, TachComm.intStatusBits)
         Assert.Equal(TachComm.DISPLAY_STATUS.IDLE, TachComm.m_enmDisplayStatus)
-        Assert.Equal(New Byte() {2, 4, 3, 2, &HF7}, Sent())
     End Sub
 
     <Fact()>
@@ -131,42 +108,33 @@ Public Class TachCommTests
         Dim bytFrame() As Byte = TachStatus(SERIAL_ADDRESS, 7.0F, 0, 0, 0)
         bytFrame(bytFrame.Length - 1) = CByte(bytFrame(bytFrame.Length - 1) Xor 1)
 
-        Assert.True(Receive(bytFrame))
+        Send(bytFrame)
 
+        Assert.Equal(New Byte() {2, 4, 3, 1, &HF8}, Sent())
         Assert.False(TachComm.blnTachStatusReady)
         Assert.Equal(0.0, TachComm.dblInputA)
-        Assert.Equal(New Byte() {2, 4, 3, 1, &HF8}, Sent())
     End Sub
 
     <Fact()>
     Public Sub FrameForAnotherAddressIsIgnored()
-        Assert.True(Receive(TachStatus(1, 7.0F, 0, 0, 0)))
+        Send(TachStatus(1, 7.0F, 0, 0, 0))
 
+        Assert.Empty(Sent())
         Assert.False(TachComm.blnTachStatusReady)
         Assert.Equal(TachComm.DISPLAY_STATUS.OFFLINE, TachComm.m_enmDisplayStatus)
-        Assert.Empty(Sent())
     End Sub
 
     <Fact()>
     Public Sub UnfinishedFrameIsDroppedAfterTheTimeout()
         Dim bytFrame() As Byte = TachStatus(SERIAL_ADDRESS, 7.0F, 0, 0, 0)
-        Assert.False(Receive(bytFrame.Take(6).ToArray()))
-        Assert.Equal(TachComm.RECEIVE_STATE.WAITING_FOR_MSG_END, TachComm.m_enmRcvState)
+        Send(bytFrame.Take(6).ToArray())
+        Assert.True(PumpUntil(Function() TachComm.m_enmRcvState = TachComm.RECEIVE_STATE.WAITING_FOR_MSG_END))
 
-        ' RcvMsgTimeoutTimer runs on this thread, where the form was made.
-        Dim dtmEnd As DateTime = DateTime.Now.AddSeconds(3)
-        Do Until TachComm.bRcvMsgTimeout OrElse DateTime.Now > dtmEnd
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(TachComm.bRcvMsgTimeout)
+        ' The frame timer runs out, and the form's timer drops the frame (CheckTachComm).
+        Assert.True(PumpUntil(Function() TachComm.m_enmRcvState = TachComm.RECEIVE_STATE.WAITING_FOR_MSG_START))
 
-        TachComm.m_blnCommEnabled = True
-        TachComm.CheckTachComm()
-        TachComm.m_blnCommEnabled = False
-        Assert.Equal(TachComm.RECEIVE_STATE.WAITING_FOR_MSG_START, TachComm.m_enmRcvState)
-
-        Assert.True(Receive(bytFrame))
+        Send(bytFrame)
+        Assert.Equal(5, Sent().Length)
         Assert.Equal(7.0, TachComm.dblInputA)
     End Sub
 

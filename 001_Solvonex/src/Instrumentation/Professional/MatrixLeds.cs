@@ -16,6 +16,7 @@ namespace Solvonex.Instrumentation.Professional
 	/// colour while its Value is true and its inactive colour while it is false, with its Text on
 	/// it.
 	/// </summary>
+	[LicenseProvider(typeof(SolvonexLicenseProviderPro))]
 	[DefaultProperty("Name")]
 	[Description("MatrixLeds")]
 	[DesignerCategory("code")]
@@ -48,6 +49,7 @@ namespace Solvonex.Instrumentation.Professional
 		/// </summary>
 		public MatrixLeds()
 		{
+			m_License = LicenseManager.Validate(typeof(MatrixLeds), this);
 			DoCreate();
 		}
 		~MatrixLeds()
