@@ -10,28 +10,23 @@ namespace Solvonex.Classes
 	/// raises Changed and lets the control repaint.
 	/// </summary>
 	[DefaultProperty("AsBoolean")]
-	public class ValueBoolean : SubClassBase
+	public class ValueBoolean : ValueBase<bool>
 	{
-		#region Fields
-		private bool m_Value;
-		#endregion
-
 		#region Events
 		/// <summary>Raised before the value changes; e.Value is the new value.</summary>
 		public event ValueBooleanEventHandler Changing;
 		/// <summary>Raised after the value changed; e.Value is the new value.</summary>
 		public event ValueBooleanEventHandler Changed;
-		#endregion
 
-		#region Plug-in
-		protected override string GetPlugInTitle()
+		protected override void OnChange(bool before, bool value)
 		{
-			return "Value";
+			ValueBooleanEventHandler handler = before ? Changing : Changed;
+			if (handler != null) handler(this, new ValueBooleanEventArgs(value));
 		}
 		#endregion
 
 		#region Constructor
-		public ValueBoolean()
+		public ValueBoolean() : base("AsBoolean")
 		{
 			DoCreate();
 		}
@@ -52,27 +47,9 @@ namespace Solvonex.Classes
 		[Description("")]
 		public bool AsBoolean
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				PropertyUpdateDefault("AsBoolean", value);
-				if (m_Value != value)
-				{
-					if (Changing != null) Changing(this, new ValueBooleanEventArgs(value));
-					m_Value = value;
-					if (Changed != null) Changed(this, new ValueBooleanEventArgs(value));
-					DoPropertyChange(this, "AsBoolean");
-				}
-			}
+			get { return StoredValue; }
+			set { SetValue(value); }
 		}
 		#endregion
-
-		public override string ToString()
-		{
-			return AsBoolean.ToString();
-		}
 	}
 }

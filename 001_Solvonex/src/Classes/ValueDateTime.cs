@@ -10,28 +10,23 @@ namespace Solvonex.Classes
 	/// raises Changed and lets the control repaint.
 	/// </summary>
 	[DefaultProperty("AsDateTime")]
-	public class ValueDateTime : SubClassBase
+	public class ValueDateTime : ValueBase<DateTime>
 	{
-		#region Fields
-		private DateTime m_Value;
-		#endregion
-
 		#region Events
 		/// <summary>Raised before the value changes; e.Value is the new value.</summary>
 		public event ValueDateTimeEventHandler Changing;
 		/// <summary>Raised after the value changed; e.Value is the new value.</summary>
 		public event ValueDateTimeEventHandler Changed;
-		#endregion
 
-		#region Plug-in
-		protected override string GetPlugInTitle()
+		protected override void OnChange(bool before, DateTime value)
 		{
-			return "Value";
+			ValueDateTimeEventHandler handler = before ? Changing : Changed;
+			if (handler != null) handler(this, new ValueDateTimeEventArgs(value));
 		}
 		#endregion
 
 		#region Constructor
-		public ValueDateTime()
+		public ValueDateTime() : base("AsDateTime")
 		{
 			DoCreate();
 		}
@@ -52,27 +47,9 @@ namespace Solvonex.Classes
 		[Description("")]
 		public DateTime AsDateTime
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				PropertyUpdateDefault("AsDateTime", value);
-				if (m_Value != value)
-				{
-					if (Changing != null) Changing(this, new ValueDateTimeEventArgs(value));
-					m_Value = value;
-					if (Changed != null) Changed(this, new ValueDateTimeEventArgs(value));
-					DoPropertyChange(this, "AsDateTime");
-				}
-			}
+			get { return StoredValue; }
+			set { SetValue(value); }
 		}
 		#endregion
-
-		public override string ToString()
-		{
-			return AsDateTime.ToString();
-		}
 	}
 }

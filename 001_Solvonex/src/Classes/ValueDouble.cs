@@ -10,17 +10,19 @@ namespace Solvonex.Classes
 	/// raises Changed and lets the control repaint.
 	/// </summary>
 	[DefaultProperty("AsDouble")]
-	public class ValueDouble : SubClassBase
+	public class ValueDouble : ValueBase<double>
 	{
-		#region Fields
-		private double m_Value;
-		#endregion
-
 		#region Events
 		/// <summary>Raised before the value changes; e.Value is the new value.</summary>
 		public event ValueDoubleEventHandler Changing;
 		/// <summary>Raised after the value changed; e.Value is the new value.</summary>
 		public event ValueDoubleEventHandler Changed;
+
+		protected override void OnChange(bool before, double value)
+		{
+			ValueDoubleEventHandler handler = before ? Changing : Changed;
+			if (handler != null) handler(this, new ValueDoubleEventArgs(value));
+		}
 		#endregion
 
 		#region Plug-in
@@ -28,15 +30,10 @@ namespace Solvonex.Classes
 		{
 			return new Solvonex.Design.ValueDoubleEditorPlugIn();
 		}
-
-		protected override string GetPlugInTitle()
-		{
-			return "Value";
-		}
 		#endregion
 
 		#region Constructor
-		public ValueDouble()
+		public ValueDouble() : base("AsDouble")
 		{
 			DoCreate();
 		}
@@ -57,27 +54,9 @@ namespace Solvonex.Classes
 		[Description("")]
 		public double AsDouble
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				PropertyUpdateDefault("AsDouble", value);
-				if (m_Value != value)
-				{
-					if (Changing != null) Changing(this, new ValueDoubleEventArgs(value));
-					m_Value = value;
-					if (Changed != null) Changed(this, new ValueDoubleEventArgs(value));
-					DoPropertyChange(this, "AsDouble");
-				}
-			}
+			get { return StoredValue; }
+			set { SetValue(value); }
 		}
 		#endregion
-
-		public override string ToString()
-		{
-			return AsDouble.ToString();
-		}
 	}
 }

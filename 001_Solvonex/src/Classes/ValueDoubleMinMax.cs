@@ -10,10 +10,9 @@ namespace Solvonex.Classes
 	/// range; a new value raises Changing, is stored, raises Changed and lets the control repaint.
 	/// </summary>
 	[DefaultProperty("AsDouble")]
-	public class ValueDoubleMinMax : SubClassBase
+	public class ValueDoubleMinMax : ValueBase<double>
 	{
 		#region Fields
-		private double m_Value;
 		private double m_Min;
 		private double m_Max;
 		#endregion
@@ -23,17 +22,16 @@ namespace Solvonex.Classes
 		public event ValueDoubleEventHandler Changing;
 		/// <summary>Raised after the value changed; e.Value is the new value.</summary>
 		public event ValueDoubleEventHandler Changed;
-		#endregion
 
-		#region Plug-in
-		protected override string GetPlugInTitle()
+		protected override void OnChange(bool before, double value)
 		{
-			return "Value";
+			ValueDoubleEventHandler handler = before ? Changing : Changed;
+			if (handler != null) handler(this, new ValueDoubleEventArgs(value));
 		}
 		#endregion
 
 		#region Constructor
-		public ValueDoubleMinMax()
+		public ValueDoubleMinMax() : base("AsDouble")
 		{
 			DoCreate();
 		}
@@ -60,23 +58,18 @@ namespace Solvonex.Classes
 		[Description("")]
 		public double AsDouble
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				if (value > m_Max) value = m_Max;
-				if (value < m_Min) value = m_Min;
-				PropertyUpdateDefault("AsDouble", value);
-				if (m_Value != value)
-				{
-					if (Changing != null) Changing(this, new ValueDoubleEventArgs(value));
-					m_Value = value;
-					if (Changed != null) Changed(this, new ValueDoubleEventArgs(value));
-					DoPropertyChange(this, "AsDouble");
-				}
-			}
+			get { return StoredValue; }
+			set { SetValue(value); }
+		}
+
+		/// <summary>
+		/// Clamps the number into Min..Max before it is set.
+		/// </summary>
+		protected override void SetValue(double value)
+		{
+			if (value > m_Max) value = m_Max;
+			if (value < m_Min) value = m_Min;
+			base.SetValue(value);
 		}
 		#endregion
 
@@ -123,10 +116,5 @@ namespace Solvonex.Classes
 			}
 		}
 		#endregion
-
-		public override string ToString()
-		{
-			return AsDouble.ToString();
-		}
 	}
 }

@@ -10,28 +10,23 @@ namespace Solvonex.Classes
 	/// stores it, raises Changed and lets the control repaint.
 	/// </summary>
 	[DefaultProperty("AsInteger")]
-	public class ValueInteger : SubClassBase
+	public class ValueInteger : ValueBase<int>
 	{
-		#region Fields
-		private int m_Value;
-		#endregion
-
 		#region Events
 		/// <summary>Raised before the value changes; e.Value is the new value.</summary>
 		public event ValueIntegerEventHandler Changing;
 		/// <summary>Raised after the value changed; e.Value is the new value.</summary>
 		public event ValueIntegerEventHandler Changed;
-		#endregion
 
-		#region Plug-in
-		protected override string GetPlugInTitle()
+		protected override void OnChange(bool before, int value)
 		{
-			return "Value";
+			ValueIntegerEventHandler handler = before ? Changing : Changed;
+			if (handler != null) handler(this, new ValueIntegerEventArgs(value));
 		}
 		#endregion
 
 		#region Constructor
-		public ValueInteger()
+		public ValueInteger() : base("AsInteger")
 		{
 			DoCreate();
 		}
@@ -52,27 +47,9 @@ namespace Solvonex.Classes
 		[Description("")]
 		public int AsInteger
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				PropertyUpdateDefault("AsInteger", value);
-				if (m_Value != value)
-				{
-					if (Changing != null) Changing(this, new ValueIntegerEventArgs(value));
-					m_Value = value;
-					if (Changed != null) Changed(this, new ValueIntegerEventArgs(value));
-					DoPropertyChange(this, "AsInteger");
-				}
-			}
+			get { return StoredValue; }
+			set { SetValue(value); }
 		}
 		#endregion
-
-		public override string ToString()
-		{
-			return AsInteger.ToString();
-		}
 	}
 }

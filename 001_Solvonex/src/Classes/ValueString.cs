@@ -10,28 +10,23 @@ namespace Solvonex.Classes
 	/// raises Changed and lets the control repaint.
 	/// </summary>
 	[DefaultProperty("AsString")]
-	public class ValueString : SubClassBase
+	public class ValueString : ValueBase<string>
 	{
-		#region Fields
-		private string m_Value;
-		#endregion
-
 		#region Events
 		/// <summary>Raised before the value changes; e.Value is the new value.</summary>
 		public event ValueStringEventHandler Changing;
 		/// <summary>Raised after the value changed; e.Value is the new value.</summary>
 		public event ValueStringEventHandler Changed;
-		#endregion
 
-		#region Plug-in
-		protected override string GetPlugInTitle()
+		protected override void OnChange(bool before, string value)
 		{
-			return "Value";
+			ValueStringEventHandler handler = before ? Changing : Changed;
+			if (handler != null) handler(this, new ValueStringEventArgs(value));
 		}
 		#endregion
 
 		#region Constructor
-		public ValueString()
+		public ValueString() : base("AsString")
 		{
 			DoCreate();
 		}
@@ -52,27 +47,9 @@ namespace Solvonex.Classes
 		[Description("")]
 		public string AsString
 		{
-			get
-			{
-				return m_Value;
-			}
-			set
-			{
-				PropertyUpdateDefault("AsString", value);
-				if (m_Value != value)
-				{
-					if (Changing != null) Changing(this, new ValueStringEventArgs(value));
-					m_Value = value;
-					if (Changed != null) Changed(this, new ValueStringEventArgs(value));
-					DoPropertyChange(this, "AsString");
-				}
-			}
+			get { return StoredValue; }
+			set { SetValue(value); }
 		}
 		#endregion
-
-		public override string ToString()
-		{
-			return AsString;
-		}
 	}
 }
