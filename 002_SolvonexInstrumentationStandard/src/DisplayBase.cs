@@ -18,20 +18,12 @@ namespace Solvonex.Instrumentation.Standard
 	/// <summary>
 	/// Base of the displays: shows Value as text, placed by TextLayout.
 	/// </summary>
-	public abstract class DisplayBase : ControlBase
+	public abstract class DisplayBase<TValue, T> : ValueControlBase<TValue, T> where TValue : ValueBase<T>, new()
 	{
 		#region private variables...
 
 		private TextLayoutFull			m_TextLayout;
 
-		#endregion
-
-		#region public constructor and destructor
-
-		~DisplayBase()
-		{
-			this.Dispose();
-		}
 		#endregion
 
 		#region public methods
@@ -40,6 +32,8 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			m_TextLayout = new TextLayoutFull();
 			AddSubClass(TextLayout);
+
+			base.CreateObjects();
 		}
 
 		protected override void SetDefaults()
@@ -57,11 +51,6 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			return new Size(100, 20);
 		}
-
-		/// <summary>
-		/// The value as it is shown.
-		/// </summary>
-		protected abstract string ValueText { get; }
 		#endregion
 
 		#region public properties

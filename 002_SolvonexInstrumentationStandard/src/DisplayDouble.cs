@@ -21,11 +21,10 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("DisplayDouble"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class DisplayDouble : DisplayBase
+	public class DisplayDouble : DisplayBase<ValueDouble, double>
 	{
 		#region private variables...
 
-		private ValueDouble				m_Value;
 		private TextFormatDouble		m_TextFormatting;
 
 		#endregion
@@ -62,9 +61,6 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			base.CreateObjects();
 
-			m_Value = new ValueDouble();
-			AddSubClass(Value);
-
 			m_TextFormatting = new TextFormatDouble();
 			AddSubClass(TextFormatting);
 
@@ -83,25 +79,6 @@ namespace Solvonex.Instrumentation.Standard
 		#endregion
 
 		#region public properties
-
-		#region Value
-
-		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
-		private void ResetValue() { Value.ResetToDefault(); }
-		/// <summary>
-		/// The displayed value.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("")]
-		[Bindable(true)]
-		public ValueDouble Value
-		{
-			get { return m_Value; }
-			// Only the number is copied, so handlers attached to m_Value stay connected.
-			set { m_Value.AsDouble = value.AsDouble; }
-		}
-		#endregion
 
 		#region TextFormatting
 

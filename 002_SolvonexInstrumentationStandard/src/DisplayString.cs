@@ -21,14 +21,8 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("DisplayString"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class DisplayString : DisplayBase
+	public class DisplayString : DisplayBase<ValueString, string>
 	{
-		#region private variables...
-
-		private ValueString				m_Value;
-
-		#endregion
-
 		protected override string GetPlugInTitle()
 		{
 			return "Display String";
@@ -61,44 +55,8 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			base.CreateObjects();
 
-			m_Value = new ValueString();
-			AddSubClass(Value);
-
 			Value.Changed += new ValueStringEventHandler(OnValueChanged);
 		}
-		#endregion
-
-		#region protected methods
-		protected override string ValueText
-		{
-			get
-			{
-				return Value.AsString ?? "";
-			}
-		}
-		#endregion
-
-		#region public properties
-
-		#region Value
-
-		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
-		private void ResetValue() { Value.ResetToDefault(); }
-		/// <summary>
-		/// The displayed text.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("")]
-		[Bindable(true)]
-		public ValueString Value
-		{
-			get { return m_Value; }
-			// Only the text is copied, so handlers attached to m_Value stay connected.
-			set { m_Value.AsString = value.AsString; }
-		}
-		#endregion
-
 		#endregion
 
 		#region private methods

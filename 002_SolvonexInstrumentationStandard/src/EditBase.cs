@@ -9,6 +9,8 @@ namespace Solvonex.Instrumentation.Standard
 	using System.Drawing;
 	using System.Windows.Forms;
 
+	using Solvonex.Classes;
+
 	#endregion
 
 	#region public abstract class EditBase
@@ -17,7 +19,7 @@ namespace Solvonex.Instrumentation.Standard
 	/// Base of the edit boxes: a text box that shows Value as text; what the user types is taken
 	/// when the box is left (TAB) or Enter is pressed.
 	/// </summary>
-	public abstract class EditBase : HostedControlBase
+	public abstract class EditBase<TValue, T> : HostedControlBase<TValue, T> where TValue : ValueBase<T>, new()
 	{
 		#region private variables...
 
@@ -38,6 +40,8 @@ namespace Solvonex.Instrumentation.Standard
 			m_TextBox.KeyDown += new KeyEventHandler(TextBox_KeyDown);
 			m_TextBox.Leave += new EventHandler(TextBox_Leave);
 			Host(m_TextBox);
+
+			base.CreateObjects();
 		}
 
 		protected override void SetDefaults()
@@ -67,11 +71,6 @@ namespace Solvonex.Instrumentation.Standard
 				return m_TextBox;
 			}
 		}
-
-		/// <summary>
-		/// The value as it is shown in the box.
-		/// </summary>
-		protected abstract string ValueText { get; }
 
 		/// <summary>
 		/// Takes the text the user typed as the value.

@@ -25,11 +25,10 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("EditDouble"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class EditDouble : EditBase
+	public class EditDouble : EditBase<ValueDoubleMinMax, double>
 	{
 		#region private variables...
 
-		private ValueDoubleMinMax		m_Value;
 		private TextFormatDouble		m_TextFormatting;
 
 		#endregion
@@ -65,9 +64,6 @@ namespace Solvonex.Instrumentation.Standard
 		protected override void CreateObjects()
 		{
 			base.CreateObjects();
-
-			m_Value = new ValueDoubleMinMax();
-			AddSubClass(Value);
 
 			m_TextFormatting = new TextFormatDouble();
 			AddSubClass(TextFormatting);
@@ -105,25 +101,6 @@ namespace Solvonex.Instrumentation.Standard
 		#endregion
 
 		#region public properties
-
-		#region Value
-
-		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
-		private void ResetValue() { Value.ResetToDefault(); }
-		/// <summary>
-		/// The number, with the range it is kept in.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("")]
-		[Bindable(true)]
-		public ValueDoubleMinMax Value
-		{
-			get { return m_Value; }
-			// Only the number is copied, so handlers attached to m_Value stay connected.
-			set { m_Value.AsDouble = value.AsDouble; }
-		}
-		#endregion
 
 		#region TextFormatting
 

@@ -22,14 +22,8 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("EditString"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class EditString : EditBase
+	public class EditString : EditBase<ValueString, string>
 	{
-		#region private variables...
-
-		private ValueString				m_Value;
-
-		#endregion
-
 		protected override string GetPlugInTitle()
 		{
 			return "Edit String";
@@ -62,9 +56,6 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			base.CreateObjects();
 
-			m_Value = new ValueString();
-			AddSubClass(Value);
-
 			Value.Changed += new ValueStringEventHandler(OnValueChanged);
 		}
 
@@ -77,14 +68,6 @@ namespace Solvonex.Instrumentation.Standard
 		#endregion
 
 		#region protected methods
-		protected override string ValueText
-		{
-			get
-			{
-				return Value.AsString;
-			}
-		}
-
 		/// <summary>
 		/// Takes what the user typed as the value.
 		/// </summary>
@@ -95,25 +78,6 @@ namespace Solvonex.Instrumentation.Standard
 		#endregion
 
 		#region public properties
-
-		#region Value
-
-		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
-		private void ResetValue() { Value.ResetToDefault(); }
-		/// <summary>
-		/// The text.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("")]
-		[Bindable(true)]
-		public ValueString Value
-		{
-			get { return m_Value; }
-			// Only the text is copied, so handlers attached to m_Value stay connected.
-			set { m_Value.AsString = value.AsString; }
-		}
-		#endregion
 
 		#region PasswordChar
 

@@ -18,20 +18,12 @@ namespace Solvonex.Instrumentation.Standard
 	/// box, a list box). A change of Value (or of its format) is shown in that control at once, on
 	/// the control's own thread.
 	/// </summary>
-	public abstract class HostedControlBase : ControlBase
+	public abstract class HostedControlBase<TValue, T> : ValueControlBase<TValue, T> where TValue : ValueBase<T>, new()
 	{
 		#region private variables...
 
 		private Control					m_Hosted;
 
-		#endregion
-
-		#region public constructor and destructor
-
-		~HostedControlBase()
-		{
-			this.Dispose();
-		}
 		#endregion
 
 		#region protected methods

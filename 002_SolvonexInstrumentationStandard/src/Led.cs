@@ -24,12 +24,11 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("Led"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class Led : ControlBase
+	public class Led : ValueControlBase<ValueBoolean, bool>
 	{
 		#region private variables...
 
 		private static readonly Color	ColorActive = Color.Lime;
-		private ValueBoolean			m_Value;
 
 		#endregion
 
@@ -57,19 +56,13 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			DoCreate();
 		}
-
-		~Led()
-		{
-			this.Dispose();
-		}
 		#endregion
 
 		#region public methods
 
 		protected override void CreateObjects()
 		{
-			m_Value = new ValueBoolean();
-			AddSubClass(Value);
+			base.CreateObjects();
 
 			Value.Changed += new ValueBooleanEventHandler(OnValueChanged);
 		}
@@ -80,29 +73,6 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			return new Size(32, 32);
 		}
-		#endregion
-
-		#region public properties
-
-		#region Value
-
-		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
-		private void ResetValue() { Value.ResetToDefault(); }
-		/// <summary>
-		/// The state of the LED; true lights it.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("")]
-		[Bindable(true)]
-		public ValueBoolean Value
-		{
-			get { return m_Value; }
-			// Only the state is copied, so handlers attached to m_Value stay connected.
-			set { m_Value.AsBoolean = value.AsBoolean; }
-		}
-		#endregion
-
 		#endregion
 
 		#region private methods

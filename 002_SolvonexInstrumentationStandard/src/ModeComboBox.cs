@@ -24,11 +24,10 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("ModeComboBox"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class ModeComboBox : HostedControlBase
+	public class ModeComboBox : HostedControlBase<ValueInteger, int>
 	{
 		#region private variables...
 
-		private ValueInteger			m_Value;
 		private ComboBox				m_ComboBox;
 
 		#endregion
@@ -68,8 +67,7 @@ namespace Solvonex.Instrumentation.Standard
 			m_ComboBox.SelectedIndexChanged += new EventHandler(ComboBox_SelectedIndexChanged);
 			Host(m_ComboBox);
 
-			m_Value = new ValueInteger();
-			AddSubClass(Value);
+			base.CreateObjects();
 
 			Value.Changed += new ValueIntegerEventHandler(OnValueChanged);
 		}
@@ -102,25 +100,6 @@ namespace Solvonex.Instrumentation.Standard
 		#endregion
 
 		#region public properties
-
-		#region Value
-
-		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
-		private void ResetValue() { Value.ResetToDefault(); }
-		/// <summary>
-		/// The Value of the selected item.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("")]
-		[Bindable(true)]
-		public ValueInteger Value
-		{
-			get { return m_Value; }
-			// Only the number is copied, so handlers attached to m_Value stay connected.
-			set { m_Value.AsInteger = value.AsInteger; }
-		}
-		#endregion
 
 		#region Items
 

@@ -25,11 +25,10 @@ namespace Solvonex.Instrumentation.Standard
 	DescriptionAttribute("SwitchPanel"),
 	DefaultEvent("ValueChanged"),
 	DefaultProperty("Name")]
-	public class SwitchPanel : ControlBase
+	public class SwitchPanel : ValueControlBase<ValueInteger, int>
 	{
 		#region private variables...
 
-		private ValueInteger			m_Value;
 		private SwitchPanelPositions	m_Panel;
 
 		#endregion
@@ -58,19 +57,13 @@ namespace Solvonex.Instrumentation.Standard
 		{
 			DoCreate();
 		}
-
-		~SwitchPanel()
-		{
-			this.Dispose();
-		}
 		#endregion
 
 		#region public methods
 
 		protected override void CreateObjects()
 		{
-			m_Value = new ValueInteger();
-			AddSubClass(Value);
+			base.CreateObjects();
 
 			m_Panel = new SwitchPanelPositions();
 			AddSubClass(Panel);
@@ -87,25 +80,6 @@ namespace Solvonex.Instrumentation.Standard
 		#endregion
 
 		#region public properties
-
-		#region Value
-
-		private bool ShouldSerializeValue() { return Value.ShouldSerialize(); }
-		private void ResetValue() { Value.ResetToDefault(); }
-		/// <summary>
-		/// The position of the switch, 0 for the first.
-		/// </summary>
-		[Category("Solvonex"),
-		DesignerSerializationVisibility(DesignerSerializationVisibility.Content),
-		Description("")]
-		[Bindable(true)]
-		public ValueInteger Value
-		{
-			get { return m_Value; }
-			// Only the number is copied, so handlers attached to m_Value stay connected.
-			set { m_Value.AsInteger = value.AsInteger; }
-		}
-		#endregion
 
 		#region Panel
 
