@@ -123,6 +123,29 @@ namespace Solvonex.Tests
 			}
 		}
 
+		/// <summary>
+		/// Cancel also takes back the items that a collection page's Add and Remove changed.
+		/// </summary>
+		[Fact]
+		public void EditorWindowCancelRestoresCollectionItems()
+		{
+			PercentPie pie = BehindCheck.Create<PercentPie>();
+			object[] items = pie.Items.Cast<object>().ToArray();
+			using (EditorWindow window = Open(pie))
+			{
+				TreeNode node = Root(window).Nodes[0];
+				node.TreeView.SelectedNode = node;
+				Button[] buttons = AllControls(Page(node)).OfType<Button>().ToArray();
+				buttons.First(b => b.Text.StartsWith("Add ")).PerformClick();
+				buttons.First(b => b.Text.StartsWith("Add ")).PerformClick();
+				buttons.Single(b => b.Text == "Remove").PerformClick();
+				Assert.Equal(items.Length + 1, pie.Items.Count);
+
+				((Button)window.CancelButton).PerformClick();
+				Assert.Equal(items, pie.Items.Cast<object>());
+			}
+		}
+
 		[Fact]
 		public void MissingPropertyLeavesControlDisabled()
 		{

@@ -1,4 +1,5 @@
 using System;
+using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
@@ -11,7 +12,7 @@ namespace Solvonex.Design
 	/// <summary>
 	/// The editor window of a control, sub-object or collection: a tree of its editor page and,
 	/// under it, the sub-pages by their titles, with the selected page beside the tree. The pages
-	/// write straight into the object; Cancel puts back every property they changed.
+	/// write straight into the object; Cancel puts back every property and collection they changed.
 	/// </summary>
 	public class EditorWindow : Form
 	{
@@ -26,6 +27,8 @@ namespace Solvonex.Design
 		private List<object> m_UndoTargets = new List<object>();
 		private List<PropertyDescriptor> m_UndoProperties = new List<PropertyDescriptor>();
 		private List<object> m_UndoValues = new List<object>();
+		// The first items of each collection changed by Add or Remove, for Cancel.
+		private Dictionary<IList, ArrayList> m_UndoItems = new Dictionary<IList, ArrayList>();
 		#endregion
 
 		#region Constructor
@@ -174,7 +177,17 @@ namespace Solvonex.Design
 		}
 
 		/// <summary>
-		/// Puts back the first values of the changed properties, last change first.
+		/// Called by a collection page before it first adds or removes an item of items, so Cancel
+		/// can put the items back.
+		/// </summary>
+		internal void RecordItems(IList items)
+		{
+			if (!m_UndoItems.ContainsKey(items)) m_UndoItems.Add(items, new ArrayList(items));
+		}
+
+		/// <summary>
+		/// Puts back the first values of the changed properties, last change first, and the first
+		/// items of the changed collections.
 		/// </summary>
 		private void RestoreOriginals()
 		{
@@ -182,9 +195,15 @@ namespace Solvonex.Design
 			{
 				m_UndoProperties[i].SetValue(m_UndoTargets[i], m_UndoValues[i]);
 			}
+			foreach (KeyValuePair<IList, ArrayList> undo in m_UndoItems)
+			{
+				undo.Key.Clear();
+				foreach (object item in undo.Value) undo.Key.Add(item);
+			}
 			m_UndoTargets.Clear();
 			m_UndoProperties.Clear();
 			m_UndoValues.Clear();
+			m_UndoItems.Clear();
 		}
 
 		private void CancelButtonClick(object sender, EventArgs e)

@@ -184,6 +184,8 @@ namespace Solvonex.Design
 			IList items = Items;
 			if (items == null) return;
 			object item = Activator.CreateInstance((Type)((Button)sender).Tag);
+			EditorWindow window = FindForm() as EditorWindow;
+			if (window != null) window.RecordItems(items);
 			int index = items.Add(item);
 			FillList(index);
 		}
@@ -193,6 +195,8 @@ namespace Solvonex.Design
 			IList items = Items;
 			int index = m_ListBox.SelectedIndex;
 			if (items == null || index < 0 || index >= items.Count) return;
+			EditorWindow window = FindForm() as EditorWindow;
+			if (window != null) window.RecordItems(items);
 			items.RemoveAt(index);
 			FillList(index);
 		}
