@@ -146,6 +146,24 @@ namespace Solvonex.Tests
 			}
 		}
 
+		/// <summary>
+		/// A page shows the object's present values when it is shown, also those written on another page.
+		/// </summary>
+		[Fact]
+		public void EditorWindowPageShowsValuesWrittenOnAnotherPage()
+		{
+			Tank tank = BehindCheck.Create<Tank>();
+			using (EditorWindow window = Open(tank))
+			{
+				TreeNode root = Root(window);
+				EditBox valueBox = Find<EditBox>(Page(root), "NameTextBox");
+				valueBox.Text = "60";
+				Key(valueBox, Keys.Enter);
+				root.TreeView.SelectedNode = root.Nodes[0];
+				Assert.Equal("60", Find<EditBox>(Page(root.Nodes[0]), "ValueTextBox").Text);
+			}
+		}
+
 		[Fact]
 		public void MissingPropertyLeavesControlDisabled()
 		{

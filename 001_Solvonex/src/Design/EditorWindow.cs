@@ -6,6 +6,7 @@ using System.Drawing;
 using System.Windows.Forms;
 
 using Solvonex.Classes;
+using Solvonex.Design.Plugin.Helpers;
 
 namespace Solvonex.Design
 {
@@ -156,6 +157,8 @@ namespace Solvonex.Design
 			if (page == null || page == m_ShownPage) return;
 			if (m_ShownPage != null) m_ShownPage.Visible = false;
 			m_ShownPage = page;
+			// Another page may have changed the object since this one was loaded.
+			EditorBinding.ReloadAll(page);
 			page.Visible = true;
 		}
 		#endregion
