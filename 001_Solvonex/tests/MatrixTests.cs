@@ -14,7 +14,7 @@ using static Solvonex.Tests.TestSupport;
 namespace Solvonex.Tests
 {
 	/// <summary>
-	/// The matrix controls: MatrixButtons, PhonePad and LcdMatrix, their layout, input and buttons page.
+	/// The matrix controls: MatrixButtons, PhonePad, LcdMatrix and MatrixLeds, their layout, input and buttons page.
 	/// </summary>
 	public class MatrixTests
 	{
@@ -204,7 +204,7 @@ namespace Solvonex.Tests
 		}
 
 		[Fact]
-		public void ChangingRowsOrColumnsKeepsEachButtonInItsCell()
+		public void ChangingRowsOrColumnsKeepsEachButtonAndLedInItsCell()
 		{
 			MatrixButtons buttons = BehindCheck.Create<MatrixButtons>();
 			foreach (MatrixButton button in buttons.Buttons) button.Text = button.RowIndex + "," + button.ColIndex;
@@ -219,6 +219,19 @@ namespace Solvonex.Tests
 			Assert.Equal("0,0 0,1 |1,0 1,1 |2,0 2,1 ", Grid(buttons));
 			buttons.MatrixSettings.RowCount = 4;
 			Assert.Equal("0,0 0,1 |1,0 1,1 |2,0 2,1 |  ", Grid(buttons));
+
+			// MatrixLeds alike: a 2x2 taken to 3 columns, then to 3 rows.
+			MatrixLeds leds = BehindCheck.Create<MatrixLeds>();
+			leds.MatrixSettings.ColCount = 2;
+			leds.MatrixSettings.RowCount = 2;
+			MatrixLed[] first = leds.Leds.Cast<MatrixLed>().ToArray();
+			Func<string> grid = () => string.Join("|", Enumerable.Range(0, leds.MatrixSettings.RowCount).Select(row => string.Join(" ",
+				Enumerable.Range(0, leds.MatrixSettings.ColCount).Select(col => Array.IndexOf(first, leds.Leds[row * leds.MatrixSettings.ColCount + col]))
+				.Select(i => i < 0 ? "__" : i / 2 + "" + i % 2))));
+			leds.MatrixSettings.ColCount = 3;
+			Assert.Equal("00 01 __|10 11 __", grid());
+			leds.MatrixSettings.RowCount = 3;
+			Assert.Equal("00 01 __|10 11 __|__ __ __", grid());
 		}
 
 		[Fact]

@@ -78,7 +78,7 @@ namespace Solvonex.Instrumentation.Professional
 			MatrixSettings.RowHeight = 20;
 			MatrixSettings.ColSpacing= 2;
 			MatrixSettings.RowSpacing= 2;
-			RegenerateArray();
+			RegenerateArray(MatrixSettings.ColCount);
 		}
 		public override void LoadingBegin()
 		{
@@ -112,8 +112,8 @@ namespace Solvonex.Instrumentation.Professional
 			// before the counts are set; regenerating then would drop them.
 			if(!Loading)
 			{
-				if(sender == MatrixSettings && propertyName == "RowCount") RegenerateArray();
-				if(sender == MatrixSettings && propertyName == "ColCount") RegenerateArray();
+				if(sender == MatrixSettings && propertyName == "RowCount") RegenerateArray(MatrixSettings.ColCount);
+				if(sender == MatrixSettings && propertyName == "ColCount") RegenerateArray(MatrixSettings.PreviousColCount);
 			}
 
 			if(sender == MatrixSettings) DoAutoSize();
@@ -163,7 +163,8 @@ namespace Solvonex.Instrumentation.Professional
 		#endregion
 
 		/// Method to resize and repopulate the LED matrix. Existing LEDs that still fit keep their row and column.
-		protected void RegenerateArray()
+		/// previousCol is the column count the existing LEDs are laid out with.
+		protected void RegenerateArray(int previousCol)
 		{
 			System.Collections.ArrayList tArray = new System.Collections.ArrayList(Leds);
 			Leds.Clear();
@@ -172,7 +173,6 @@ namespace Solvonex.Instrumentation.Professional
 				Leds.Add(new MatrixLed());
 			}
 			int tRow, tCol;
-			int previousCol = MatrixSettings.PreviousColCount;
 			if(previousCol == 0) previousCol = MatrixSettings.ColCount;
 			for(int i=0; i < tArray.Count; i++)
 			{
