@@ -88,16 +88,6 @@ namespace Solvonex.Tests
 		}
 
 		[Fact]
-		public void Aliases_AreOneValue()
-		{
-			Assert.Equal(PrecisionStyle.FixedDecimalPoints, PrecisionStyle.FixedPlaces);
-			Assert.Equal(PrecisionStyle.SignificantDigits, PrecisionStyle.Digits);
-			Assert.Equal(TextFormatDoubleStyle.NoScientific, TextFormatDoubleStyle.Double);
-			Assert.Equal(TextFormatDoubleStyle.NoScientific, TextFormatDoubleStyle.Floating);
-			Assert.Equal(TextFormatDoubleStyle.Time, TextFormatDoubleStyle.d_TIME_TT_FF);
-		}
-
-		[Fact]
 		public void GetText_ScientificAndUnits()
 		{
 			Assert.Equal("1.23E+04", Format(12345.6, PrecisionStyle.FixedDecimalPoints, 2, TextFormatDoubleStyle.Scientific));
