@@ -160,10 +160,12 @@ namespace Solvonex.Tests
 		}
 
 		/// <summary>
-		/// The mode buttons act as radio buttons in their two groups; Edit toggles.
+		/// The buttons show the plot's state from when the tool bar is attached: tracking, so only
+		/// Pause is enabled, and the scroll and select modes pushed. The mode buttons then act as
+		/// radio buttons in their two groups; Edit toggles.
 		/// </summary>
 		[Fact]
-		public void ModeButtons_ActAsRadioButtons()
+		public void ModeButtons_ShowThePlotsStateAndActAsRadioButtons()
 		{
 			using (Plot plot = NewPlot())
 			using (PlotToolBarStandard toolBar = NewToolBar(plot, PlotToolBarCommandStyle.TrackingResume, PlotToolBarCommandStyle.TrackingPause,
@@ -171,7 +173,11 @@ namespace Solvonex.Tests
 				PlotToolBarCommandStyle.PointerZoom, PlotToolBarCommandStyle.EditMode))
 			{
 				ToolBar.ToolBarButtonCollection buttons = toolBar.Buttons;
-				ClickButton(toolBar, 4);
+				Assert.False(buttons[0].Enabled);
+				Assert.True(buttons[1].Enabled);
+				Assert.True(buttons[2].Pushed);
+				Assert.True(buttons[4].Pushed);
+
 				ClickButton(toolBar, 5);
 				Assert.False(buttons[4].Pushed);
 				Assert.True(buttons[5].Pushed);

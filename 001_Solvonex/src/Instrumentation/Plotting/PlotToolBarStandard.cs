@@ -17,6 +17,7 @@ namespace Solvonex.Instrumentation.Plotting
 	{
 		#region Fields
 		private Plot m_Plot;
+		private bool m_Loading;
 		#endregion
 
 		#region Loading
@@ -25,6 +26,7 @@ namespace Solvonex.Instrumentation.Plotting
 		/// </summary>
 		public void LoadingBegin()
 		{
+			m_Loading = true;
 		}
 
 		/// <summary>
@@ -33,12 +35,13 @@ namespace Solvonex.Instrumentation.Plotting
 		/// </summary>
 		public void LoadingEnd()
 		{
+			m_Loading = false;
 		}
 		#endregion
 
 		#region Properties
 		/// <summary>
-		/// The plot the buttons act on.
+		/// The plot the buttons act on; they show its state at once.
 		/// </summary>
 		[Description("The plot the buttons act on.")]
 		public Plot Plot
@@ -50,6 +53,8 @@ namespace Solvonex.Instrumentation.Plotting
 				if (m_Plot != null) m_Plot.ModeChanged -= new EventHandler(Plot_ModeChanged);
 				m_Plot = value;
 				if (m_Plot != null) m_Plot.ModeChanged += new EventHandler(Plot_ModeChanged);
+				// While loading the buttons have no commands yet; the designer's code sets their state.
+				if (m_Plot != null && !m_Loading) Plot_ModeChanged(m_Plot, EventArgs.Empty);
 			}
 		}
 		#endregion
