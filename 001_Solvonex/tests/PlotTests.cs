@@ -81,7 +81,8 @@ namespace Solvonex.Tests
 		#endregion
 
 		/// <summary>
-		/// Save writes the plot as PNG, each point in the colour its channel had.
+		/// Save writes the plot as PNG, each point in the colour its channel had, also to a path with
+		/// backslashes as the host builds its folders.
 		/// </summary>
 		[Fact]
 		public void SaveImage_WritesThePointsInTheirColours()
@@ -93,7 +94,7 @@ namespace Solvonex.Tests
 				using (Plot plot = NewPlot())
 				{
 					Feed(plot, new DateTime(2024, 5, 1, 12, 0, 0), 30);
-					Call(plot, "SaveImage", Path.Combine(folder, "plot.png"));
+					Call(plot, "SaveImage", folder + "\\plot.png");
 				}
 				HashSet<int> colours = new HashSet<int>();
 				using (Bitmap bitmap = new Bitmap(Path.Combine(folder, "plot.png")))

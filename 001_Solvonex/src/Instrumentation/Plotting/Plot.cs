@@ -303,14 +303,17 @@ namespace Solvonex.Instrumentation.Plotting
 
 		#region Image and printing
 		/// <summary>
-		/// Saves the plot as a picture: a bitmap for a ".bmp" file, otherwise PNG.
+		/// Saves the plot as a picture: a bitmap for a ".bmp" file, otherwise PNG. The file is
+		/// opened through a FileStream, as other files are: the native image writer does not take
+		/// the backslash paths that the file APIs take under MONO_IOMAP.
 		/// </summary>
 		internal void SaveImage(string fileName)
 		{
 			ImageFormat format = string.Equals(Path.GetExtension(fileName), ".bmp", StringComparison.OrdinalIgnoreCase) ? ImageFormat.Bmp : ImageFormat.Png;
 			using (Bitmap bitmap = ToBitmap())
+			using (FileStream stream = File.Create(fileName))
 			{
-				bitmap.Save(fileName, format);
+				bitmap.Save(stream, format);
 			}
 		}
 
