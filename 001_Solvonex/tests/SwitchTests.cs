@@ -87,13 +87,17 @@ namespace Solvonex.Tests
 			Assert.Equal(1, ColorCount(off, top));
 			Assert.True(ColorCount(on, top) > 1);
 
-			// Dragging takes the lever from its own half into the other one.
+			// Dragging takes the lever from its own half into the other one, once however many
+			// moves arrive before the next paint.
 			lever.UIControl.MouseControlStyle = MouseControlStyleSwitchLever.DragToDestination;
+			int changes = 0;
+			lever.ValueChanged += delegate { changes++; };
 			Paint(lever);
 			Press(lever, 14, 10);
-			Move(lever, 14, 42);
+			for (int y = 37; y <= 42; y++) Move(lever, 14, y);
 			Release(lever, 14, 42);
 			Assert.False(lever.Value.AsBoolean);
+			Assert.Equal(1, changes);
 		}
 		#endregion
 

@@ -342,9 +342,9 @@ namespace Solvonex.Instrumentation.Professional
                 return;
             }
 
-            // While dragging, the value toggles each time a move event lands inside the
-            // destination rectangle. The destination rectangle is not changed here, so repeated
-            // moves within it can keep flipping the value.
+            // While dragging, the value toggles when a move event lands inside the destination
+            // rectangle. The rectangles follow the value at once, so further moves within the
+            // same half do not flip it back.
             if (UIControl.MouseControlStyle == Types.MouseControlStyleSwitchLever.DragToDestination)
             {
                 if (m_SwitchDestRect.Contains(e.X, e.Y))

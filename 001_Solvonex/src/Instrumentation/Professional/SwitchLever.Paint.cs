@@ -9,20 +9,40 @@ namespace Solvonex.Instrumentation.Professional
 {
 	public partial class SwitchLever
 	{
+		#region Halves
+		/// <summary>
+		/// Splits r into the half the lever points into, m_SwitchRect, and the other half,
+		/// m_SwitchDestRect, which the mouse code tests.
+		/// </summary>
+		private void SetHalves(Rectangle r)
+		{
+			Rectangle upper = Rectangle.FromLTRB(r.Left, r.Top, r.Right, r.Top + r.Height / 2);
+			Rectangle lower = Rectangle.FromLTRB(r.Left, upper.Bottom, r.Right, r.Bottom);
+			m_SwitchRect = Value.AsBoolean ? upper : lower;
+			m_SwitchDestRect = Value.AsBoolean ? lower : upper;
+		}
+
+		/// <summary>
+		/// The halves follow the value as soon as it changes, not at the next paint, so one drag
+		/// toggles it once.
+		/// </summary>
+		protected override void PropertyChangedHook(object sender, string propertyName)
+		{
+			if (sender == Value) SetHalves(Rectangle.Union(m_SwitchRect, m_SwitchDestRect));
+			base.PropertyChangedHook(sender, propertyName);
+		}
+		#endregion
+
 		#region DoPaint
 		/// <summary>
 		/// Draws a square base plate with a round bushing in the middle, and the lever standing out
-		/// of it: up while Value is true, down while it is false. The half the lever points into
-		/// is m_SwitchRect and the other half m_SwitchDestRect, which the mouse code tests. While
-		/// pressed the lever is drawn lighter.
+		/// of it: up while Value is true, down while it is false. While pressed the lever is drawn
+		/// lighter.
 		/// </summary>
 		protected override void DoPaint(PaintArgs p)
 		{
 			bool on = Value.AsBoolean;
-			Rectangle upper = Rectangle.FromLTRB(p.Left, p.Top, p.Right, p.CenterY);
-			Rectangle lower = Rectangle.FromLTRB(p.Left, p.CenterY, p.Right, p.Bottom);
-			m_SwitchRect = on ? upper : lower;
-			m_SwitchDestRect = on ? lower : upper;
+			SetHalves(p.DrawRectangle);
 
 			p.Graphics.SmoothingMode = SmoothingMode.AntiAlias;
 			iColors.FaceColorLight = iColors.Lighten3(Switch.ColorBase);
