@@ -164,6 +164,22 @@ namespace Solvonex.Tests
 				Assert.False(Same(bitmap.GetPixel(x + spectrum.Bars.Width + spectrum.Bars.Spacing, height / 2), Color.DodgerBlue));
 			}
 		}
+
+		/// <summary>
+		/// At its default size the 32 bars fill the space inside the default bevel, each bar whole.
+		/// </summary>
+		[Fact]
+		public void SpectrumDisplayAtItsDefaultSizeShowsEveryBarWhole()
+		{
+			SpectrumDisplay spectrum = BehindCheck.Create<SpectrumDisplay>();
+			spectrum.Peaks.Show = false;
+			for (int i = 0; i < spectrum.Bars.Count; i++) spectrum[i].Value = 50;
+			using (Bitmap bitmap = Paint(spectrum))
+			{
+				string row = new string(Enumerable.Range(0, bitmap.Width).Select(x => Same(bitmap.GetPixel(x, bitmap.Height * 3 / 4), Color.DodgerBlue) ? '#' : '.').ToArray());
+				Assert.Equal(Enumerable.Repeat("#####", 32), row.Split(new[] { '.' }, StringSplitOptions.RemoveEmptyEntries));
+			}
+		}
 		#endregion
 
 		#region SevenSegmentClockSmpte

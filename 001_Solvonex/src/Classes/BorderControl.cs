@@ -43,7 +43,7 @@ namespace Solvonex.Classes
 		{
 			base.SetDefaults();
 			Style = BorderStyleControl.None;
-			ThicknessDesired = 6;
+			ThicknessDesired = 2;
 			Margin = 0;
 		}
 		#endregion
