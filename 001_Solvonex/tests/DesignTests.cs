@@ -123,6 +123,47 @@ namespace Solvonex.Tests
 			}
 		}
 
+		/// <summary>
+		/// Cancel also takes back the items that a collection page's Add and Remove changed.
+		/// </summary>
+		[Fact]
+		public void EditorWindowCancelRestoresCollectionItems()
+		{
+			PercentPie pie = BehindCheck.Create<PercentPie>();
+			object[] items = pie.Items.Cast<object>().ToArray();
+			using (EditorWindow window = Open(pie))
+			{
+				TreeNode node = Root(window).Nodes[0];
+				node.TreeView.SelectedNode = node;
+				Button[] buttons = AllControls(Page(node)).OfType<Button>().ToArray();
+				buttons.First(b => b.Text.StartsWith("Add ")).PerformClick();
+				buttons.First(b => b.Text.StartsWith("Add ")).PerformClick();
+				buttons.Single(b => b.Text == "Remove").PerformClick();
+				Assert.Equal(items.Length + 1, pie.Items.Count);
+
+				((Button)window.CancelButton).PerformClick();
+				Assert.Equal(items, pie.Items.Cast<object>());
+			}
+		}
+
+		/// <summary>
+		/// A page shows the object's present values when it is shown, also those written on another page.
+		/// </summary>
+		[Fact]
+		public void EditorWindowPageShowsValuesWrittenOnAnotherPage()
+		{
+			Tank tank = BehindCheck.Create<Tank>();
+			using (EditorWindow window = Open(tank))
+			{
+				TreeNode root = Root(window);
+				EditBox valueBox = Find<EditBox>(Page(root), "NameTextBox");
+				valueBox.Text = "60";
+				Key(valueBox, Keys.Enter);
+				root.TreeView.SelectedNode = root.Nodes[0];
+				Assert.Equal("60", Find<EditBox>(Page(root.Nodes[0]), "ValueTextBox").Text);
+			}
+		}
+
 		[Fact]
 		public void MissingPropertyLeavesControlDisabled()
 		{
