@@ -195,14 +195,7 @@ Public Class SetupTests
         Dim i As Integer
         For i = 1 To intCalls
             TachComm.SendCurrentStatus()
-            Dim lstBytes As New List(Of Byte)
-            Try
-                Do While m_Unit.Read(1) = 1
-                    lstBytes.Add(m_Unit.InputStream(0))
-                Loop
-            Catch ex As IOException
-            End Try
-            lstFrames.Add(lstBytes.ToArray())
+            lstFrames.Add(ReadUntilPause(m_Unit))
         Next
         Return lstFrames
     End Function

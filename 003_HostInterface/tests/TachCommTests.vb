@@ -1,4 +1,3 @@
-Imports System.IO
 Imports BinaryConvertor
 Imports Solvonex.Communications
 Imports Xunit
@@ -80,14 +79,7 @@ Public Class TachCommTests
     ''' The bytes the host sent, up to the first pause of the unit's timeout.
     ''' </summary>
     Private Function Sent() As Byte()
-        Dim lstBytes As New List(Of Byte)
-        Try
-            Do While m_Unit.Read(1) = 1
-                lstBytes.Add(m_Unit.InputStream(0))
-            Loop
-        Catch ex As IOException
-        End Try
-        Return lstBytes.ToArray()
+        Return ReadUntilPause(m_Unit)
     End Function
 
     <Fact()>

@@ -4,6 +4,7 @@ Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 Imports HostInterface
+Imports Solvonex.Communications
 
 ''' <summary>
 ''' What the host tests share: the licence the tests begin behind, the socat pseudo-terminal pair,
@@ -87,6 +88,24 @@ Friend Module TestSupport
                                    End Sub
         tmrAnswer.Start()
         Return tmrAnswer
+    End Function
+
+#End Region
+
+#Region " Serial line "
+
+    ''' <summary>
+    ''' The bytes that reach rsUnit up to the first pause of its timeout.
+    ''' </summary>
+    Public Function ReadUntilPause(ByVal rsUnit As Rs232) As Byte()
+        Dim lstBytes As New List(Of Byte)
+        Try
+            Do While rsUnit.Read(1) = 1
+                lstBytes.Add(rsUnit.InputStream(0))
+            Loop
+        Catch ex As IOException
+        End Try
+        Return lstBytes.ToArray()
     End Function
 
 #End Region
