@@ -12,6 +12,7 @@ using Xunit;
 using static Solvonex.Tests.TestSupport;
 using CheckBox = Solvonex.Design.Plugin.EditorControls.CheckBox;
 using ComboBox = Solvonex.Design.Plugin.EditorControls.ComboBox;
+using NumericUpDown = Solvonex.Design.Plugin.EditorControls.NumericUpDown;
 using Panel = Solvonex.Instrumentation.Professional.Panel;
 
 namespace Solvonex.Tests
@@ -143,6 +144,48 @@ namespace Solvonex.Tests
 
 				((Button)window.CancelButton).PerformClick();
 				Assert.Equal(items, pie.Items.Cast<object>());
+			}
+		}
+
+		/// <summary>
+		/// Cancel puts back the items that a property change rebuilt: the same LEDs, with their text.
+		/// </summary>
+		[Fact]
+		public void EditorWindowCancelRestoresItemsRebuiltByAProperty()
+		{
+			MatrixLeds matrix = BehindCheck.Create<MatrixLeds>();
+			matrix.Leds[5].Text = "C";
+			object[] items = matrix.Leds.Cast<object>().ToArray();
+			using (EditorWindow window = Open(matrix))
+			{
+				TreeNode settings = Root(window).Nodes[1];
+				Find<NumericUpDown>(Page(settings), "RowCountNumericUpDown").Value = 1;
+				Assert.Equal(4, matrix.Leds.Count);
+
+				((Button)window.CancelButton).PerformClick();
+				Assert.Equal(5, matrix.MatrixSettings.RowCount);
+				Assert.Equal(items, matrix.Leds.Cast<object>());
+			}
+		}
+
+		/// <summary>
+		/// A collection page shown again lists the present items, after another page rebuilt them.
+		/// </summary>
+		[Fact]
+		public void EditorWindowCollectionPageListsItemsRebuiltOnAnotherPage()
+		{
+			MatrixLeds matrix = BehindCheck.Create<MatrixLeds>();
+			matrix.Leds[5].Text = "C";
+			using (EditorWindow window = Open(matrix))
+			{
+				TreeNode root = Root(window);
+				ListBox list = AllControls(Page(root.Nodes[0])).OfType<ListBox>().Single();
+				root.TreeView.SelectedNode = root.Nodes[1];
+				Find<NumericUpDown>(Page(root.Nodes[1]), "RowCountNumericUpDown").Value = 4;
+				Find<NumericUpDown>(Page(root.Nodes[1]), "ColCountNumericUpDown").Value = 3;
+				root.TreeView.SelectedNode = root.Nodes[0];
+				Assert.Equal(12, list.Items.Count);
+				Assert.Equal("4  Row-1  Col-1  (C)", list.Items[4]);
 			}
 		}
 

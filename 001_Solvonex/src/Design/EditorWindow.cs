@@ -28,7 +28,7 @@ namespace Solvonex.Design
 		private List<object> m_UndoTargets = new List<object>();
 		private List<PropertyDescriptor> m_UndoProperties = new List<PropertyDescriptor>();
 		private List<object> m_UndoValues = new List<object>();
-		// The first items of each collection changed by Add or Remove, for Cancel.
+		// The first items of each collection that a page edits, for Cancel.
 		private Dictionary<IList, ArrayList> m_UndoItems = new Dictionary<IList, ArrayList>();
 		#endregion
 
@@ -144,6 +144,8 @@ namespace Solvonex.Design
 			page.Location = new Point(0, 0);
 			m_PagePanel.Controls.Add(page);
 			largest = new Size(Math.Max(largest.Width, page.Width), Math.Max(largest.Height, page.Height));
+			// A property change may rebuild the collection too, so its items are kept from the start.
+			if (page is PlugInCollection && page.Value is IList) RecordItems((IList)page.Value);
 			for (int i = 0; i < page.SubPlugIns.Count; i++) AddPage(node.Nodes, page.SubPlugIns[i], page.SubPlugInTitles[i], ref largest);
 		}
 
@@ -159,6 +161,7 @@ namespace Solvonex.Design
 			m_ShownPage = page;
 			// Another page may have changed the object since this one was loaded.
 			EditorBinding.ReloadAll(page);
+			if (page is PlugInCollection) ((PlugInCollection)page).ReloadItems();
 			page.Visible = true;
 		}
 		#endregion
@@ -180,8 +183,8 @@ namespace Solvonex.Design
 		}
 
 		/// <summary>
-		/// Called by a collection page before it first adds or removes an item of items, so Cancel
-		/// can put the items back.
+		/// Called for each collection page as it is added, and by a collection page before it first
+		/// adds or removes an item of items, so Cancel can put the items back.
 		/// </summary>
 		internal void RecordItems(IList items)
 		{

@@ -159,6 +159,15 @@ namespace Solvonex.Design
 		}
 
 		/// <summary>
+		/// Lists the present items again, as another page may have changed them; the selection
+		/// stays where it can.
+		/// </summary>
+		internal void ReloadItems()
+		{
+			FillList(Math.Max(m_ListBox.SelectedIndex, 0));
+		}
+
+		/// <summary>
 		/// Brings the captions up to date after the item pages changed items.
 		/// </summary>
 		private void PageAreaLeave(object sender, EventArgs e)
