@@ -112,7 +112,7 @@ namespace Solvonex.Instrumentation.Professional
 
 		~PhonePad()
 		{
-			Dispose();
+			Dispose( false );
 		}
 
 		protected override void CreateObjects()
