@@ -53,7 +53,7 @@ namespace Solvonex.Instrumentation.Professional
 
 		~Compass()
 			{
-			Dispose();
+			Dispose(false);
 			}
 
 		protected override void CreateObjects()
