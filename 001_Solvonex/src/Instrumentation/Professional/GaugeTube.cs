@@ -61,7 +61,7 @@ namespace Solvonex.Instrumentation.Professional
 			~GaugeTube()
 			{
 			// Call dispose;
-			Dispose();
+			Dispose(false);
 			}
 
 		#endregion Construction And Disposal...
@@ -480,6 +480,7 @@ namespace Solvonex.Instrumentation.Professional
 			Color wallLight = iColors.ToBright(Tube.WallColor);	
 
 			p.Graphics.FillTube3D(tubeRect, tubeWall, wallDark, wallLight, Orientation.Vertical, 0.25f, false);
+			tubeWall.Dispose();
 
 			//====================================> WALL <====================================
 			// Draw a top with 3-d affect and thickness;
@@ -530,6 +531,7 @@ namespace Solvonex.Instrumentation.Professional
 			Color fluidLight = iColors.ToBright(Tube.FillColor);
 		
 			p.Graphics.FillTube3D(tubeRect, tubeFluid, fluidDark, fluidLight, Orientation.Vertical, 0.25f, false);
+			tubeFluid.Dispose();
 
 			//================================= FLUID ===============================
 			// Fill the fluid surface;
@@ -546,6 +548,7 @@ namespace Solvonex.Instrumentation.Professional
 			// Fill the fluid;
 
 			p.Graphics.FillTube3D(tubeRect, tubeFluidTop, fluidDarkTop, fluidLightTop, Orientation.Vertical, 0.25f,false );
+			tubeFluidTop.Dispose();
 
 			// Draw the scale;
 			I_Display.Draw(p);
