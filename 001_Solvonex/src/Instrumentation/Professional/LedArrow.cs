@@ -29,11 +29,11 @@ namespace Solvonex.Instrumentation.Professional{
 		}
 	
 		/// <summary>
-		/// The finalizer calls Dispose so the animation timer and subclasses are released even when
-		/// the owner never disposes the control.
+		/// The finalizer calls Dispose(false), which only releases unmanaged state; managed resources
+		/// are released when the owner disposes the control.
 		/// </summary>
 		~LedArrow(){
-			Dispose();
+			Dispose(false);
 		}
 	
 		/// <summary>
