@@ -51,7 +51,7 @@ namespace Solvonex.Instrumentation.Professional
 		}
 		~MatrixButtons()
 		{
-			Dispose();
+			Dispose(false);
 		}
 
 		#region Property and Support Functions that set the default value and will code serialize
