@@ -46,15 +46,15 @@ namespace Solvonex.Instrumentation.Professional
 		/// </summary>
 		~Motor()
 		{
-			// Both the finalizer and explicit disposal reach Dispose(bool); the null check below
-			// makes a second pass skip the animation.
-			Dispose();
+			// The finalizer passes false, so only explicit disposal releases the animation; the
+			// null check below makes a second pass skip it.
+			Dispose(false);
 		}
 		protected override void Dispose(bool disposing)
 		{
-			// The animation is released on both the disposing and the finalizer path, then cleared
+			// The animation is released only on the disposing path, then cleared
 			// so a repeated call does nothing.
-			if (m_Animation != null)
+			if (disposing && m_Animation != null)
 			{
 				m_Animation.Dispose();
 				m_Animation = null;
