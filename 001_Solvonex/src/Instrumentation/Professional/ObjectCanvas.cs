@@ -66,11 +66,11 @@ namespace Solvonex.Instrumentation.Professional
         }
 
         /// <summary>
-        /// The finalizer calls Dispose, so disposal may also run on the finalizer thread.
+        /// The finalizer calls Dispose(false), so only unmanaged cleanup runs on the finalizer thread.
         /// </summary>
         ~ObjectCanvas()
         {
-            Dispose();
+            Dispose(false);
         }
 
         /// <summary>
