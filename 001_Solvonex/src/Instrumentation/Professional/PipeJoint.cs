@@ -54,9 +54,9 @@ namespace Solvonex.Instrumentation.Professional
         /// </summary>
         ~PipeJoint()
         {
-            // The finalizer calls Dispose, so cleanup also runs if the control was never disposed
-            // explicitly.
-            Dispose();
+            // The finalizer calls Dispose(false), so only unmanaged cleanup runs if the control was
+            // never disposed explicitly.
+            Dispose(false);
         }		
         #endregion
 
