@@ -423,7 +423,10 @@ namespace Solvonex.Instrumentation.Professional
             {
                 // Copied into a Bitmap so DrawBitmapTransparent gets a Bitmap regardless of the
                 // source Image type.
-                icon = new Bitmap(ImageList.Images[ImageIndex]);
+                using (Image listImage = ImageList.Images[ImageIndex])
+                {
+                    icon = new Bitmap(listImage);
+                }
             }
             else if (Image != null)
             {
@@ -451,6 +454,7 @@ namespace Solvonex.Instrumentation.Professional
                 p.Graphics.RotateTransform((float)Value.AsDouble);
                 p.Graphics.TranslateTransform(-p.CenterX, -p.CenterY);
                 p.Graphics.DrawBitmapTransparent(icon, rectangle);
+                icon.Dispose();
             }
             else if (Designing == true) //No picture loaded.
             {
