@@ -52,12 +52,12 @@ namespace Solvonex.Instrumentation.Professional
         }
 
         /// <summary>
-        /// Finalizer calls Dispose so the control's resources are released if the owner never
-        /// disposes it.
+        /// Finalizer calls Dispose(false) so only unmanaged resources are released if the owner
+        /// never disposes it.
         /// </summary>
         ~SlidingCompass()
         {
-            Dispose();
+            Dispose(false);
         }
         #endregion Constructor/Destructor
 
