@@ -268,10 +268,15 @@ namespace Solvonex.Instrumentation.Professional {
         } //function: PropertyChangedHook
 
         private bool ShouldSerializeValue() {
+            if (Value == null) {
+                return (false);
+            }
             return ((ISubClassBase)Value).ShouldSerialize();
         } //function: ShouldSerializeValue
         private void ResetValue() {
-            ((ISubClassBase)Value).ResetToDefault();
+            if (Value != null) {
+                ((ISubClassBase)Value).ResetToDefault();
+            }
         } //function: ResetValue
         [CategoryAttribute("Solvonex")]
         [Description("")]
