@@ -76,18 +76,18 @@ namespace Solvonex.Instrumentation.Professional
 
         ~SwitchQuad()
         {
-            Dispose();
+            Dispose(false);
         }
 
         protected override void Dispose(bool disposing)
         {
             // Each stepper is disposed and set to null, so a second Dispose call skips it.
-            if (m_StepperX != null)
+            if (disposing && m_StepperX != null)
             {
                 m_StepperX.Dispose();
                 m_StepperX = null;
             }
-            if (m_StepperY != null)
+            if (disposing && m_StepperY != null)
             {
                 m_StepperY.Dispose();
                 m_StepperY = null;
