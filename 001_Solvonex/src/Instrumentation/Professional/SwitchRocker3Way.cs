@@ -258,6 +258,7 @@ namespace Solvonex.Instrumentation.Professional
 			// Key-up or mouse-up events may never arrive once focus is gone, so repeating is
 			// stopped here, or it would run on with nothing held.
 			m_State = DirectionState.None;								// nothing should be down now
+			IsKeyDown = false;
 			I_Stepper.StopStep(m_State);
 		}
 
@@ -327,19 +328,20 @@ namespace Solvonex.Instrumentation.Professional
 		protected override	void	InternalOnKeyUp(KeyEventArgs e)
 		{
 			if (UIControl.KeyboardEnabled == false) return;
-			// Only one key is tracked at a time. The first key-up of any key clears IsKeyDown,
-			// even a key that started no step.
+			// Only one key is tracked at a time. Only the key-up of an arrow clears IsKeyDown, so
+			// another key released meanwhile leaves the step running until the arrow is let go.
 			if (IsKeyDown == false) return;				// ignore repeat calls
 
-			IsKeyDown = false;
 			if ((e.KeyCode == Keys.Left) || (e.KeyCode == Keys.Down))
 			{
+				IsKeyDown = false;
 				I_Stepper.StopStep(DirectionState.Decreasing);
 				m_State = DirectionState.None;
 				return;
 			}
 			if ((e.KeyCode == Keys.Right) || (e.KeyCode == Keys.Up))
 			{
+				IsKeyDown = false;
 				I_Stepper.StopStep(DirectionState.Increasing);
 				m_State = DirectionState.None;
 				return;
