@@ -60,7 +60,7 @@ namespace Solvonex.Instrumentation.Professional
 
         ~Valve()
         {
-            base.Dispose();
+            base.Dispose(false);
         }
 
         /// <summary>
