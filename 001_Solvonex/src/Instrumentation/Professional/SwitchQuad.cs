@@ -456,6 +456,7 @@ namespace Solvonex.Instrumentation.Professional
             // matching up event, so both steppers are stopped here to end any running repeat.
             I_StepperX.StopStep(DirectionState.Null);
             I_StepperY.StopStep(DirectionState.Null);
+            IsKeyDown = false;
         }
 
         protected override bool IsInputKey(Keys keyData)
@@ -485,8 +486,7 @@ namespace Solvonex.Instrumentation.Professional
             //Ignore the auto repeat.
             if (IsKeyDown) return;
 
-            // A non-arrow key maps to QuadSide.Center, starts no stepper, yet still sets IsKeyDown
-            // below, which blocks later key-downs until a key-up.
+            // A non-arrow key maps to QuadSide.Center, starts no stepper and sets no IsKeyDown.
             UpdateDirectionAndQuadrant(e);
             if (m_SwitchQuadrant == QuadSide.Top || m_SwitchQuadrant == QuadSide.Bottom)
             {
@@ -497,28 +497,20 @@ namespace Solvonex.Instrumentation.Professional
                 I_StepperX.StartStep(m_StepperDirection);
             }
 
-            IsKeyDown = true;
+            if (m_SwitchQuadrant != QuadSide.Center) IsKeyDown = true;
         }
 
         protected override void InternalOnKeyUp(KeyEventArgs e)
         {
-            // The quadrant comes from the key being released. Releasing a different key than the
-            // one that started the step stops a stepper that may not be running while the first
-            // one keeps going until focus is lost.
+            // The quadrant comes from the key being released. Only an arrow's release ends the key
+            // press; it stops both steppers, as it need not be the arrow that started the step.
             UpdateDirectionAndQuadrant(e);
-            if (IsKeyDown)
+            if (IsKeyDown && m_SwitchQuadrant != QuadSide.Center)
             {
-                if (m_SwitchQuadrant == QuadSide.Top || m_SwitchQuadrant == QuadSide.Bottom)
-                {
-                    I_StepperY.StopStep(m_StepperDirection);
-                }
-                else if (m_SwitchQuadrant == QuadSide.Right || m_SwitchQuadrant == QuadSide.Left)
-                {
-                    I_StepperX.StopStep(m_StepperDirection);
-                }
+                I_StepperX.StopStep(m_StepperDirection);
+                I_StepperY.StopStep(m_StepperDirection);
+                IsKeyDown = false;
             }
-
-            IsKeyDown = false;
         }
 
         protected void UpdateDirectionAndQuadrant(MouseEventArgs e)
