@@ -198,6 +198,17 @@ namespace Solvonex.Tests
 			quad.UIControl.MouseWheelEnabled = true;
 			Wheel(quad, -120);
 			Assert.Equal(0, quad.ValueY.AsDouble);
+
+			// An arrow held while other keys go down and up steps only until an arrow is let go.
+			PumpUntil(() => false, 150);
+			quad.StepperY.RepeaterInitialDelay = 20;
+			KeyDown(quad, Keys.Up);
+			Key(quad, Keys.ShiftKey);
+			Key(quad, Keys.Left);
+			KeyUp(quad, Keys.Up);
+			PumpUntil(() => false, 200);
+			Assert.Equal(1, quad.ValueY.AsDouble);
+			Assert.Equal(0, quad.ValueX.AsDouble);
 		}
 		#endregion
 
@@ -244,6 +255,14 @@ namespace Solvonex.Tests
 			Assert.Equal(-1, rocker.Value.AsDouble);
 			Key(rocker, Keys.Right);
 			Assert.Equal(0, rocker.Value.AsDouble);
+
+			// An arrow held while another key goes down and up steps until the arrow is let go.
+			rocker.Stepper.RepeaterInitialDelay = 20;
+			KeyDown(rocker, Keys.Up);
+			Key(rocker, Keys.ShiftKey);
+			KeyUp(rocker, Keys.Up);
+			PumpUntil(() => false, 200);
+			Assert.Equal(1, rocker.Value.AsDouble);
 		}
 		#endregion
 

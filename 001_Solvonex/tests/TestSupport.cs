@@ -122,6 +122,9 @@ namespace Solvonex.Tests
 			Raise(control, "OnKeyUp", new KeyEventArgs(key));
 		}
 
+		public static void KeyDown(Control control, Keys key) { Raise(control, "OnKeyDown", new KeyEventArgs(key)); }
+		public static void KeyUp(Control control, Keys key) { Raise(control, "OnKeyUp", new KeyEventArgs(key)); }
+
 		/// <summary>Runs the message loop (and so the timers) until done or the time is up.</summary>
 		public static bool PumpUntil(Func<bool> done, int milliseconds)
 		{
