@@ -89,7 +89,7 @@ namespace Solvonex.Instrumentation.Standard
 
         ~Knob()
         {
-            this.Dispose();
+            this.Dispose(false);
         }
         #endregion
 

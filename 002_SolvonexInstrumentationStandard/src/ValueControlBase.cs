@@ -29,7 +29,7 @@ namespace Solvonex.Instrumentation.Standard
 
 		~ValueControlBase()
 		{
-			this.Dispose();
+			this.Dispose(false);
 		}
 		#endregion
 

@@ -61,7 +61,7 @@ namespace Solvonex.Instrumentation.Professional
 		{
 			// Dispose of all used resources, the destructor should never be called in an application.
 			// so if you see this destructor called during debug the app is not disposing of your controls.
-			Dispose();
+			Dispose(false);
 		}
 		/// <summary>
 		/// Value's Changing and Changed events are forwarded as ValueBeforeChange and ValueChanged

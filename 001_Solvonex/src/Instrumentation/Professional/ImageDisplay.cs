@@ -177,16 +177,16 @@ namespace Solvonex.Instrumentation.Professional
 
 		~ImageDisplay()
 		{
-			Dispose();
+			Dispose(false);
 		}
 
 		/// <summary>
-		/// The animation is disposed whether or not disposing is set, and the field is set to null
-		/// so a second call does nothing.
+		/// The animation is disposed only when disposing is set, and the field is set to null so a
+		/// second call does nothing.
 		/// </summary>
 		protected override void Dispose(bool disposing)
 		{
-			if (m_Animation != null)
+			if (disposing && m_Animation != null)
 			{
 				m_Animation.Dispose();
 				m_Animation = null;

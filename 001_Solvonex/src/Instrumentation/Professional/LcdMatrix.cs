@@ -50,7 +50,7 @@ namespace Solvonex.Instrumentation.Professional
 		#region Construction and destruction
 		~LcdMatrix()
 		{
-			Dispose();
+			Dispose(false);
 		}
 		/// <summary>
 		/// The collections must exist before SetDefaults runs, because setting Text calls

@@ -54,7 +54,7 @@ namespace Solvonex.Instrumentation.Professional
 		}
 		~MatrixLeds()
 		{
-			Dispose();
+			Dispose(false);
 		}
 
 		#region Property and Support Functions that set the default value and will code serialize

@@ -33,7 +33,7 @@ namespace Solvonex.Instrumentation.Professional
 
 		~Panel()
 		{
-			Dispose();
+			Dispose(false);
 		}
 
 		protected override void ModifyStyle()

@@ -38,7 +38,7 @@ namespace Solvonex.Instrumentation.Professional
 
     ~PercentBar ()
     {
-      Dispose ( );
+      Dispose (false);
     }
 
     protected override void CreateObjects ()

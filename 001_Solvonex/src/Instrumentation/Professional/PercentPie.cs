@@ -50,7 +50,7 @@ namespace Solvonex.Instrumentation.Professional
 
         ~PercentPie()
         {
-            Dispose();
+            Dispose(false);
         }
         #endregion
 

@@ -39,7 +39,7 @@ namespace Solvonex.Instrumentation.Professional
 		/// </summary>
 		~Pipe()
 		{
-			Dispose();
+			Dispose(false);
 		}
 		/// <summary>
 		/// Standard IDisposable override.
@@ -47,9 +47,9 @@ namespace Solvonex.Instrumentation.Professional
 		/// <param name="disposing">When true, release managed.</param>
 		protected override void Dispose(bool disposing)
 		{
-			// Dispose can run from both the finalizer and an explicit call, so the animation is
-			// cleared after disposal to keep a second call harmless.
-			if (m_Animation != null)
+			// The animation is released only when disposing, then cleared to keep a second call
+			// harmless.
+			if (disposing && m_Animation != null)
 			{
 				m_Animation.Dispose();
 				m_Animation = null;

@@ -87,7 +87,7 @@ namespace Solvonex.Instrumentation.Professional
 
         ~RotationDisplay()
         {
-            Dispose();
+            Dispose(false);
         }
 
         #endregion

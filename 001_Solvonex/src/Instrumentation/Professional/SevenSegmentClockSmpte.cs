@@ -69,7 +69,7 @@ namespace Solvonex.Instrumentation.Professional
 
 		~SevenSegmentClockSmpte()
 		{
-			Dispose();
+			Dispose(false);
 		}
 
 		#endregion

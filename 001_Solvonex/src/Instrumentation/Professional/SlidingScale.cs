@@ -44,7 +44,7 @@ namespace Solvonex.Instrumentation.Professional {
         }// constructor
 
         ~SlidingScale() {
-            Dispose();
+            Dispose(false);
         }
         //deconstructor
 

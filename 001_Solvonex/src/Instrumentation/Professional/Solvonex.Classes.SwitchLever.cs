@@ -107,9 +107,9 @@ namespace Solvonex.Instrumentation.Professional
         /// </summary>
         ~SwitchLever()
         {           
-            // The finalizer calls Dispose, so Dispose must tolerate running on the finalizer
-            // thread and after an earlier explicit call.
-            Dispose();
+            // The finalizer calls Dispose(false), so Dispose must tolerate running on the
+            // finalizer thread and after an earlier explicit call.
+            Dispose(false);
         }
 
         #endregion

@@ -63,7 +63,7 @@ namespace Solvonex.Instrumentation.Professional
 
         ~SpectrumDisplay()
         {
-            this.Dispose();
+            this.Dispose(false);
         }
 
         #endregion Constructors and destructor
@@ -74,7 +74,7 @@ namespace Solvonex.Instrumentation.Professional
 
         protected override void Dispose(bool disposing)
         {
-            if (m_Timer != null)
+            if (disposing && m_Timer != null)
             {
                 m_Timer.Enabled = false;
                 m_Timer.Dispose();

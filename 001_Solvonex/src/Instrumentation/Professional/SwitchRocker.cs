@@ -72,7 +72,7 @@ namespace Solvonex.Instrumentation.Professional
 
 		~SwitchRocker()
 		{
-			Dispose();
+			Dispose(false);
 		}
 		#endregion
 		#region CreateObjects, SetDefaults, GetDefaultSize()

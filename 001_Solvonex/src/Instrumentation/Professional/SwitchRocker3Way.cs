@@ -62,14 +62,14 @@ namespace Solvonex.Instrumentation.Professional
 
 		~SwitchRocker3Way()
 		{
-			Dispose();
+			Dispose(false);
 		}
 
 		protected override void Dispose(bool disposing)
 		{
-			// The stepper's repeater has to be released before base cleanup; the null check stops
-			// a second call, such as one from the finalizer, from disposing it twice.
-			if (m_Stepper != null)
+			// The stepper's repeater has to be released before base cleanup, only when disposing;
+			// the null check stops a second call from disposing it twice.
+			if (disposing && m_Stepper != null)
 			{
 				m_Stepper.Dispose();
 				m_Stepper = null;

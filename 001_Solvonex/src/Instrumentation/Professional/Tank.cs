@@ -117,7 +117,7 @@ namespace Solvonex.Instrumentation.Professional
 		}
 		~Tank()
 		{
-            Dispose();
+            Dispose(false);
 		}
 		#endregion
 
