@@ -107,7 +107,7 @@ namespace Solvonex.Classes
 		{
 			ImageList list = ImageList;
 			if (list != null && ImageIndex >= 0 && ImageIndex < list.Images.Count)
-				p.Graphics.Graphics.DrawImage(list.Images[ImageIndex], r);
+				using (Image image = list.Images[ImageIndex]) p.Graphics.Graphics.DrawImage(image, r);
 			else
 				p.Graphics.DrawRectangle(p.Graphics.Pen(ForeColor), iRectangle.ToPenRectangle(r));
 		}

@@ -230,6 +230,7 @@ namespace Solvonex.Classes {
       Brush.CenterPoint = Math2.ToRotatedPoint(angle, Radius * 0.67f, centerPoint);
       p.Graphics.FillPath(Brush, path);
       Brush.Dispose();
+      path.Dispose();
 
       p.Graphics.DrawEllipse(p.Graphics.Pen(darkColor), R);
 

@@ -313,6 +313,7 @@ namespace Solvonex.Classes
                 p.Graphics.FillPolygon(brush, Shapes.GetDiamondPoints(r, direction));
                 p.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.None;
             }
+            brush.Dispose();
         }
 
 

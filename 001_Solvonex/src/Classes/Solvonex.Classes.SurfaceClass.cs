@@ -329,6 +329,9 @@ namespace Solvonex.Classes
             p.Graphics.FillRectangle(brush1, rec1);
             p.Graphics.FillRectangle(brush2, rec2);
             p.Graphics.FillRectangle(brush3, rec3);
+            brush1.Dispose();
+            brush2.Dispose();
+            brush3.Dispose();
 
             if (OutlineVisible)
             {

@@ -437,6 +437,8 @@ namespace Solvonex.Instrumentation.Professional
 			pb.SurroundColors = new Color[] { iColors.Darken2(color) };
 			pb.CenterPoint = centerPoint;
 			p.Graphics.FillPath(pb, path);
+			pb.Dispose();
+			path.Dispose();
 		}
 		/// <summary>
 		/// Each tick writes the current time into Value, which raises ValueBeforeChange and
@@ -471,6 +473,8 @@ namespace Solvonex.Instrumentation.Professional
 			pgb.CenterPoint = new Point(r1.Left, r1.Top);
 			p.Graphics.FillPath(pgb, path2);
 			pgb.Dispose();
+			path1.Dispose();
+			path2.Dispose();
 
 			// Steps move inward: the outer bezel, then the inner bezel, then the face. Each one
 			// shrinks by the thickness before it.
@@ -489,6 +493,8 @@ namespace Solvonex.Instrumentation.Professional
 			pgb.CenterPoint = new Point(r1.Left, r1.Top);
 			p.Graphics.FillPath(pgb, path2);
 			pgb.Dispose();
+			path1.Dispose();
+			path2.Dispose();
 
 			r1.Inflate(-BezelInnerThickness, -BezelInnerThickness);
 			r2.Inflate(-BezelInnerThickness, -BezelInnerThickness);
@@ -505,6 +511,8 @@ namespace Solvonex.Instrumentation.Professional
 			pgb.CenterPoint = new Point(r1.Left, r1.Top);
 			p.Graphics.FillPath(pgb, path2);
 			pgb.Dispose();
+			path1.Dispose();
+			path2.Dispose();
 
 			Size size = p.Graphics.MeasureString(this.Font);
 			int space = 5;

@@ -327,6 +327,7 @@ namespace Solvonex.Instrumentation.Professional
 
 
 			p.Graphics.DrawImageTransparent(image, rectangle);
+			image.Dispose();
 		}			
 
 		/// <summary>

@@ -297,6 +297,7 @@ namespace Solvonex.Instrumentation.Professional
                         p.Graphics.FillPie(b, chartRectangle, angle, angleSize);
 
                         b.Dispose();
+                        path.Dispose();
 
                         // Slices run clockwise from 0 degrees (east) in Items order.
                         angle += angleSize;

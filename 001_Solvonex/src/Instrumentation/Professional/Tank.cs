@@ -398,6 +398,7 @@ namespace Solvonex.Instrumentation.Professional
 				RectPath.AddArc(p.Left, p.Top, p.Width, p.Width, 180, 180);
 				RectPath.AddArc(p.Left, p.Bottom - p.Width, p.Width, p.Width, 0, 180);
 				p.Graphics.FillTube3D(p.DrawRectangle, RectPath, TrackColor, HiTrackColor, Orientation.Vertical, 0.50f, true);
+				RectPath.Dispose();
 			}
 
 			Point[] TempBar;
@@ -431,6 +432,7 @@ namespace Solvonex.Instrumentation.Professional
 
             p.Graphics.SetClip(ScaleDraw.GetFillRectangle(Value.AsDouble));
    			p.Graphics.FillPath(p.Graphics.Brush(Pointer.ForeColor), TrackPath);
+			TrackPath.Dispose();
 		}
 		#endregion
      }

@@ -386,6 +386,7 @@ namespace Solvonex.Instrumentation.Professional
                     m_ClickRegion = new Region(gp);
                     break;
             }
+            gp.Dispose();
         }
 
         /// <summary>
@@ -421,6 +422,7 @@ namespace Solvonex.Instrumentation.Professional
                     m_ClickRegion = new Region(gp);
                     break;
             }
+            gp.Dispose();
         }
     }
 }
