@@ -249,10 +249,10 @@ namespace Solvonex.Instrumentation.Professional
 
         /// <summary>
         /// Value is hidden from serialization and is stored through the pointers collection, so
-        /// these helpers act on the first pointer's value and expect at least one pointer.
+        /// these helpers act on the first pointer's value and do nothing without a pointer.
         /// </summary>
-        private bool ShouldSerializeValue() { return ((ISubClassBase)Value).ShouldSerialize(); }
-        private void ResetValue() { ((ISubClassBase)Value).ResetToDefault(); }
+        private bool ShouldSerializeValue() { return (Value != null) && ((ISubClassBase)Value).ShouldSerialize(); }
+        private void ResetValue() { if (Value != null) ((ISubClassBase)Value).ResetToDefault(); }
 
         [Category("Solvonex")]
         [Description("")]
