@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.ComponentModel;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
@@ -138,6 +139,12 @@ namespace Solvonex.Tests
 					Assert.True(row < scale.ScaleDisplay.ValueToPixels(20));
 					Assert.True(RowHas(bitmap, row, bitmap.Width - 12, bitmap.Width, IsRed));
 				}
+
+				// With no pointer left there is no Value, and the property grid's queries pass it by.
+				scale.Pointers.Clear();
+				PropertyDescriptor value = TypeDescriptor.GetProperties(scale)["Value"];
+				Assert.False(value.ShouldSerializeValue(scale));
+				value.ResetValue(scale);
 			}
 		}
 
