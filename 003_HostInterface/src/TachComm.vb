@@ -223,12 +223,11 @@ Module TachComm
         m_blnCommEnabled = InitUSBComm
         ' ComPort 0 selects the USB address and the USB send path in GetAddress and SendMsg.
         ' It is set even when the device was not opened.
-        SerialComm.ComPort = 0
+        SerialComm.ComPort = SerialComm.USB
     End Function
 
     Private Sub RcvThread()
         Dim bytNewByte As Byte
-        Dim intStatusMask As Integer
         Dim intStatusCurrent As Integer
         Dim intResult As Integer
         Dim intNumBytesInQueue As Integer
@@ -242,8 +241,7 @@ Module TachComm
             Select Case intResult
                 Case WAIT_OBJECT_0      'Event 0 signalled
                     FT_GetStatus(m_intUSBHandle, intNumBytesInQueue, intNumBytesToSend, intStatusCurrent)
-                    intStatusMask = &H1 'Receive queue not empty
-                    If (intStatusCurrent And intStatusMask) <> 0 Then 'Data has been received
+                    If (intStatusCurrent And FT_EVENT_RXCHAR) <> 0 Then 'Data has been received
                         ' Bytes are read one at a time so each passes through ProcessInput. A
                         ' completed frame is processed and the state reset before the next
                         ' byte, so later bytes in the same batch start a new frame.
@@ -319,7 +317,7 @@ Module TachComm
     End Sub
 
     Public Function GetAddress() As Byte
-        If SerialComm.ComPort = 0 Then
+        If SerialComm.ComPort = SerialComm.USB Then
             Return DISPLAY_ADDRESS_USB
         Else
             Return DISPLAY_ADDRESS_SERIAL
@@ -361,9 +359,7 @@ Module TachComm
         intIndex += 2
         bytMsgBuffer(intIndex) = GetAddress()    '2
         intIndex += 1
-        ' 5 is the value of DISPLAY_STATUS.DATABASE_UPLOAD written as a literal, so it does
-        ' not follow if that enum is renumbered.
-        bytMsgBuffer(intIndex) = 5               '3 - Database
+        bytMsgBuffer(intIndex) = CByte(DISPLAY_STATUS.DATABASE_UPLOAD) '3 - Database
         intIndex += 1
 
         'Copy bytSize bytes into bytMsgBuffer
@@ -419,7 +415,7 @@ Module TachComm
         bytMsgBuffer(intIndex) = START_OF_MSG    '0
         intIndex += 2
         ' This is the same address choice as GetAddress, and both must agree.
-        If SerialComm.ComPort = 0 Then
+        If SerialComm.ComPort = SerialComm.USB Then
             bytMsgBuffer(intIndex) = DISPLAY_ADDRESS_USB ' 2
         Else
             bytMsgBuffer(intIndex) = DISPLAY_ADDRESS_SERIAL ' 2
@@ -610,10 +606,10 @@ Module TachComm
         Select Case bytEquation
             Case DatabaseComm.EQUATIONS.PERIOD_A, _
                 DatabaseComm.EQUATIONS.FREQUENCY_A
-                Return CBool(IIf((intStatusBits And (INPUTA_OVERFLOW_STATUS Or INPUTA_OPEN_STATUS)) <> 0, True, False))
+                Return (intStatusBits And (INPUTA_OVERFLOW_STATUS Or INPUTA_OPEN_STATUS)) <> 0
             Case DatabaseComm.EQUATIONS.PERIOD_B, _
                 DatabaseComm.EQUATIONS.FREQUENCY_B
-                Return CBool(IIf((intStatusBits And (INPUTB_OVERFLOW_STATUS Or INPUTB_OPEN_STATUS)) <> 0, True, False))
+                Return (intStatusBits And (INPUTB_OVERFLOW_STATUS Or INPUTB_OPEN_STATUS)) <> 0
             Case DatabaseComm.EQUATIONS.DIFF_PERIOD_A_MINUS_B, _
                 DatabaseComm.EQUATIONS.DIFF_PERIOD_B_MINUS_A, _
                 DatabaseComm.EQUATIONS.DIFF_FREQUENCY_A_MINUS_B, _
@@ -623,8 +619,8 @@ Module TachComm
                 DatabaseComm.EQUATIONS.RATIO_FREQUENCY_A_TO_B, _
                 DatabaseComm.EQUATIONS.RATIO_FREQUENCY_B_TO_A, _
                 DatabaseComm.EQUATIONS.ANGLE_B_WITH_RESPECT_TO_A
-                Return CBool(IIf((intStatusBits And (INPUTA_OVERFLOW_STATUS Or INPUTA_OPEN_STATUS Or _
-                    INPUTB_OVERFLOW_STATUS Or INPUTB_OPEN_STATUS)) <> 0, True, False))
+                Return (intStatusBits And (INPUTA_OVERFLOW_STATUS Or INPUTA_OPEN_STATUS Or _
+                    INPUTB_OVERFLOW_STATUS Or INPUTB_OPEN_STATUS)) <> 0
             ' An unrecognised equation code counts as invalid.
             Case Else
                 Return True
@@ -806,7 +802,7 @@ Module TachComm
     End Function
 
     Public Function SendMsg(ByRef bytMsg() As Byte, ByVal intMsgLength As Integer) As Boolean
-        If SerialComm.ComPort = 0 Then
+        If SerialComm.ComPort = SerialComm.USB Then
             Return SendMsgUSB(bytMsg, intMsgLength)
         Else
             Return SendMsgSerial(bytMsg, intMsgLength)
