@@ -108,17 +108,17 @@ namespace Solvonex.Classes
 			// Anti-aliasing is set on the shared Graphics and remains on for anything painted
 			// after it.
 			p.Graphics.SmoothingMode = SmoothingMode.AntiAlias;
-			Rectangle outerOval;
+			Rectangle bladeOval;
 			// Bezel ring spans 3/5 of the rectangle; for an 80 px square that is 48 px starting at
 			// 16.
-			Rectangle innerOval = new Rectangle(r.Left + r.Width / 5, r.Top + r.Height / 5, r.Width * 3 / 5, r.Height * 3 / 5);
+			Rectangle bezelOval = new Rectangle(r.Left + r.Width / 5, r.Top + r.Height / 5, r.Width * 3 / 5, r.Height * 3 / 5);
 			// Blades fill the middle half; for 80 px that is 40 px starting at 20, inside the
 			// bezel.
-			outerOval = new Rectangle(r.Left + r.Width / 4, r.Top + r.Height / 4, r.Width / 2, r.Height / 2);
-			((IBevelThick)m_Bezel).Draw(p, innerOval, ShapeBasic.Circle, BevelStyle.Down, 3 , iColors.ToCornerShadow(BezelColor));
+			bladeOval = new Rectangle(r.Left + r.Width / 4, r.Top + r.Height / 4, r.Width / 2, r.Height / 2);
+			((IBevelThick)m_Bezel).Draw(p, bezelOval, ShapeBasic.Circle, BevelStyle.Down, 3 , iColors.ToCornerShadow(BezelColor));
 			// FAN ANIMATION
 			for (int iAngle = 0; iAngle < 6; iAngle++)
-				p.Graphics.FillPie(p.Graphics.Brush(m_ColorArray[iAngle % 3]), outerOval, iAngle * 60 + animation.FrameNumber * 60, 60);
+				p.Graphics.FillPie(p.Graphics.Brush(m_ColorArray[iAngle % 3]), bladeOval, iAngle * 60 + animation.FrameNumber * 60, 60);
 		} // Draw
 
 	} // MotorFan
