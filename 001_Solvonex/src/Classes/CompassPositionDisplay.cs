@@ -241,10 +241,6 @@ namespace Solvonex.Classes {
       // Only the text is skipped when hidden; the disc is always drawn.
       if(!TextVisible) return;
 
-      StringFormat TextFormat = new StringFormat();
-      TextFormat.LineAlignment = StringAlignment.Center;
-      TextFormat.Alignment = StringAlignment.Center;
-
       string SString = m_TextFormat.GetText(value);
 
       // The text is centred on centerPoint by shifting half its measured size left and up.

@@ -401,22 +401,20 @@ namespace Solvonex.Classes
 		public int GetCharacterRowData(int characterIndex, int rowIndex)
 		{
 
-			int data = characterIndex;
-
 			ArrayList list;
             // The table is empty before loading, so maxcount is -1 and every code is rejected.
             int maxcount = m_CharArray.Count - 1;
 
-            if (data < 0)
+            if (characterIndex < 0)
 				return(0);
 
 			if (rowIndex < 0)
 				return(0);
 
-            if (data > maxcount)
+            if (characterIndex > maxcount)
 				return(0);
 
-			list = (ArrayList)m_CharArray[data];
+			list = (ArrayList)m_CharArray[characterIndex];
 
 			// Guards against a null slot; LoadDefault itself always stores a list.
 			if (list == null)

@@ -16,7 +16,7 @@ namespace Solvonex.Classes
 		/// <summary>
 		/// Without an owner, row and column lookups always return 0.
 		/// </summary>
-		public LcdMatrixCharacterCollection() : base((IComponentBase)null)
+		public LcdMatrixCharacterCollection() : base(null)
 		{
 			
 		}

@@ -33,7 +33,7 @@ namespace Solvonex.Classes
         /// Creates a new PointerCompass collection without an owner.
         /// </summary>
         public PointerCompassCollection()
-            : base((IComponentBase)null) { }
+            : base(null) { }
 
         /// <summary>
         /// Creates a new PointerCompass collection for the specified pointer gauge.

@@ -87,7 +87,7 @@ namespace Solvonex.Classes
 
 		private double ValueToAngle(double value)
 		{
-			return ((IScaleRangeAngular)m_Range).ValueToAngle(value);
+			return m_Range.ValueToAngle(value);
 		}
 
 		/// <summary>The radius where the ticks start.</summary>

@@ -346,10 +346,9 @@ namespace Solvonex.Classes {
 					// MarginInner 5, TickLength 10, TextMargin 3 and MaxWidth 50, the center sits
 					// at 143.
 					PointRadius += TickLength + TextMargin + MaxWidth / 2;
-					string text = i.Text;
 					Point textPoint = Math2.ToRotatedPoint(Angle, PointRadius, centerPoint);
 					
-					p.Graphics.DrawString(text, TextFont, p.Graphics.Brush(TextForeColor), textPoint, format);
+					p.Graphics.DrawString(i.Text, TextFont, p.Graphics.Brush(TextForeColor), textPoint, format);
 				}
 			}
 		}		

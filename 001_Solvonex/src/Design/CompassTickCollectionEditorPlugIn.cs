@@ -28,11 +28,7 @@ namespace Solvonex.Design {
     /// The pool holds one editor that is shared by every tick.
     /// </summary>
     protected override PlugInStandard[] CreatePlugInPool() {
-      PlugInStandard[] PlugInPool = {
-        new  CompassTickEditorPlugIn()
-      };
-
-      return PlugInPool;
+      return new PlugInStandard[] { new CompassTickEditorPlugIn() };
     }
 
     protected override PlugInStandard GetClassPlugIn(object value) {

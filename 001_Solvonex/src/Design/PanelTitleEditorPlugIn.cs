@@ -179,7 +179,7 @@ namespace Solvonex.Design
     /// </summary>
     public override void SetSubPlugInsValue()
     {
-      (SubPlugIns [0] as PlugInStandard).Value = (Value as PanelTitle).TextLayout;
+      SubPlugIns [0].Value = (Value as PanelTitle).TextLayout;
 
     }
   }

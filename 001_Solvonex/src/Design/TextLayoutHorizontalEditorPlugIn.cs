@@ -158,7 +158,7 @@ namespace Solvonex.Design
 		/// </summary>
 		public override void SetSubPlugInsValue()
 		{
-			(SubPlugIns[0] as PlugInStandard).Value = (Value as Solvonex.Classes.TextLayoutHorizontal).Alignment;
+			SubPlugIns[0].Value = (Value as Solvonex.Classes.TextLayoutHorizontal).Alignment;
 		}
 	}
 }
