@@ -519,7 +519,7 @@ namespace Solvonex.Instrumentation.Professional
 			// This is the radius for the numerals. Inside the bezels and a 5-pixel gap, half the
 			// text's diagonal is also taken off so the numerals stay on the face. Example: width
 			// 128 gives 64-8-2-5 = 49 before that subtraction.
-			double size2 = (p.WidthHalf - BezelOuterThickness - BezelInnerThickness - space) - Math2.Hypotenuse(size.Width, size.Height) / 2;
+			double radius = (p.WidthHalf - BezelOuterThickness - BezelInnerThickness - space) - Math2.Hypotenuse(size.Width, size.Height) / 2;
 
 			DrawStringFormat format = new DrawStringFormat();
 			format.LineAlignment = StringAlignment.Center;
@@ -531,7 +531,7 @@ namespace Solvonex.Instrumentation.Professional
 				// The 270-degree offset puts 12 at 630, which is the same angle as 270, the angle
 				// the hands use for zero.
 				angle = (i * 30) + 270;
-				Point p1 = Math2.ToRotatedPoint(angle, size2, centerPoint);
+				Point p1 = Math2.ToRotatedPoint(angle, radius, centerPoint);
 				p.Graphics.DrawString(value, this.Font, p.Graphics.Brush(this.ForeColor), p1, format);
 			}
 
@@ -545,18 +545,18 @@ namespace Solvonex.Instrumentation.Professional
 			angle = 270 + (hour + minute / 60f + second / 3600f) * 30;
 
 			// The hour hand is 3/4 the length of the minute hand.
-			DrawHand(p, HourHandColor, centerPoint, size2 * 0.75, HourHandSize, angle);
+			DrawHand(p, HourHandColor, centerPoint, radius * 0.75, HourHandSize, angle);
 
 			// The minute hand moves in whole-minute steps of 6 degrees and ignores the seconds.
 			// For example, 20 minutes gives 390.
 			angle = 270 + (minute * 6);
 
-			DrawHand(p, MinuteHandColor, centerPoint, size2, MinuteHandSize, angle);
+			DrawHand(p, MinuteHandColor, centerPoint, radius, MinuteHandSize, angle);
 						
 			angle = 270 + (second * 6);
 
 			// The second hand is a plain line and does not use the teardrop shape.
-			Point p2 = Math2.ToRotatedPoint(angle, size2, centerPoint);
+			Point p2 = Math2.ToRotatedPoint(angle, radius, centerPoint);
 			p.Graphics.DrawLine(p.Graphics.Pen(SecondHandColor), centerPoint, p2);
 		}
 	}
