@@ -133,7 +133,7 @@ namespace Solvonex.Instrumentation.Professional
 			// measure them; it is disposed right after.
 			Graphics graphics = this.CreateGraphics();
 			PaintArgs p = new PaintArgs(graphics, InnerRectangle, Color.Empty);
-			int textWidth = ScaleDisplay.GetMaxTextWidth((PaintArgs)p, Ticks);
+			int textWidth = ScaleDisplay.GetMaxTextWidth(p, Ticks);
 			graphics.Dispose();
 			// Autosize width is twice the radial stack from centre outward: readout radius,
 			// margins, text margin, tick length, widest label and bezel. With the defaults, a 20
@@ -146,7 +146,7 @@ namespace Solvonex.Instrumentation.Professional
 			{
 			Graphics graphics = this.CreateGraphics();
 			PaintArgs p = new PaintArgs(graphics, InnerRectangle, Color.Empty);
-			int textWidth = ScaleDisplay.GetMaxTextWidth((PaintArgs)p, Ticks);
+			int textWidth = ScaleDisplay.GetMaxTextWidth(p, Ticks);
 			graphics.Dispose();
 
 			// Inverse of the autosize formula: the readout radius takes whatever half the inner

@@ -223,12 +223,9 @@ namespace Solvonex.Instrumentation.Professional
 
 			// Resulting width;
 
-			float rightOffset = Tube.Width + I_Display.MaxDepth + ScaleDisplay.Margin;
-			float maxSpace = rightOffset;
-
 			// Only the width is reported; a height of zero is returned for the base to handle.
 			// Defaults give 48 + scale depth + 5.
-			return new Size((int) maxSpace, 0);
+			return new Size(Tube.Width + I_Display.MaxDepth + ScaleDisplay.Margin, 0);
 			}
 
 		/// <summary>

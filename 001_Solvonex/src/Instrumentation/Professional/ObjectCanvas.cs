@@ -140,13 +140,9 @@ namespace Solvonex.Instrumentation.Professional
 
         private bool ShouldSerializeItems()
         {
-            bool bRetVal;
-
             // Items are written out only when the collection holds at least one object. Reset
             // clears every item.
-            bRetVal = (Items.Count > 0);
-
-            return bRetVal;
+            return (Items.Count > 0);
         }
 
         private void ResetItems()

@@ -250,7 +250,7 @@ namespace Solvonex.Instrumentation.Professional
             float angleSize;
             GraphicsPath path;
 
-            Rectangle chartRectangle = new Rectangle(p.Left, p.Top, (int)diameter, (int)diameter);
+            Rectangle chartRectangle = new Rectangle(p.Left, p.Top, diameter, diameter);
             Point center = new Point(p.Left + diameter / 2, p.Top + diameter / 2);
 
             Rectangle legendRectangle = new Rectangle(p.Left + diameter, p.Top, p.Width - diameter, p.Height);
@@ -305,8 +305,7 @@ namespace Solvonex.Instrumentation.Professional
                 }
             }
 
-            Rectangle rect = new Rectangle(legendRectangle.Left, p.Top, legendRectangle.Width, p.Height);
-            ((IPercentLegend)Legend).Draw(p, Items, rect);
+            ((IPercentLegend)Legend).Draw(p, Items, legendRectangle);
         }
     }
 }

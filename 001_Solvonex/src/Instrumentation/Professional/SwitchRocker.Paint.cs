@@ -65,7 +65,7 @@ namespace Solvonex.Instrumentation.Professional
 			if (UIControl.FocusRectangleShow && Focused)
 			{
 				Rectangle r = p.DrawRectangle;
-				r.Inflate((int)(Outline.Thickness / 2) + 1, (int)(Outline.Thickness / 2) + 1);
+				r.Inflate(Outline.Thickness / 2 + 1, Outline.Thickness / 2 + 1);
 				p.Graphics.DrawFocusRectangle(iRectangle.ToPenRectangle(r), Outline.Color);
 			}
 		}

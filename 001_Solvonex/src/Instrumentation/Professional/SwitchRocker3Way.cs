@@ -439,8 +439,8 @@ namespace Solvonex.Instrumentation.Professional
 				Rectangle	r = p.DrawRectangle;
 				// The frame is pushed out past half the outline width plus one pixel so it sits
 				// outside the outline. At Thickness 2 it is inflated by 2 pixels each side.
-				r.Inflate((int)(Outline.Thickness/2)+1,(int)(Outline.Thickness/2)+1);
-				p.Graphics.DrawFocusRectangle(iRectangle.ToPenRectangle(r),(Color)Outline.Color);
+				r.Inflate(Outline.Thickness/2+1,Outline.Thickness/2+1);
+				p.Graphics.DrawFocusRectangle(iRectangle.ToPenRectangle(r),Outline.Color);
 			}
 		}
 	}

@@ -84,15 +84,14 @@ namespace Solvonex.Instrumentation.Professional
 			// Bar outline in percent of the control: X is a share of the width, Y a share of the
 			// scale range, mapped later by GetPercentPoint. The bar spans 40..60 across and 10..90
 			// up.
-			Point[] m_BarTemp = { new Point(40,10),
+			m_Bar = new Point[] { new Point(40,10),
 									new Point(40,90),			
 									new Point(60,90),
 									new Point(60,10)};
-			m_Bar = m_BarTemp;
 
 			// Irregular cut-out outline in the same percent space, from 25 to 83 across and 10 to
 			// 90 up; used when Pointer.Style is CutOut1.
-			Point[] m_CutOut1Temp = {	new Point(47,10),
+			m_CutOut1 = new Point[] {	new Point(47,10),
 											new Point(25,26),
 											new Point(25,41),
 											new Point(39,47),
@@ -107,7 +106,6 @@ namespace Solvonex.Instrumentation.Professional
 											new Point(77,35),
 											new Point(65,25),
 											new Point(65,15)};
-			m_CutOut1 = m_CutOut1Temp;
 
 			// Check for license.
 			m_License = LicenseManager.Validate(typeof(Tank), this);
