@@ -436,17 +436,18 @@ Module DatabaseComm
             Dim fsDatabase As New FileStream(strFileName, FileMode.Create)
 
             'write data to a binary file
-            Dim BinWrite As New BinaryWriter(fsDatabase)
+            Using BinWrite As New BinaryWriter(fsDatabase)
 
-            'Write out data to fileStream here
-            BinWrite.Write(bytDatabaseSize)
-            ' BinaryWriter.Write(Byte()) writes the whole array, not only bytDatabaseSize bytes. A
-            ' 256-byte array gives a 257-byte file with the size byte first.
-            BinWrite.Write(bytDatabase)
+                'Write out data to fileStream here
+                BinWrite.Write(bytDatabaseSize)
+                ' BinaryWriter.Write(Byte()) writes the whole array, not only bytDatabaseSize bytes. A
+                ' 256-byte array gives a 257-byte file with the size byte first.
+                BinWrite.Write(bytDatabase)
 
-            BinWrite.Flush()
-            ' Closing the writer also closes the underlying FileStream.
-            BinWrite.Close()
+                BinWrite.Flush()
+                ' Closing the writer also closes the underlying FileStream.
+                BinWrite.Close()
+            End Using
 
             Return True
 
@@ -460,7 +461,7 @@ Module DatabaseComm
     'Reads binary database from a file into a byte array
     Public Function ReadDatabase(ByRef strFileName As String, ByRef bytDatabase() As Byte) As Boolean
 
-        Dim BinRead As BinaryReader
+        Dim BinRead As BinaryReader = Nothing
 
         Try
 
@@ -489,6 +490,7 @@ Module DatabaseComm
             Return True
 
         Catch Ex As Exception
+            If BinRead IsNot Nothing Then BinRead.Close()
             MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error Reading Database")
             Return False
         End Try
