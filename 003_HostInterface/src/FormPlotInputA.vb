@@ -59,8 +59,10 @@ Public Class FormPlotInputA
         m_dblMaxValue = -1.0E+99
         ' Ensure that Setpoint fault limits are visible
         FormMain.DefInstance.m_frmPlotA.PlotInputA.YAxes(0).ScaleDisplay.ScaleRange.SetMinMax( _
-                FormMain.DefInstance.EditDoublePlotInputALowLimit.Value.AsDouble * 0.8, _
-                FormMain.DefInstance.EditDoublePlotInputAHighLimit.Value.AsDouble * 1.2)
+                FormMain.DefInstance.EditDoublePlotInputALowLimit.Value.AsDouble - _
+                    Math.Abs(FormMain.DefInstance.EditDoublePlotInputALowLimit.Value.AsDouble) * 0.2, _
+                FormMain.DefInstance.EditDoublePlotInputAHighLimit.Value.AsDouble + _
+                    Math.Abs(FormMain.DefInstance.EditDoublePlotInputAHighLimit.Value.AsDouble) * 0.2)
 
     End Sub
 
