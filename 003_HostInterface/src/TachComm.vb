@@ -136,7 +136,7 @@ Module TachComm
     Public Function InitUSBComm() As Boolean
         InitUSBComm = False
         If m_intUSBHandle <> -1 Then
-            FT_Close(m_intUSBHandle)
+            CloseUSBComm()
         End If
         m_intUSBHandle = -1
         m_blnCommEnabled = False
@@ -650,6 +650,10 @@ Module TachComm
     Public Sub ProcessDatabaseDownload(ByRef bytDatabase() As Byte, ByVal intStartingIndex As Integer)
         DatabaseComm.ParseBinaryDatabase(bytDatabase, intStartingIndex)
 
+        FormMain.DefInstance.Invoke(New System.Windows.Forms.MethodInvoker(AddressOf PutDatabaseIntoControls))
+    End Sub
+
+    Private Sub PutDatabaseIntoControls()
         ' The flag is raised only while controls are filled from the download; if any step
         ' throws, it stays True.
         FormMain.DefInstance.m_blnIgnoreChanges = True
@@ -682,7 +686,7 @@ Module TachComm
 
     Public Function ValidMsg(ByRef bytMsg() As Byte) As Boolean
         'Calculate checksum of msg
-        Return (0 = CalcChecksum(bytMsg, 0, bytMsg(0))) 'Return true if checksum is valid
+        Return (bytMsg(0) > 2 AndAlso 0 = CalcChecksum(bytMsg, 0, bytMsg(0))) 'Return true if the frame holds a command byte and checksum is valid
     End Function
 
     Public Sub ProcessRcvMsg(ByRef bytMsg() As Byte)
