@@ -137,6 +137,14 @@ Public Class SetupTests
         File.Delete(strFile)
         Assert.Equal(181, CInt(DatabaseComm.bytBinaryDatabaseSize))
         AssertParsedBack(bytRead, 0)
+
+        ' An empty file is refused and let go, so it can be saved over.
+        File.WriteAllBytes(strFile, New Byte() {})
+        Using tmrAnswer As System.Windows.Forms.Timer = AnswerDialogs(Sub(frmDialog As System.Windows.Forms.Form) frmDialog.Close())
+            Assert.False(DatabaseComm.ReadDatabase(strFile, bytRead))
+            Assert.True(DatabaseComm.WriteDatabase(strFile, DatabaseComm.bytBinaryDatabase, DatabaseComm.bytBinaryDatabaseSize))
+        End Using
+        File.Delete(strFile)
     End Sub
 
     <Fact()>

@@ -105,6 +105,12 @@ Public Class TachCommTests
         Assert.Equal(New Byte() {2, 4, 3, 1, &HF8}, Sent())
         Assert.False(TachComm.blnTachStatusReady)
         Assert.Equal(0.0, TachComm.dblInputA)
+
+        ' A frame of length 0 sums to 0 too, but holds no code: the last frame's is not run again.
+        Send(TachStatus(SERIAL_ADDRESS, 7.0F, 0, 0, 0))
+        Assert.Equal(5, Sent().Length)
+        Send(New Byte() {TachComm.START_OF_MSG, 0, SERIAL_ADDRESS})
+        Assert.Equal(New Byte() {2, 4, 3, 1, &HF8}, Sent())
     End Sub
 
     <Fact()>
