@@ -48,14 +48,15 @@ Module DataLogging
             strFilename = strPath & strTmp
 
             ' Open the datalog file
-            Dim MyFile As StreamWriter = File.CreateText(strFilename)
+            Using MyFile As StreamWriter = File.CreateText(strFilename)
 
-            ' Add the heading
-            MyFile.WriteLine("Time,Input A,Input B,Equation,Alarm,Dig 1,Dig 2,Relay 1,Relay 2")
+                ' Add the heading
+                MyFile.WriteLine("Time,Input A,Input B,Equation,Alarm,Dig 1,Dig 2,Relay 1,Relay 2")
 
-            ' Close the StreamWriter
-            MyFile.Flush()
-            MyFile.Close()
+                ' Close the StreamWriter
+                MyFile.Flush()
+                MyFile.Close()
+            End Using
 
             ' Start the logging okay
             Return True
@@ -85,16 +86,17 @@ Module DataLogging
             End If
 
             ' Open the datalog file
-            Dim MyFile As StreamWriter = File.AppendText(strFilename)
+            Using MyFile As StreamWriter = File.AppendText(strFilename)
 
-            ' Add in the output line
-            MyFile.WriteLine(System.DateTime.Now.ToString() & "," & strOutputLine)
+                ' Add in the output line
+                MyFile.WriteLine(System.DateTime.Now.ToString() & "," & strOutputLine)
 
-            ' Close the StreamWriter
-            MyFile.Flush()
-            ' The file is reopened and closed for every line, so nothing holds it open between
-            ' readings.
-            MyFile.Close()
+                ' Close the StreamWriter
+                MyFile.Flush()
+                ' The file is reopened and closed for every line, so nothing holds it open between
+                ' readings.
+                MyFile.Close()
+            End Using
 
             Return True
 
