@@ -37,8 +37,10 @@ Public Class FormPlotEquation
         m_dblMinValue = 1.0E+99
         m_dblMaxValue = -1.0E+99
         ' Both limits in view.
-        PlotEquation.YAxes(0).ScaleRange.SetMinMax(FormMain.DefInstance.EditDoublePlotEquationLowLimit.Value.AsDouble * 0.8, _
-                FormMain.DefInstance.EditDoublePlotEquationHighLimit.Value.AsDouble * 1.2)
+        PlotEquation.YAxes(0).ScaleRange.SetMinMax(FormMain.DefInstance.EditDoublePlotEquationLowLimit.Value.AsDouble - _
+                    Math.Abs(FormMain.DefInstance.EditDoublePlotEquationLowLimit.Value.AsDouble) * 0.2, _
+                FormMain.DefInstance.EditDoublePlotEquationHighLimit.Value.AsDouble + _
+                    Math.Abs(FormMain.DefInstance.EditDoublePlotEquationHighLimit.Value.AsDouble) * 0.2)
     End Sub
 
 End Class

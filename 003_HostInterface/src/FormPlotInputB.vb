@@ -47,7 +47,7 @@ Public Class FormPlotInputB
         m_dblMaxValue = -1.0E+99
 
         ' Limits 10 and 50 give a Y range of 8 to 60.
-        FormMain.DefInstance.m_frmPlotB.PlotInputB.YAxes.Item(0).ScaleRange.SetMinMax(FormMain.DefInstance.EditDoublePlotInputBLowLimit.Value.AsDouble * 0.8, FormMain.DefInstance.EditDoublePlotInputBHighLimit.Value.AsDouble * 1.2)
+        FormMain.DefInstance.m_frmPlotB.PlotInputB.YAxes.Item(0).ScaleRange.SetMinMax(FormMain.DefInstance.EditDoublePlotInputBLowLimit.Value.AsDouble - Math.Abs(FormMain.DefInstance.EditDoublePlotInputBLowLimit.Value.AsDouble) * 0.2, FormMain.DefInstance.EditDoublePlotInputBHighLimit.Value.AsDouble + Math.Abs(FormMain.DefInstance.EditDoublePlotInputBHighLimit.Value.AsDouble) * 0.2)
 
     End Sub
 End Class
