@@ -205,10 +205,6 @@ Partial Public Class FormMain
     ''' The counter resets only in counter mode; the analog output calibration only on a TACHTROL30.
     ''' </summary>
     Public Sub DisplayControls()
-        If InvokeRequired Then
-            Invoke(New MethodInvoker(AddressOf DisplayControls))
-            Return
-        End If
         btnResetCtrA.Visible = (m_bytMeterMode = COUNTER_MODE)
         btnResetCtrB.Visible = (m_bytMeterMode = COUNTER_MODE)
         If Not AnalogOutputCalibration.blnAnalogOutputCalibrationInProgress Then
@@ -217,10 +213,6 @@ Partial Public Class FormMain
     End Sub
 
     Public Sub PutDigitalInputSetupIntoControls()
-        If InvokeRequired Then
-            Invoke(New MethodInvoker(AddressOf PutDigitalInputSetupIntoControls))
-            Return
-        End If
         ModeComboBoxMeterMode.Value.AsInteger = m_bytMeterMode
         ModeComboBoxDirection.Value.AsInteger = stDigitalInputSetup.bytDirection
         ModeComboBoxEquation.Value.AsInteger = stDigitalInputSetup.bytEquation
@@ -242,10 +234,6 @@ Partial Public Class FormMain
     End Sub
 
     Public Sub PutDigitalOutputSetupIntoControls(ByVal intOutput As Integer)
-        If InvokeRequired Then
-            Invoke(New Action(Of Integer)(AddressOf PutDigitalOutputSetupIntoControls), intOutput)
-            Return
-        End If
         With stDigitalOutputSetup(intOutput)
             ModeComboBoxDigOutputSource.Value.AsInteger = .bytSource
             ModeComboBoxDigOutputLatchMode.Value.AsInteger = .bytLatchMode
@@ -258,10 +246,6 @@ Partial Public Class FormMain
     End Sub
 
     Public Sub PutAnalogOutputSetupIntoControls()
-        If InvokeRequired Then
-            Invoke(New MethodInvoker(AddressOf PutAnalogOutputSetupIntoControls))
-            Return
-        End If
         ModeComboBoxAnalogOutputSource.Value.AsInteger = stAnalogOutputSetup.bytSource
         ModeComboBoxAnalogOutputRange.Value.AsInteger = stAnalogOutputSetup.bytRange
         EditDoubleAnalogOutputMinValue.Value.AsDouble = stAnalogOutputSetup.sngMinValue
@@ -269,10 +253,6 @@ Partial Public Class FormMain
     End Sub
 
     Public Sub PutVerifyModeSetupIntoControls()
-        If InvokeRequired Then
-            Invoke(New MethodInvoker(AddressOf PutVerifyModeSetupIntoControls))
-            Return
-        End If
         EditDoubleVerifyInputA.Value.AsDouble = stVerifySetup.sngInputAValue
         EditDoubleVerifyInputB.Value.AsDouble = stVerifySetup.sngInputBValue
     End Sub
